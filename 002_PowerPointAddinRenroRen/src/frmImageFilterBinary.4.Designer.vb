@@ -1,0 +1,4 @@
+Partial Class frmImageFilterBinary
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmImageFilterSimilarColor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents trbContourBinaryThresholdAfter As System.Windows.Forms.TrackBar
+    Friend WithEvents tmrContourBinaryThresholdAfter As System.Windows.Forms.Timer
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txbContourTransparencyAfter As System.Windows.Forms.TextBox
+    Friend WithEvents trbContourTransparencyAfter As System.Windows.Forms.TrackBar
+    Friend WithEvents tmrContourTransparencyAfter As System.Windows.Forms.Timer
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents txbGammerBefore As System.Windows.Forms.TextBox
+    Friend WithEvents trbGammerBefore As System.Windows.Forms.TrackBar
+    Friend WithEvents tmrGammerBefore As System.Windows.Forms.Timer
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents txbGammerAfter As System.Windows.Forms.TextBox
+    Friend WithEvents trbGammerAfter As System.Windows.Forms.TrackBar
+    Friend WithEvents tmrGammerAfter As System.Windows.Forms.Timer
+    Friend WithEvents cbxSketchKind As System.Windows.Forms.ComboBox
+    Friend WithEvents txbSketchKindNotice As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents trbContourReduceColorAfter As System.Windows.Forms.TrackBar
+    Friend WithEvents txbContourReduceColor As System.Windows.Forms.TextBox
+    Friend WithEvents tmrContourReduceColorAfter As System.Windows.Forms.Timer
+    Friend WithEvents gpbxContourSource As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtnContourSourceAlt As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnContourSourceSrc As System.Windows.Forms.RadioButton
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents nudAnimaShadowArea As System.Windows.Forms.NumericUpDown
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents gpbxMountSource As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtnMountImageAlt As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnMountImageSrc As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents nudAnimaShadowBrightness As System.Windows.Forms.NumericUpDown
+    Friend WithEvents pbxImageLoad As System.Windows.Forms.PictureBox
+    Friend WithEvents pbxImageSave As System.Windows.Forms.PictureBox
+    Friend WithEvents cmsSketchKind As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents スケッチ調ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindSketchFine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindSketchNormal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindSketchRough As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindSketchVeryRough As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindSketchBasic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents マンガ調人ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindMangaFine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindMangaNormal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindMangaRough As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmiSketchKindMangaVeryRough As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 劇画調人ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
