@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 ''' All members are Shared. Most functions return a new bitmap that the caller owns. SetBackColorBmp
 ''' instead draws into its argument, and SmoothingFilter with None returns the argument itself.
 ''' </summary>
-Public Class valdeVio
+Public Class evnobexBitmap
 
 #Region "2 Color Image : 二値化"
     ''' <summary>

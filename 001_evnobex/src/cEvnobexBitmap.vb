@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-Public Class cValdeVio
+Public Class cEvnobexBitmap
     #Region "Private Members"
     Private m_bmpOrigin As Bitmap
     Private m_bmpAppliedEffect As Bitmap
@@ -58,13 +58,13 @@ Public Class cValdeVio
         ' White pixels are made transparent here, and the white fill below shows white through
         ' them again.
         bmpRound1.MakeTransparent(Color.White)
-        Dim bmpRound2 As Bitmap = valdeVio.CreateBmpAppliedBrightness(bmpRound1, nBrightness)
+        Dim bmpRound2 As Bitmap = evnobexBitmap.CreateBmpAppliedBrightness(bmpRound1, nBrightness)
         bmpRound1.Dispose()
         'Apply Contrast.
-        Dim bmpRound3 As Bitmap = valdeVio.CreateBmpAppliedContrast(bmpRound2, nContrast)
+        Dim bmpRound3 As Bitmap = evnobexBitmap.CreateBmpAppliedContrast(bmpRound2, nContrast)
         bmpRound2.Dispose()
         'Apply Gamer.
-        bmpRound2 = valdeVio.CreateBmpAppliedGamma(bmpRound3, nGammer / 10)
+        bmpRound2 = evnobexBitmap.CreateBmpAppliedGamma(bmpRound3, nGammer / 10)
         bmpRound3.Dispose()
         'Apply
         Dim bmpApply1 As Bitmap = bmpRound2
@@ -86,13 +86,13 @@ Public Class cValdeVio
         'Apply Brightness.
         Dim bmpRound1 As New Bitmap(m_bmpAppliedEffect)
         bmpRound1.MakeTransparent(Color.White)
-        Dim bmpRound2 As Bitmap = valdeVio.CreateBmpAppliedBrightness(bmpRound1, nBrightness)
+        Dim bmpRound2 As Bitmap = evnobexBitmap.CreateBmpAppliedBrightness(bmpRound1, nBrightness)
         bmpRound1.Dispose()
         'Apply Contrast.
-        Dim bmpRound3 As Bitmap = valdeVio.CreateBmpAppliedContrast(bmpRound2, nContrast)
+        Dim bmpRound3 As Bitmap = evnobexBitmap.CreateBmpAppliedContrast(bmpRound2, nContrast)
         bmpRound2.Dispose()
         'Apply Gamer.
-        Dim bmpApply1 As Bitmap = valdeVio.CreateBmpAppliedGamma(bmpRound3, nGammer / 10)
+        Dim bmpApply1 As Bitmap = evnobexBitmap.CreateBmpAppliedGamma(bmpRound3, nGammer / 10)
         bmpRound3.Dispose()
         If m_bmpAppliedEffect IsNot Nothing Then m_bmpAppliedEffect.Dispose()
         m_bmpAppliedEffect = bmpApply1
@@ -104,7 +104,7 @@ Public Class cValdeVio
         End If
         ' The new bitmap is made before the old one is disposed, because the old one is its
         ' source.
-        Dim bmpApply As Bitmap = valdeVio.CreateBmpAppliedGamma(m_bmpAppliedEffect, nGammer / 10)
+        Dim bmpApply As Bitmap = evnobexBitmap.CreateBmpAppliedGamma(m_bmpAppliedEffect, nGammer / 10)
         If m_bmpAppliedEffect IsNot Nothing Then m_bmpAppliedEffect.Dispose()
         m_bmpAppliedEffect = bmpApply
     End Sub
@@ -119,13 +119,13 @@ Public Class cValdeVio
         Select Case nIncreseColor
             Case 255
                 'If Contour=255 --> Color White
-                Dim bmpGrayscale As Bitmap = valdeVio.ApplyLaplacianFilter(bmpContourSrc, ((-1) * (800 + nContour)) / 100)
-                bmpApply1 = valdeVio.Create2ColorImageGrayscale(bmpGrayscale, nThreshold, Color.White, Color.Black)
+                Dim bmpGrayscale As Bitmap = evnobexBitmap.ApplyLaplacianFilter(bmpContourSrc, ((-1) * (800 + nContour)) / 100)
+                bmpApply1 = evnobexBitmap.Create2ColorImageGrayscale(bmpGrayscale, nThreshold, Color.White, Color.Black)
                 bmpGrayscale.Dispose()
             Case 256
                 'If Contour=256 --> Extract Black
-                Dim bmpGrayscale As Bitmap = valdeVio.ApplyLaplacianFilter(bmpContourSrc, ((-1) * (800 + nContour)) / 100)
-                bmpApply1 = valdeVio.Create2ColorImageExtractBlack(bmpGrayscale)
+                Dim bmpGrayscale As Bitmap = evnobexBitmap.ApplyLaplacianFilter(bmpContourSrc, ((-1) * (800 + nContour)) / 100)
+                bmpApply1 = evnobexBitmap.Create2ColorImageExtractBlack(bmpGrayscale)
                 bmpGrayscale.Dispose()
             Case Else
                 bmpApply1 = Me.CreateColorContour(bmpContourSrc, nThreshold, nIncreseColor * (-1))
@@ -141,7 +141,7 @@ Public Class cValdeVio
             g.Dispose()
             bgBrush.Dispose()
             ' Opacity is 1 - nTransparency / 100, so nTransparency 30 gives 0.7.
-            Dim bmpApplyTransparency2 As Bitmap = valdeVio.CreateTransparencyImage(bmpApplyTransparency, 1 - (nTransparency / 100))
+            Dim bmpApplyTransparency2 As Bitmap = evnobexBitmap.CreateTransparencyImage(bmpApplyTransparency, 1 - (nTransparency / 100))
             bmpApplyTransparency.Dispose()
             bmpApply1.Dispose()
             'Apply Effect to bitmap.
@@ -171,7 +171,7 @@ Public Class cValdeVio
     ''' extract must be at least that large.
     ''' </summary>
     Private Function CreateColorContour(bmpSrc As Bitmap, nThreshold As Integer, nColorIncrece As Integer) As Bitmap
-        Dim bmpExtract As Bitmap = Create2ColorImageGrayscale(ApplyLaplacianFilter(bmpSrc, -8), nThreshold, Color.White, Color.Black)
+        Dim bmpExtract As Bitmap = evnobexBitmap.Create2ColorImageGrayscale(evnobexBitmap.ApplyLaplacianFilter(bmpSrc, -8), nThreshold, Color.White, Color.Black)
         Dim bitmap1 As New BitmapPlus(bmpSrc)
         Dim bitmap2 As New BitmapPlus(bmpExtract)
         bitmap1.BeginAccess()
@@ -182,7 +182,7 @@ Public Class cValdeVio
                 Dim tempPx1 As Color = bitmap1.GetPixel(x, y)
                 ' Only pixels that match black in the extract are recoloured; all others keep
                 ' their extract colour.
-                If RGBCompaire(tempPx2, Color.Black) Then
+                If evnobexBitmap.RGBCompaire(tempPx2, Color.Black) Then
                     'Apply Color.
                     Dim R As Integer = tempPx1.R + nColorIncrece
                     If R > 255 Then R = 255
