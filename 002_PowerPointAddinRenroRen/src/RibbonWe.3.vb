@@ -1,8 +1,3 @@
-Imports Returns
-
-Imports evnobex.bptmsoCommon
-Imports evnobex.bptmsoXmlTheme
-
 Partial Public Class RibbonWe
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
 
@@ -38,7 +33,6 @@ Partial Public Class RibbonWe
 
 #Region " Properties "
 
-    Private Const REGISTRY_ACTIVATE_KEY As String = "SOFTWARE\WeOffice\PowerPoint"
 
 #End Region
 

@@ -12,8 +12,6 @@ Imports Microsoft.Win32
 Partial Public Class RibbonWe
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
 
-    Private Const SETTINGS_TRIAL_PRODUCT_KEY As String = "TRIAL_PRODUCT_KEY"
-    Private Const SERVER_ENCRYPT_KEY As String = "SERVER_ENCRYPT_KEY"
 
     ''' <summary>
     ''' Ends the session's activation at a time boundary. A session started before noon ends at the

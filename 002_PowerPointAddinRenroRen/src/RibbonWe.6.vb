@@ -4,6 +4,7 @@ Imports Microsoft.Office
 Imports Microsoft.Office.Core
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 Imports evnobex
+Imports PowerPointAddinRenroRen.cShapeUtil
 
 Partial Public Class RibbonWe
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase
@@ -227,7 +228,7 @@ Partial Public Class RibbonWe
 
     Private Sub btnDevideRectangle_Click(sender As System.Object, e As Microsoft.Office.Tools.Ribbon.RibbonControlEventArgs) Handles btnDevideRectangle.Click
 
-        Dim uc As New ucSliceAtRectangle()
+        Dim uc As New ucDevideRectangle()
         Dim UserPaneNext As Microsoft.Office.Tools.CustomTaskPane
 
         UserPaneNext = Globals.ThisAddIn.CustomTaskPanes.Add(uc, "等分割")

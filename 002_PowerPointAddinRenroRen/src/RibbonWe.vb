@@ -1,6 +1,4 @@
-Imports evnobex.evnobexInterface
 Imports evnobex.evnobexSettings
-Imports evnobex.evnobexUtility
 
 Partial Public Class RibbonWe
     Inherits Microsoft.Office.Tools.Ribbon.RibbonBase

@@ -11,6 +11,15 @@ Public Class cShapeUtil
 
     ' 図形の結合
     Private Const MERGE_SLEEP_TIME As Integer = 50 ' ウェイト用スリープ時間
+
+    ''' <summary>
+    ''' ランダム高さの方向 (CopyRotate の nDirection).
+    ''' </summary>
+    Public Enum rnddirection
+        iOutToIn = 0    ' 外側から内側へ
+        iInToOut = 1    ' 内側から外側へ
+    End Enum
+
     ''' <summary>
     ''' Runs the ribbon command named by sCommand on the current selection, so callers must select
     ''' the shapes first and in the right order. The merged shape is read back as the first shape of

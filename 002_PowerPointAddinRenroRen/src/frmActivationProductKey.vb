@@ -1,5 +1,4 @@
 Imports evnobex.CommonFunction
-Imports evnobex.MessageHandler
 ''' <summary>
 ''' The caller sets the write-only inputs before showing the dialog. After it closes, the caller
 ''' reads bActivation and dServerExpiredDate.

@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports evnobex.evnobexBitmap
-Imports evnobex.evnobexUtility
 
 Partial Public Class frmCartoon
     Inherits System.Windows.Forms.Form

@@ -9,7 +9,6 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 Imports System.Web
-Imports evnobex.Vsto.OfficePp.PowerPointAddinFacility
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Core
 Imports Microsoft.VisualBasic

@@ -27,12 +27,12 @@ Public Class frmFaintCharacter
 
             'テキストボックスではない場合
 
-            MsgBox("テキストボックスを選択して下さい。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "かすれ文字")
+            MsgBox("テキストボックスを選択して下さい。", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "かすれ文字")
             Exit Sub
 
         Else
             If sel.ShapeRange.Count <> 1 Then
-                MsgBox("テキストボックスを1つだけ選択して下さい。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "図形選択")
+                MsgBox("テキストボックスを1つだけ選択して下さい。", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "図形選択")
             End If
 
             lblMsg.Visible = True

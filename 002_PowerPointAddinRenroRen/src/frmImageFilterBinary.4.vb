@@ -777,16 +777,4 @@ Partial Public Class frmImageFilterBinary
     '================================================================================================================================================================================================================================
     '   メインウインドウからの渡し相
     '================================================================================================================================================================================================================================
-    Public WriteOnly Property sTempFile As String
-        Set(value As String)
-            ' Passed on to slide insertion and to the preview window.
-            m_sTempFile = value
-        End Set
-    End Property
-
-    Public WriteOnly Property sQuickFile As String
-        Set(value As String)
-            m_sQuickFile = value
-        End Set
-    End Property
 End Class

@@ -1,4 +1,3 @@
-Imports evnobex = bpScript
 Imports System.Windows.Forms
 Imports System.IO.Path
 

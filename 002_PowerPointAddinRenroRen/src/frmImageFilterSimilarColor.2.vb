@@ -594,7 +594,7 @@ Partial Public Class frmImageFilterSimilarColor
         If Not dgvLayer.CurrentRow Is Nothing Then
             ' Only image layers allow editing colour components and picking colours in the binary
             ' view.
-            If CType(dgvLayer.CurrentRow.Tag, cLayer).Kind = cLayer.enumKind.eImage Then
+            If CType(dgvLayer.CurrentRow.Tag, cLayer).Kind = LayerKind.Basic Then
                 dgvColorComponent.Enabled = True
                 pbxBinary.Enabled = True
             Else

@@ -1,4 +1,3 @@
-Imports evnobex = Returns.evnobexBitmap
 
 Partial Public Class frmImageFilterSimilarColor
     Inherits System.Windows.Forms.Form

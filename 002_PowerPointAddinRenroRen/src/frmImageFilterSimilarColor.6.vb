@@ -454,7 +454,7 @@ Partial Public Class frmImageFilterSimilarColor
         'マージは特殊レイヤーを含まない事
         For i As Integer = 0 To SelectedRows.Count - 1
             curLayer = SelectedRows(i).Tag
-            If curLayer.Kind <> Kind.Normal Then
+            If curLayer.Kind <> LayerKind.Basic Then
                 MsgBox("マージに特殊レイヤーを含む事はできません。", MsgBoxStyle.Exclamation, "マージ")
                 Return
             End If
@@ -547,7 +547,7 @@ Partial Public Class frmImageFilterSimilarColor
         For i As Integer = 0 To dgvLayer.Rows.Count - 1
             curLayer = dgvLayer.Rows(i).Tag
             Dim lyrText As String = "レイヤー" & i + 1
-            If curLayer.Kind <> Kind.Normal Then lyrText &= "*"
+            If curLayer.Kind <> LayerKind.Basic Then lyrText &= "*"
             dgvLayer.Rows(i).Cells(1).Value = lyrText
         Next
 

@@ -2,7 +2,6 @@ Imports System.Drawing.Drawing2D
 Imports System.Windows.Forms
 Imports Microsoft.Office
 Imports Microsoft.Office.Interop
-Imports evnobex.VBA.Common
 
 Public Class ucBugEatenMoji
 

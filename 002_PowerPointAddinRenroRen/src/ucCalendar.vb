@@ -1,4 +1,3 @@
-Imports evnobex.Constants
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 Imports MSO = Microsoft.Office.Interop
 Public Class ucCalendar

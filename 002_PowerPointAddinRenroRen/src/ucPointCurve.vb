@@ -1,5 +1,6 @@
 Imports Microsoft.Office.Core
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
+Imports PowerPointAddinRenroRen.cShapeUtil
 
 Public Class ucPointCurve
     Private Sub ucCurve_Load(sender As Object, e As EventArgs) Handles MyBase.Load

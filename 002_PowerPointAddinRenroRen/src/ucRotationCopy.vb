@@ -1,5 +1,3 @@
-Imports evnobex.Application.PowerPoint
-Imports evnobex.Interface
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
 Public Class ucRotationCopy

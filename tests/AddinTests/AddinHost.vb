@@ -1,0 +1,61 @@
+Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
+
+''' <summary>
+''' Starts the add-in in the stand-in host the way PowerPointHost does, and answers the message
+''' boxes the add-in shows, keeping their texts.
+''' </summary>
+Public Class AddinHost
+
+    Public ReadOnly Property App As New PowerPoint.Application()
+    Public ReadOnly Property AddIn As New PowerPointAddinRenroRen.ThisAddIn()
+    Public ReadOnly Property Ribbon As RibbonBase
+    Public ReadOnly Property Messages As New List(Of String)
+
+    Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
+        AddIn.Initialize(App)
+        AddIn.RaiseStartup()
+        Ribbon = DirectCast(AddIn.GetRibbons()(0), RibbonBase)
+        Ribbon.RaiseLoad()
+        m_tmrDialogs.Start()
+    End Sub
+
+    ''' <summary>The ribbon component with this Name, searched through tabs, groups, boxes and menus.</summary>
+    Public Function Find(sName As String) As RibbonComponent
+        Dim lst As New List(Of RibbonComponent)
+        For Each tab As RibbonTab In Ribbon.Tabs
+            lst.Add(tab)
+        Next
+        Dim i As Integer = 0
+        Do While i < lst.Count
+            Dim c As Object = lst(i)
+            If c.Name = sName Then Return c
+            If TypeOf c Is RibbonTab Then lst.AddRange(DirectCast(c, RibbonTab).Groups)
+            If TypeOf c Is RibbonGroup Then lst.AddRange(DirectCast(c, RibbonGroup).Items)
+            If TypeOf c Is RibbonBox Then lst.AddRange(DirectCast(c, RibbonBox).Items)
+            If TypeOf c Is RibbonMenu Then lst.AddRange(DirectCast(c, RibbonMenu).Items)
+            i += 1
+        Loop
+        Return Nothing
+    End Function
+
+    ''' <summary>Raises the button's Click as a ribbon click does.</summary>
+    Public Sub Click(sName As String)
+        DirectCast(Find(sName), RibbonButton).PerformClick()
+    End Sub
+
+    ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
+    Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
+        For Each frm As Form In Application.OpenForms
+            If frm.GetType().Name = "MessageBoxForm" Then
+                Dim fld = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(frm.Text & ": " & CStr(fld.GetValue(frm)))
+                frm.Close()
+                Exit For
+            End If
+        Next
+    End Sub
+
+End Class
