@@ -210,8 +210,7 @@ Public Class GeneratorPaneTests
 
     <Fact>
     Public Sub SandPattern_FigureGroupsTheDotsOnTheMount()
-        Dim shp = AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200)
-        shp.Select()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnSandPattern")
         SetField(uc, "rbtnFormFigure", True)
         SetField(uc, "nudDotNumbers", 500)
@@ -226,8 +225,7 @@ Public Class GeneratorPaneTests
 
     <Fact>
     Public Sub SandPattern_PatternCutsTheDotsFromTheMount()
-        Dim shp = AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200)
-        shp.Select()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnSandPattern")
         SetField(uc, "nudDotNumbers", 2000)
         Press(uc, "btnOK")
@@ -239,8 +237,7 @@ Public Class GeneratorPaneTests
 
     <Fact>
     Public Sub MaterialPattern_UnionsBarsAcrossTheMount()
-        Dim shp = AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200)
-        shp.Select()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnMaterialPattern")
         SetField(uc, "nudLineNumbers", 20)
         Press(uc, "btnOK")
