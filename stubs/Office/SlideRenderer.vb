@@ -495,7 +495,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
 #Region "Clipboard"
         Private Shared Sub PutImage(ByVal dob As DataObject, ByVal bmp As Bitmap)
             dob.SetData(DataFormats.Bitmap, True, bmp)
-            dob.SetData(GetType(Bitmap).FullName, False, bmp)
         End Sub
 
         ''' <summary>Shapes (in z-order) to the clipboard: our format, "Art::GVML ClipFormat" bytes and a rendered picture.</summary>
@@ -561,7 +560,6 @@ Namespace Microsoft.Office.Interop.PowerPoint
                 Return lst
             End If
             Dim img As Image = Clipboard.GetImage()
-            If img Is Nothing AndAlso dob IsNot Nothing AndAlso dob.GetDataPresent(GetType(Bitmap).FullName) Then img = TryCast(dob.GetData(GetType(Bitmap).FullName), Image)
             If img Is Nothing Then Throw New System.Runtime.InteropServices.COMException("Shapes.Paste : Invalid request.  Clipboard is empty or contains data which may not be pasted here.")
             Dim bmp As Bitmap = LoadBitmap(PngBytes(New Bitmap(img)))
             If img.HorizontalResolution > 0 Then bmp.SetResolution(img.HorizontalResolution, img.VerticalResolution)
