@@ -52,6 +52,34 @@ Public Class AddinHost
         DirectCast(Find(sName), RibbonButton).PerformClick()
     End Sub
 
+    ''' <summary>Raises the button's Click, hands the dialog of that type to check once it shows, then closes it.</summary>
+    Public Sub ClickAndCheckForm(sButton As String, sForm As String, check As Action(Of Form))
+        Dim bSeen As Boolean = False
+        Dim exCheck As Exception = Nothing
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In Application.OpenForms
+                                     If frm.GetType().Name = sForm AndAlso frm.Visible Then
+                                         tmr.Stop()
+                                         bSeen = True
+                                         Try
+                                             check(frm)
+                                         Catch ex As Exception
+                                             exCheck = ex
+                                         Finally
+                                             frm.Close()
+                                         End Try
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Click(sButton)
+        tmr.Stop()
+        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
+        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
+    End Sub
+
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
         If s_hostActive IsNot Me Then m_tmrDialogs.Stop() : Return

@@ -2,30 +2,6 @@ Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
 Public Class ClipboardPictureTests
 
-    ''' <summary>Runs the button's Click and hands the open form of that type to check, then closes it.</summary>
-    Private Shared Sub ClickAndCheckForm(host As AddinHost, sButton As String, sForm As String, check As Action(Of Form))
-        Dim bSeen As Boolean = False
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If frm.GetType().Name = sForm AndAlso frm.Visible Then
-                                         tmr.Stop()
-                                         bSeen = True
-                                         Try
-                                             check(frm)
-                                         Finally
-                                             frm.Close()
-                                         End Try
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        host.Click(sButton)
-        tmr.Stop()
-        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", host.Messages))
-    End Sub
-
     Private Shared Function SourcePicture(frm As Form) As Bitmap
         Return CType(CType(frm.Controls.Find("pbxSource", True)(0), PictureBox).Image, Bitmap)
     End Function
@@ -43,7 +19,7 @@ Public Class ClipboardPictureTests
         End Using
         host.App.ActiveWindow.View.Slide.Shapes.AddPicture(sFile, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue, 10, 10).Select()
 
-        ClickAndCheckForm(host, "btnMosaicFree", "frmImageFilterMosaic",
+        host.ClickAndCheckForm("btnMosaicFree", "frmImageFilterMosaic",
                           Sub(frm)
                               Dim bmp As Bitmap = SourcePicture(frm)
                               Assert.Equal(New Size(40, 20), bmp.Size)
@@ -60,7 +36,7 @@ Public Class ClipboardPictureTests
         shp.Fill.ForeColor.RGB = RGB(0, 200, 0)
         shp.Select()
 
-        ClickAndCheckForm(host, "btnMosaicFree", "frmImageFilterMosaic",
+        host.ClickAndCheckForm("btnMosaicFree", "frmImageFilterMosaic",
                           Sub(frm)
                               Dim bmp As Bitmap = SourcePicture(frm)
                               Dim clCentre As Color = bmp.GetPixel(bmp.Width \ 2, bmp.Height \ 2)
