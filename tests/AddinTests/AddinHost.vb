@@ -1,5 +1,8 @@
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
+' Windows Forms and the clipboard belong to one thread: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the add-in in the stand-in host the way PowerPointHost does, and answers the message
 ''' boxes the add-in shows, keeping their texts.
@@ -12,6 +15,8 @@ Public Class AddinHost
     Public ReadOnly Property Messages As New List(Of String)
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
+    ' Only the newest host answers message boxes; the timers of earlier tests' hosts stop.
+    Private Shared s_hostActive As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -19,6 +24,7 @@ Public Class AddinHost
         AddIn.RaiseStartup()
         Ribbon = DirectCast(AddIn.GetRibbons()(0), RibbonBase)
         Ribbon.RaiseLoad()
+        s_hostActive = Me
         m_tmrDialogs.Start()
     End Sub
 
@@ -46,8 +52,37 @@ Public Class AddinHost
         DirectCast(Find(sName), RibbonButton).PerformClick()
     End Sub
 
+    ''' <summary>Raises the button's Click, hands the dialog of that type to check once it shows, then closes it.</summary>
+    Public Sub ClickAndCheckForm(sButton As String, sForm As String, check As Action(Of Form))
+        Dim bSeen As Boolean = False
+        Dim exCheck As Exception = Nothing
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In Application.OpenForms
+                                     If frm.GetType().Name = sForm AndAlso frm.Visible Then
+                                         tmr.Stop()
+                                         bSeen = True
+                                         Try
+                                             check(frm)
+                                         Catch ex As Exception
+                                             exCheck = ex
+                                         Finally
+                                             frm.Close()
+                                         End Try
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Click(sButton)
+        tmr.Stop()
+        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
+        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
+    End Sub
+
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
+        If s_hostActive IsNot Me Then m_tmrDialogs.Stop() : Return
         For Each frm As Form In Application.OpenForms
             If frm.GetType().Name = "MessageBoxForm" Then
                 Dim fld = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
