@@ -127,17 +127,16 @@ Public Class ucSpiral
             If shp1 Is Nothing Then
                 Exit Sub
             End If
-            ' Even pieces are flipped vertically and hung below the previous arc with left edges
-            ' aligned. Odd pieces sit above it with right edges aligned. This alternation is what
-            ' joins the half turns into one curve.
+            ' An arc's box is its whole circle, so every piece shares the previous one's centre line.
+            ' Even pieces are flipped vertically (lower half) with left edges aligned. Odd pieces
+            ' (upper half) have right edges aligned. This alternation joins the half turns into one curve.
             If j Mod 2 = 0 Then
                 RotateMirror(shp1, 1) '' 垂直に反転
                 shp1.Left = shp11.Left
-                shp1.Top = shp11.Top + shp11.Height
             Else
                 shp1.Left = shp11.Left + shp11.Width - shp1.Width
-                shp1.Top = shp11.Top - shp1.Height
             End If
+            shp1.Top = shp11.Top + (shp11.Height - shp1.Height) / 2
             listShapes.Add(shp1)
             shp11 = shp1
 
@@ -193,7 +192,8 @@ Public Class ucSpiral
         listShapes.Add(shp11)
         shp12 = HalfCircleAdd(sld, nLastDiameter, 90, 270)
         shp12.Height = shp11.Height * ratio
-        shp12.Left = shp11.Left + shp12.Width
+        ' Both halves of a turn sit in the same circle box, so their ends meet on its centre line.
+        shp12.Left = shp11.Left
         shp12.Top = shp11.Top
         listShapes.Add(shp12)
 
@@ -220,7 +220,7 @@ Public Class ucSpiral
                 Exit Sub
             End If
             listShapes.Add(shp1)
-            shp1.Left = shp12.Left - shp1.Width
+            shp1.Left = shp12.Left + (shp12.Width - shp1.Width) / 2
             shp1.Top = shp12.Top + shp12.Height - shp1.Height
 
             shp2 = HalfCircleAdd(sld, nLastDiameter, 90, 270)
@@ -228,7 +228,7 @@ Public Class ucSpiral
                 Exit Sub
             End If
             shp2.Height = shp1.Height * ratio
-            shp2.Left = shp1.Left + shp2.Width
+            shp2.Left = shp1.Left
             shp2.Top = shp1.Top
             listShapes.Add(shp2)
 

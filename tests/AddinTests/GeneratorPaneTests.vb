@@ -95,8 +95,13 @@ Public Class GeneratorPaneTests
         Assert.Equal(1, Slide.Shapes.Count)
         Dim grp = Slide.Shapes(1)
         Assert.Equal(4, grp.GroupItems.Count)
-        ' arcs of radius 10, 20, 30, 40
+        ' arcs of radius 10, 20, 30, 40 on one centre line, the ends of each meeting the next: left ends for 1-2, right for 2-3
         Assert.Equal({20.0F, 40.0F, 60.0F, 80.0F}, Enumerable.Range(1, 4).Select(Function(n) grp.GroupItems(n).Width).ToArray())
+        For n = 1 To 4
+            Assert.Equal(grp.Top + grp.Height / 2, grp.GroupItems(n).Top + grp.GroupItems(n).Height / 2, 2)
+        Next
+        Assert.Equal(grp.GroupItems(1).Left, grp.GroupItems(2).Left, 2)
+        Assert.Equal(grp.GroupItems(2).Left + 40, grp.GroupItems(3).Left + 60, 2)
         Dim prs = m_host.App.ActivePresentation
         Assert.Equal(prs.PageSetup.SlideWidth / 2, grp.Left + grp.Width / 2, 2)
         Assert.Equal(prs.PageSetup.SlideHeight / 2, grp.Top + grp.Height / 2, 2)
