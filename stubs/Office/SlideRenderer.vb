@@ -330,7 +330,7 @@ Namespace Microsoft.Office.Interop.PowerPoint
 #Region "Merge"
         ''' <summary>
         ''' Merge Shapes on the shapes' bounding boxes: Union/Combine/Fragment keep every outline; Intersect keeps the outline
-        ''' with the most nodes clipped to the common box; Subtract keeps the primary shape's outline with the others' outlines
+        ''' with the most nodes (upright rectangles only clip) clipped to the common box; Subtract keeps the primary shape's outline with the others' outlines
         ''' clipped into it as holes. The result (a freeform with the primary's format) replaces the inputs and is selected.
         ''' </summary>
         Friend Shared Sub Merge(ByVal lstShapes As List(Of Shape), ByVal nCmd As MsoMergeCmd, ByVal shpPrimary As Shape)
@@ -344,11 +344,13 @@ Namespace Microsoft.Office.Interop.PowerPoint
             Select Case nCmd
                 Case MsoMergeCmd.msoMergeIntersect
                     Dim rc As RectangleF = NodeBounds(lstFig(0))
-                    Dim nKey As Integer = 0
-                    For i As Integer = 1 To lstFig.Count - 1
+                    Dim nKey As Integer = -1
+                    For i As Integer = 0 To lstFig.Count - 1
                         rc = IntersectBox(rc, NodeBounds(lstFig(i)))
-                        If lstFig(i).Count >= lstFig(nKey).Count Then nKey = i
+                        ' An upright rectangle only clips: the outline kept is another shape's, the one with the most nodes.
+                        If Not IsBox(lstFig(i)) AndAlso (nKey < 0 OrElse lstFig(i).Count >= lstFig(nKey).Count) Then nKey = i
                     Next
+                    If nKey < 0 Then nKey = lstFig.Count - 1
                     If rc.Width < 0 OrElse rc.Height < 0 Then Throw New System.Runtime.InteropServices.COMException("The shapes do not overlap.")
                     lstResult = ClipInto(lstFig(nKey), rc)
                     bAlternate = shpPrimary.m_bAlternate OrElse lstShapes(nKey).m_bAlternate
@@ -379,6 +381,13 @@ Namespace Microsoft.Office.Interop.PowerPoint
                 shp = shp.m_grp
             End While
             Return shp
+        End Function
+
+        ''' <summary>True when the outline is its own bounding box (an upright rectangle).</summary>
+        Private Shared Function IsBox(ByVal lst As List(Of PathNode)) As Boolean
+            Dim rc As RectangleF = NodeBounds(lst)
+            Return lst.Count >= 4 AndAlso lst.TrueForAll(Function(p) (Math.Abs(p.X - rc.Left) < 0.01 OrElse Math.Abs(p.X - rc.Right) < 0.01) AndAlso
+                                                              (Math.Abs(p.Y - rc.Top) < 0.01 OrElse Math.Abs(p.Y - rc.Bottom) < 0.01))
         End Function
 
         Private Shared Function IntersectBox(ByVal a As RectangleF, ByVal b As RectangleF) As RectangleF

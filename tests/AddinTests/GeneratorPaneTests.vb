@@ -255,4 +255,13 @@ Public Class GeneratorPaneTests
         Assert.InRange(res.Top, 60, 260)
     End Sub
 
+    <Fact>
+    Public Sub FreeForm_ThroughPointsSitOnTheShapesNodes()
+        AddShape(MsoAutoShapeType.msoShapeIsoscelesTriangle, 100, 100, 80, 60).Select()
+        Dim uc = OpenPane("btnFreeForm")
+        Press(uc, "btnAddThroughPoint")
+        Dim lstCentres = Enumerable.Range(2, Slide.Shapes.Count - 1).Select(Function(n) New PointF(Slide.Shapes(n).Left + 3, Slide.Shapes(n).Top + 3)).Distinct().ToArray()
+        Assert.Equal({New PointF(140, 100), New PointF(180, 160), New PointF(100, 160)}, lstCentres)
+    End Sub
+
 End Class
