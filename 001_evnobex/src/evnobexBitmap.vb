@@ -1,4 +1,4 @@
-Imports System.Drawing
+﻿Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -174,8 +174,11 @@ Public Class evnobexBitmap
         bmp.Save(gifImageStream, System.Drawing.Imaging.ImageFormat.Gif)
 
         ' Saving through the GDI+ GIF encoder reduces the image to an indexed palette of at most
-        ' 256 colours, and the reload returns that reduced image.
-        Dim retBitmap As Bitmap = CType(Bitmap.FromStream(gifImageStream), Bitmap)
+        ' 256 colours, and the reload returns that reduced image, copied out of its indexed format
+        ' so that BitmapPlus can lock it as 24bpp (libgdiplus refuses to lock an indexed image so).
+        Dim imgGif As Image = Bitmap.FromStream(gifImageStream)
+        Dim retBitmap As New Bitmap(imgGif)
+        imgGif.Dispose()
         gifImageStream.Close()
         gifImageStream.Dispose()
         Return retBitmap

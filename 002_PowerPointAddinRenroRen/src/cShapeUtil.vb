@@ -1140,7 +1140,11 @@ RetryPosition:
         Dim bmpConv As New Bitmap(bmpSrc)
         If bTransparent Then bmpConv.MakeTransparent(clBack)
         Try
-            bmpConv.Save(sTempFile, System.Drawing.Imaging.ImageFormat.Png)
+            ' Written through a FileStream, which maps the backslash path under Mono (MONO_IOMAP);
+            ' GDI+'s own save to a file name there does not.
+            Using fs As New IO.FileStream(sTempFile, IO.FileMode.Create)
+                bmpConv.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "2値画像保存")
             Return Nothing
