@@ -1,5 +1,8 @@
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
+' One Windows Forms message loop at a time: the hosts' dialog timers see every open form.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the add-in in the stand-in host the way PowerPointHost does, and answers the message
 ''' boxes the add-in shows, keeping their texts.
@@ -12,6 +15,7 @@ Public Class AddinHost
     Public ReadOnly Property Messages As New List(Of String)
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
+    Private Shared s_hostLatest As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -19,6 +23,7 @@ Public Class AddinHost
         AddIn.RaiseStartup()
         Ribbon = DirectCast(AddIn.GetRibbons()(0), RibbonBase)
         Ribbon.RaiseLoad()
+        s_hostLatest = Me
         m_tmrDialogs.Start()
     End Sub
 
@@ -48,6 +53,8 @@ Public Class AddinHost
 
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
+        ' Only the newest host answers, so an earlier test's host does not take this test's messages.
+        If s_hostLatest IsNot Me Then m_tmrDialogs.Stop() : Return
         For Each frm As Form In Application.OpenForms
             If frm.GetType().Name = "MessageBoxForm" Then
                 Dim fld = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
