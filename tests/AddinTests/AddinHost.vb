@@ -46,6 +46,15 @@ Public Class AddinHost
         Return Nothing
     End Function
 
+    ''' <summary>Asserts the ribbon shows only the free group and the activation group, as before activation.</summary>
+    Public Sub AssertDeactivated()
+        Assert.True(Find("grpShape").Visible)
+        Assert.True(Find("grpActivation").Visible)
+        For Each sName As String In {"grpLayout", "grpConstruction", "grpStandard", "TabImage"}
+            Assert.False(Find(sName).Visible, sName)
+        Next
+    End Sub
+
     ''' <summary>Raises the button's Click as a ribbon click does.</summary>
     Public Sub Click(sName As String)
         DirectCast(Find(sName), RibbonButton).PerformClick()

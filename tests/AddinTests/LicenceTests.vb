@@ -39,13 +39,10 @@ Public Class LicenceTests
         DirectCast(Ctl(frm, sButton), Button).PerformClick()
     End Sub
 
-    Private Sub AssertStillDeactivated(host As AddinHost)
+    ''' <summary>Clicks the ribbon button whose dialog OnDialog drives, and throws what went wrong in it.</summary>
+    Private Sub ClickDialog(host As AddinHost, sButton As String)
+        host.Click(sButton)
         If m_exDialog IsNot Nothing Then Throw m_exDialog
-        Assert.True(host.Find("grpActivation").Visible)
-        Assert.True(host.Find("grpShape").Visible)
-        For Each sName As String In {"grpLayout", "grpConstruction", "grpStandard", "TabImage"}
-            Assert.False(host.Find(sName).Visible, sName)
-        Next
     End Sub
 
     <Fact>
@@ -58,10 +55,9 @@ Public Class LicenceTests
                 Assert.True(Ctl(frm, "btnOK").Enabled)
                 DirectCast(Ctl(frm, "btnCancel"), Button).PerformClick()
             End Sub)
-        host.Click("btnActivation")
-        If m_exDialog IsNot Nothing Then Throw m_exDialog
+        ClickDialog(host, "btnActivation")
         Assert.Equal({"アクティブ化: プロダクトキーが間違っています。", "アクティブ化: プロダクトキーが間違っています。"}, host.Messages)
-        AssertStillDeactivated(host)
+        host.AssertDeactivated()
     End Sub
 
     <Fact>
@@ -73,9 +69,9 @@ Public Class LicenceTests
                 Enter(frm, "AAAAAAAAAAAAAAAAAAAAAA==", "btnOK")
                 DirectCast(Ctl(frm, "btnCancel"), Button).PerformClick()
             End Sub)
-        host.Click("btnTrial")
+        ClickDialog(host, "btnTrial")
         Assert.Equal({"トライアル開始: トライアルキーを入力してください。", "トライアル開始: トライアルキーが違います。"}, host.Messages)
-        AssertStillDeactivated(host)
+        host.AssertDeactivated()
     End Sub
 
     <Fact>
@@ -88,8 +84,7 @@ Public Class LicenceTests
                 sExpired = Ctl(frm, "lblExpiredDate").Text
                 DirectCast(Ctl(frm, "btnOK"), Button).PerformClick()
             End Sub)
-        host.Click("btnAbout")
-        If m_exDialog IsNot Nothing Then Throw m_exDialog
+        ClickDialog(host, "btnAbout")
         Assert.Equal("バージョン " & GetType(PowerPointAddinRenroRen.frmAbout).Assembly.GetName().Version.ToString(), sVersion)
         Assert.Equal("有効期限 2000/01/01", sExpired)
     End Sub

@@ -4,11 +4,7 @@ Public Class StartupTests
     Public Sub Startup_WithoutActivationShowsOnlyFreeAndActivationGroups()
         Dim host As New AddinHost()
         Assert.Same(host.Ribbon, host.AddIn.GetRibbons()(0))
-        Assert.True(host.Find("grpShape").Visible)
-        Assert.True(host.Find("grpActivation").Visible)
-        For Each sName As String In {"grpLayout", "grpConstruction", "grpStandard", "TabImage"}
-            Assert.False(host.Find(sName).Visible, sName)
-        Next
+        host.AssertDeactivated()
     End Sub
 
     <Fact>
