@@ -1,5 +1,8 @@
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
+' Globals.ThisAddIn is shared: test classes must not start add-ins at the same time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts the add-in in the stand-in host the way PowerPointHost does, and answers the message
 ''' boxes the add-in shows, keeping their texts.
@@ -12,6 +15,8 @@ Public Class AddinHost
     Public ReadOnly Property Messages As New List(Of String)
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
+    ''' <summary>The newest host; an older host's timer stops, so it cannot answer the newer host's boxes.</summary>
+    Private Shared s_hostLast As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -19,6 +24,8 @@ Public Class AddinHost
         AddIn.RaiseStartup()
         Ribbon = DirectCast(AddIn.GetRibbons()(0), RibbonBase)
         Ribbon.RaiseLoad()
+        If s_hostLast IsNot Nothing Then s_hostLast.m_tmrDialogs.Stop()
+        s_hostLast = Me
         m_tmrDialogs.Start()
     End Sub
 
