@@ -65,4 +65,13 @@ Public Class AddinHost
         Next
     End Sub
 
+    ''' <summary>Holds Shift and/or Ctrl down for Control.ModifierKeys (Mono keeps them in its X11 keyboard state); Keys.None lets go.</summary>
+    Public Shared Sub HoldKeys(nKeys As Keys)
+        Const FLAGS As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim kb As Object = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", FLAGS).GetValue(Nothing)
+        Dim ary As Byte() = kb.GetType().GetField("key_state_table", FLAGS).GetValue(kb)
+        ary(Keys.ShiftKey) = If((nKeys And Keys.Shift) = Keys.Shift, &H80, 0)
+        ary(Keys.ControlKey) = If((nKeys And Keys.Control) = Keys.Control, &H80, 0)
+    End Sub
+
 End Class

@@ -3,6 +3,7 @@ Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
 ''' <summary>Issue 8: the ribbon jobs that act on the selected shapes directly, each through its button.</summary>
 Public Class LayoutJobTests
+    Implements IDisposable
 
     Private m_hostLazy As AddinHost
 
@@ -47,6 +48,25 @@ Public Class LayoutJobTests
             Return 0
         End Function
     End Class
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        AddinHost.HoldKeys(Keys.None)
+    End Sub
+
+    ''' <summary>Runs act on the first open form of type T once the add-in shows it (modal dialogs).</summary>
+    Private Sub OnShown(Of T As Form)(act As Action(Of T))
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In Application.OpenForms
+                                     If TypeOf frm Is T AndAlso frm.Visible Then
+                                         tmr.Stop()
+                                         act(DirectCast(frm, T))
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+    End Sub
 
     Private Function Selected() As List(Of PowerPoint.Shape)
         Dim lst As New List(Of PowerPoint.Shape)
@@ -98,6 +118,390 @@ Public Class LayoutJobTests
         Assert.True(PowerPointAddinRenroRen.cShapeUtil.isLine(shpTwo))
         Assert.False(PowerPointAddinRenroRen.cShapeUtil.isLine(ff.ConvertToShape()))
         Assert.False(PowerPointAddinRenroRen.cShapeUtil.isLine(Add(0, 0, 10, 10)))
+    End Sub
+#End Region
+
+#Region "layout (grpLayout)"
+    <Fact>
+    Public Sub GridArrangementOnTheSlideCentresShapesInTheCellsTheFormSets()
+        Dim lst = {Add(10, 10, 40, 20), Add(30, 30, 40, 20), Add(50, 50, 40, 20), Add(70, 70, 40, 20)}
+        OnShown(Of PowerPointAddinRenroRen.frmGridLocation)(Sub(f)
+                                                                 DirectCast(f.Controls.Find("nudMargin", True)(0), NumericUpDown).Value = 10
+                                                                 DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                                             End Sub)
+        m_host.Click("btnGridArrangementSlide")
+        ' 2 x 2 cells of 470 x 260 inside a 10 pt margin.
+        Frame(lst(0), 225, 130, 40, 20)
+        Frame(lst(1), 695, 130, 40, 20)
+        Frame(lst(2), 225, 390, 40, 20)
+        Frame(lst(3), 695, 390, 40, 20)
+    End Sub
+
+    <Fact>
+    Public Sub GridArrangementOnAMountUsesTheFirstShapeAndRefusesARotatedMount()
+        Dim shpMount = Add(100, 100, 200, 100, 90)
+        Dim a = Add(0, 0, 20, 20), b = Add(0, 0, 20, 20)
+        m_host.Click("btnGridArrangementMount")
+        Assert.Equal({"グリッド配置: 台紙の角度は0度にして下さい。"}, m_host.Messages)
+        shpMount.Rotation = 0
+        OnShown(Of PowerPointAddinRenroRen.frmGridLocation)(Sub(f) DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick())
+        m_host.Click("btnGridArrangementMount")
+        Frame(a, 140, 140, 20, 20)
+        Frame(b, 240, 140, 20, 20)
+    End Sub
+
+    <Fact>
+    Public Sub SwapExchangesTheCentres()
+        Dim a = Add(0, 0, 100, 50), b = Add(300, 200, 40, 20)
+        m_host.Click("btnSwap")
+        Frame(a, 270, 185, 100, 50)
+        Frame(b, 30, 15, 40, 20)
+    End Sub
+
+    <Theory>
+    <InlineData("btnSameSize", 50, 100, 50, 100)>
+    <InlineData("btnSameWidth", 50, 20, 20, 50)>
+    <InlineData("btnSameHeight", 20, 100, 100, 20)>
+    Public Sub SameSizeTakesTheFirstShapesVisibleSize(sButton As String, fW1 As Single, fH1 As Single, fW2 As Single, fH2 As Single)
+        Add(0, 0, 100, 50, 90)
+        Dim a = Add(200, 0, 20, 20), b = Add(300, 0, 20, 20, 270), shpLine = AddLine(0, 300, 100, 300)
+        m_host.Click(sButton)
+        Frame(a, 200, 0, fW1, fH1)
+        Frame(b, 300, 0, fW2, fH2)
+        Frame(shpLine, 0, 300, 100, 0)
+    End Sub
+
+    <Theory>
+    <InlineData("btnAlignmentTop", 60, 90)>
+    <InlineData("btnAlignmentBottom", 70, 110)>
+    Public Sub AlignmentRepeatsTheFirstStep(sButton As String, fTop3 As Single, fTop4 As Single)
+        Dim d = Add(0, 200, 10, 10), b = Add(0, 30, 10, 20), c = Add(0, 100, 10, 10), a = Add(0, 0, 10, 10)
+        m_host.Click(sButton)
+        Assert.Equal({0.0F, 30.0F, fTop3, fTop4}, {a.Top, b.Top, c.Top, d.Top})
+    End Sub
+
+    <Theory>
+    <InlineData("btnSpreadV", True, -10, 210)>
+    <InlineData("btnNarrowV", True, 10, 190)>
+    <InlineData("btnSpreadH", False, -10, 210)>
+    <InlineData("btnNarrowH", False, 10, 190)>
+    Public Sub SpreadAndNarrowMoveAroundTheMiddleShape(sButton As String, bVertical As Boolean, fFirst As Single, fLast As Single)
+        Dim lst As New List(Of PowerPoint.Shape)
+        For Each f As Single In {200, 0, 100}
+            lst.Add(If(bVertical, Add(0, f, 10, 10), Add(f, 0, 10, 10)))
+        Next
+        m_host.Click(sButton)
+        Assert.Equal({fLast, fFirst, 100.0F}, lst.ConvertAll(Function(s) If(bVertical, s.Top, s.Left)))
+    End Sub
+
+    <Theory>
+    <InlineData("btnAlignTop", 0, 75)>
+    <InlineData("btnAlignLeft", 125, 0)>
+    <InlineData("btnAlignBottom", 0, 165)>
+    <InlineData("btnAlignRight", 155, 0)>
+    <InlineData("btnShapesCenterV", 140, 0)>
+    <InlineData("btnShapesCenterH", 0, 120)>
+    Public Sub AlignToTheFirstShapesVisibleEdgesAndCentre(sButton As String, fLeft As Single, fTop As Single)
+        Add(100, 100, 100, 50, 90)
+        Dim b = Add(0, 0, 20, 10)
+        m_host.Click(sButton)
+        Frame(b, fLeft, fTop, 20, 10)
+    End Sub
+
+    <Theory>
+    <InlineData("btnLineSameH", 100, 0)>
+    <InlineData("btnLineSameV", 0, 30)>
+    Public Sub StraightenALine(sButton As String, fWidth As Single, fHeight As Single)
+        Dim shp = AddLine(0, 0, 100, 30)
+        m_host.Click(sButton)
+        Frame(shp, 0, 0, fWidth, fHeight)
+        shp.Delete()
+        Add(0, 0, 10, 10)
+        m_host.Click(sButton)
+        Assert.Equal({"線変更: 線を指定して下さい。"}, m_host.Messages)
+    End Sub
+
+    <Theory>
+    <InlineData("btnArrowEndPoint", MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadTriangle)>
+    <InlineData("btnArrowReverse", MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadOval, MsoArrowheadStyle.msoArrowheadOval, MsoArrowheadStyle.msoArrowheadNone)>
+    <InlineData("btnArrowBoth", MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadTriangle, MsoArrowheadStyle.msoArrowheadTriangle)>
+    <InlineData("btnArrowBoth", MsoArrowheadStyle.msoArrowheadOval, MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadOval, MsoArrowheadStyle.msoArrowheadOval)>
+    <InlineData("btnArrowNon", MsoArrowheadStyle.msoArrowheadOval, MsoArrowheadStyle.msoArrowheadTriangle, MsoArrowheadStyle.msoArrowheadNone, MsoArrowheadStyle.msoArrowheadNone)>
+    Public Sub ArrowheadsOfALine(sButton As String, nBegin As MsoArrowheadStyle, nEnd As MsoArrowheadStyle, nBeginAfter As MsoArrowheadStyle, nEndAfter As MsoArrowheadStyle)
+        Dim shp = AddLine(0, 0, 100, 30)
+        shp.Line.BeginArrowheadStyle = nBegin
+        shp.Line.EndArrowheadStyle = nEnd
+        m_host.Click(sButton)
+        Assert.Equal({nBeginAfter, nEndAfter}, {shp.Line.BeginArrowheadStyle, shp.Line.EndArrowheadStyle})
+    End Sub
+
+    <Fact>
+    Public Sub ShapeCopyAllSlideCopiesEveryShapeToTheLaterSlides()
+        Dim prs = m_host.App.ActivePresentation
+        prs.Slides.Add(2, PowerPoint.PpSlideLayout.ppLayoutBlank)
+        prs.Slides.Add(3, PowerPoint.PpSlideLayout.ppLayoutBlank)
+        Add(10, 20, 30, 40)
+        Slide.Shapes.AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 50, 50)
+        m_host.Click("btnShapeCopyAllSlide")
+        For i As Integer = 2 To 3
+            Assert.Equal(2, prs.Slides(i).Shapes.Count)
+            Frame(prs.Slides(i).Shapes(1), 10, 20, 30, 40)
+            Frame(prs.Slides(i).Shapes(2), 100, 100, 50, 50)
+            Assert.Equal(MsoAutoShapeType.msoShapeOval, prs.Slides(i).Shapes(2).AutoShapeType)
+        Next
+        Assert.Equal(2, prs.Slides(1).Shapes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ColorSameAndFrameSameCopyTheFirstShapesStyle()
+        Dim a = Add(0, 0, 10, 10), b = Add(20, 0, 10, 10)
+        a.Fill.ForeColor.RGB = RGB(200, 10, 20)
+        a.Fill.Transparency = 0.5
+        a.Line.ForeColor.RGB = RGB(1, 2, 3)
+        a.Line.Weight = 4
+        a.Line.DashStyle = MsoLineDashStyle.msoLineDash
+        m_host.Click("btnColorSame")
+        Assert.Equal({RGB(200, 10, 20), 0.5F}, {b.Fill.ForeColor.RGB, b.Fill.Transparency})
+        Assert.NotEqual(RGB(1, 2, 3), b.Line.ForeColor.RGB)
+        m_host.Click("btnFrameSameWidth")
+        Assert.Equal({RGB(1, 2, 3), 4.0F, MsoLineDashStyle.msoLineDash}, {b.Line.ForeColor.RGB, b.Line.Weight, b.Line.DashStyle})
+    End Sub
+
+    <Theory>
+    <InlineData("RemoveSlideObjectAll")>
+    <InlineData("RemoveSlideObjectAll2")>
+    Public Sub RemoveSlideObjectAllDeletesOnlyThePlaceholders(sButton As String)
+        Dim sld = m_host.App.ActivePresentation.Slides.Add(2, PowerPoint.PpSlideLayout.ppLayoutText)
+        sld.Select()
+        Dim shp = sld.Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 10, 10)
+        Assert.Equal(3, sld.Shapes.Count)
+        m_host.Click(sButton)
+        Assert.Equal(1, sld.Shapes.Count)
+        Assert.Same(shp, sld.Shapes(1))
+    End Sub
+#End Region
+
+#Region "construction (grpConstruction)"
+    <Fact>
+    Public Sub ZeroDegreeReplacesARotatedShapeByAnUprightOneKeepingItsFill()
+        Dim shp = Add(100, 100, 100, 50, 90)
+        shp.Fill.ForeColor.RGB = RGB(10, 20, 30)
+        shp.Fill.Transparency = 0.25
+        m_host.Click("btn0degree")
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim shpNew = Slide.Shapes(1)
+        Assert.Equal(0.0F, shpNew.Rotation)
+        Frame(shpNew, 125, 75, 50, 100)
+        Assert.Equal({RGB(10, 20, 30), 0.25F}, {shpNew.Fill.ForeColor.RGB, shpNew.Fill.Transparency})
+    End Sub
+
+    <Theory>
+    <InlineData("btnDivideHalfUpper", 100, 100, 200, 50)>
+    <InlineData("btnDivideHalfLower", 100, 150, 200, 50)>
+    <InlineData("btnDivideHalfLeft", 100, 100, 100, 100)>
+    <InlineData("btnDivideHalfRight", 200, 100, 100, 100)>
+    Public Sub DivideHalfKeepsOneHalfOfEachShapeAndSelectsThem(sButton As String, fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single)
+        Add(100, 100, 200, 100)
+        Add(100, 300, 200, 100)
+        AddLine(0, 0, 50, 50)
+        m_host.Click(sButton)
+        Dim lst = Selected()
+        Assert.Equal(2, lst.Count)
+        Frame(lst(0), fLeft, fTop, fWidth, fHeight)
+        Frame(lst(1), fLeft, fTop + 200, fWidth, fHeight)
+        Assert.Equal(3, Slide.Shapes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub RegionAddsAnOrangeRectangleOverTheVisibleBounds()
+        Dim shp = Add(100, 100, 100, 50, 90)
+        Add(0, 0, 500, 500).ZOrder(MsoZOrderCmd.msoBringToFront)
+        shp.Select()
+        m_host.Click("btnRegion")
+        Dim shpReg = Selected()(0)
+        Frame(shpReg, 125, 75, 50, 100)
+        Assert.Equal({RGB(255, 192, 0), 3}, {shpReg.Fill.ForeColor.RGB, shpReg.ZOrderPosition})
+        AddLine(0, 0, 10, 10).Select()
+        m_host.Click("btnRegion2")
+        Assert.Equal({"リージョン: 線は指定できません。"}, m_host.Messages)
+    End Sub
+
+    <Theory>
+    <InlineData("btnSameWH_W", 100, 100)>
+    <InlineData("btnSameWH_H", 50, 50)>
+    Public Sub SameWHMakesASquare(sButton As String, fWidth As Single, fHeight As Single)
+        Dim shp = Add(0, 0, 100, 50)
+        m_host.Click(sButton)
+        Frame(shp, 0, 0, fWidth, fHeight)
+    End Sub
+
+    <Fact>
+    Public Sub CenterLocateFitsTheSecondShapeToTheFirstsWidthOnTop()
+        Dim a = Add(100, 100, 200, 100), b = Add(0, 0, 50, 25)
+        b.ZOrder(MsoZOrderCmd.msoSendToBack)
+        m_host.Click("btnCenterLocate")
+        Frame(b, 99.999F, 99.9995F, 200.002F, 100.001F)
+        Assert.Equal(2, b.ZOrderPosition)
+    End Sub
+
+    <Theory>
+    <InlineData("btnAdjustCenter")>
+    <InlineData("btnAdjustCenter2")>
+    Public Sub AdjustCenterPutsTheSecondShapeOnTheFirstsCentre(sButton As String)
+        Dim a = Add(100, 100, 200, 100), b = Add(0, 0, 50, 20)
+        b.ZOrder(MsoZOrderCmd.msoSendToBack)
+        m_host.Click(sButton)
+        Frame(b, 175, 140, 50, 20)
+        Assert.Equal(2, b.ZOrderPosition)
+    End Sub
+
+    <Fact>
+    Public Sub CopyDistanceCopiesTheSecondShapeOneStepFurther()
+        Dim a = Add(0, 0, 10, 10), b = Add(50, 20, 10, 10)
+        m_host.Click("btnCopyDistance")
+        Dim lst = Selected()
+        Assert.Equal(3, Slide.Shapes.Count)
+        Assert.Same(b, lst(0))
+        Frame(lst(1), 100, 40, 10, 10)
+    End Sub
+#End Region
+
+#Region "standard (grpStandard)"
+    <Theory>
+    <InlineData("btnRotateLeft90", Keys.None, 270)>
+    <InlineData("btnRotateRight90", Keys.Control, 90)>
+    Public Sub Rotate90TurnsTheSelectionAndWithCtrlKeepsACopy(sButton As String, nKeys As Keys, fRotation As Single)
+        Dim shp = Add(10, 20, 30, 40)
+        AddinHost.HoldKeys(nKeys)
+        m_host.Click(sButton)
+        Assert.Equal(fRotation, shp.Rotation)
+        Assert.Equal(If(nKeys = Keys.Control, 2, 1), Slide.Shapes.Count)
+        Dim shpCopy = Slide.Shapes(Slide.Shapes.Count)
+        Frame(shpCopy, 10, 20, 30, 40)
+        If nKeys = Keys.Control Then Assert.Equal(0.0F, shpCopy.Rotation)
+    End Sub
+
+    <Theory>
+    <InlineData("btnBringToFront", Keys.None)>
+    <InlineData("btnBringToFront2", Keys.Control)>
+    <InlineData("btnSendToBack", Keys.None)>
+    <InlineData("btnSendToBack2", Keys.Control)>
+    Public Sub BringToFrontAndSendToBackRestackOrCopy(sButton As String, nKeys As Keys)
+        Dim a = Add(0, 0, 10, 10), b = Add(5, 5, 10, 10), c = Add(8, 8, 10, 10)
+        Dim shp = If(sButton.StartsWith("btnBring"), a, c)
+        shp.Select()
+        AddinHost.HoldKeys(nKeys)
+        m_host.Click(sButton)
+        Dim shpMoved = Selected()(0)
+        Assert.Equal(If(sButton.StartsWith("btnBring"), Slide.Shapes.Count, 1), shpMoved.ZOrderPosition)
+        Assert.Equal(nKeys = Keys.Control, shpMoved IsNot shp)
+        Frame(shpMoved, shp.Left, shp.Top, 10, 10)
+    End Sub
+
+    <Theory>
+    <InlineData("btnRotateMirrorH", Keys.None, True, False, 100, 100)>
+    <InlineData("btnRotateMirrorV", Keys.None, False, True, 100, 100)>
+    <InlineData("btnRotateSymmetric", Keys.None, True, True, 100, 100)>
+    <InlineData("btnRotateMirrorH", Keys.Control, True, False, 150, 100)>
+    <InlineData("btnRotateMirrorV", Keys.Control Or Keys.Shift, False, True, 100, 80)>
+    <InlineData("btnRotateSymmetric", Keys.Control, True, True, 150, 120)>
+    Public Sub MirrorFlipsTheSelectionOrACopyBesideIt(sButton As String, nKeys As Keys, bH As Boolean, bV As Boolean, fLeft As Single, fTop As Single)
+        Dim shp = Add(100, 100, 50, 20)
+        AddinHost.HoldKeys(nKeys)
+        m_host.Click(sButton)
+        Dim shpFlipped = Slide.Shapes(Slide.Shapes.Count)
+        Assert.Equal({bH, bV}, {shpFlipped.HorizontalFlip = MsoTriState.msoTrue, shpFlipped.VerticalFlip = MsoTriState.msoTrue})
+        Frame(shpFlipped, fLeft, fTop, 50, 20)
+        If nKeys <> Keys.None Then Assert.Equal({MsoTriState.msoFalse, MsoTriState.msoFalse}, {shp.HorizontalFlip, shp.VerticalFlip})
+    End Sub
+
+    <Fact>
+    Public Sub GrouplizeGroupsUngroupsAndRegroups()
+        Dim lst = {Add(0, 0, 10, 10), Add(20, 0, 10, 10), Add(40, 0, 10, 10), Add(60, 0, 10, 10)}
+        m_host.Click("btnGrouplize")
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim grp = Selected()(0)
+        Assert.Equal(4, grp.GroupItems.Count)
+        AddinHost.HoldKeys(Keys.Shift)
+        m_host.Click("btnGrouplize2")
+        Assert.Equal(4, Slide.Shapes.Count)
+        ' Two groups of two, one of them nested in a group with a fifth shape.
+        AddinHost.HoldKeys(Keys.None)
+        lst(0).Select() : lst(1).Select(MsoTriState.msoFalse)
+        m_host.Click("btnGrouplize")
+        Dim grp1 = Selected()(0)
+        lst(2).Select() : lst(3).Select(MsoTriState.msoFalse)
+        m_host.Click("btnGrouplize")
+        Dim grp2 = Selected()(0)
+        grp1.Select() : grp2.Select(MsoTriState.msoFalse)
+        AddinHost.HoldKeys(Keys.Control)
+        m_host.Click("btnGrouplize")
+        Assert.Equal(1, Slide.Shapes.Count)
+        Assert.Equal(4, Selected()(0).GroupItems.Count)
+        Dim shp5 = Add(100, 0, 10, 10)
+        AddinHost.HoldKeys(Keys.None)
+        m_host.Click("btnGrouplize")
+        AddinHost.HoldKeys(Keys.Shift Or Keys.Control)
+        m_host.Click("btnGrouplize")
+        Assert.Equal(5, Slide.Shapes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LineNonHidesTheOutlinesAndShiftShowsThem()
+        Dim a = Add(0, 0, 10, 10), b = Add(20, 0, 10, 10)
+        m_host.Click("btnLineNon")
+        Assert.Equal({MsoTriState.msoFalse, MsoTriState.msoFalse}, {a.Line.Visible, b.Line.Visible})
+        AddinHost.HoldKeys(Keys.Shift)
+        m_host.Click("btnLineNon")
+        Assert.Equal({MsoTriState.msoTrue, MsoTriState.msoTrue}, {a.Line.Visible, b.Line.Visible})
+    End Sub
+
+    <Theory>
+    <InlineData("btnZOrder")>
+    <InlineData("btnZOrder2")>
+    Public Sub ZOrderStacksInSelectionOrder(sButton As String)
+        Dim a = Slide.Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 10, 10)
+        Dim b = Slide.Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 10, 10)
+        Dim c = Slide.Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 10, 10)
+        c.Select(MsoTriState.msoFalse) : a.Select(MsoTriState.msoFalse) : b.Select(MsoTriState.msoFalse)
+        m_host.Click(sButton)
+        Assert.Equal({1, 2, 3}, {c.ZOrderPosition, a.ZOrderPosition, b.ZOrderPosition})
+    End Sub
+
+    <Theory>
+    <InlineData("btnMergeUnion", 0, 0, 150, 150)>
+    <InlineData("btnMergeCombine", 0, 0, 150, 150)>
+    <InlineData("bthMergeFragment", 0, 0, 150, 150)>
+    <InlineData("btnMergeIntersect", 50, 50, 50, 50)>
+    <InlineData("btnergeSubtract", 0, 0, 100, 100)>
+    Public Sub MergeReplacesTheShapesByTheResult(sButton As String, fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single)
+        Add(0, 0, 100, 100)
+        Add(50, 50, 100, 100)
+        m_host.Click(sButton)
+        Assert.Equal(1, Slide.Shapes.Count)
+        Frame(Selected()(0), fLeft, fTop, fWidth, fHeight)
+        AddLine(0, 0, 10, 10)
+        m_host.Click(sButton)
+        Assert.Equal({"図形の結合: 線が含まれています。"}, m_host.Messages)
+        Assert.Equal(2, Slide.Shapes.Count)
+    End Sub
+#End Region
+
+#Region "image tab"
+    <Theory>
+    <InlineData("btnIcon16", 16)>
+    <InlineData("btnIcon20", 20)>
+    <InlineData("btnIcon32", 32)>
+    <InlineData("btnIcon64", 64)>
+    <InlineData("btnIcon128", 128)>
+    <InlineData("btnIcon256", 256)>
+    <InlineData("btnIcon512", 512)>
+    Public Sub IconAddsAGreySquareAtTheSlideCentre(sButton As String, nPx As Integer)
+        m_host.Click(sButton)
+        Dim shp = Selected()(0)
+        Dim fPt As Single = nPx * 72.0F / 150
+        Frame(shp, 480 - fPt / 2, 270 - fPt / 2, fPt, fPt)
+        Assert.Equal({RGB(217, 217, 217), MsoTriState.msoFalse}, {shp.Fill.ForeColor.RGB, shp.Line.Visible})
     End Sub
 #End Region
 
