@@ -1,6 +1,6 @@
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
-' Globals.ThisAddIn is shared: test classes must not start add-ins at the same time.
+' Windows Forms and the clipboard belong to one thread: the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -15,8 +15,8 @@ Public Class AddinHost
     Public ReadOnly Property Messages As New List(Of String)
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
-    ''' <summary>The newest host; an older host's timer stops, so it cannot answer the newer host's boxes.</summary>
-    Private Shared s_hostLast As AddinHost
+    ' Only the newest host answers message boxes; the timers of earlier tests' hosts stop.
+    Private Shared s_hostActive As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -24,8 +24,7 @@ Public Class AddinHost
         AddIn.RaiseStartup()
         Ribbon = DirectCast(AddIn.GetRibbons()(0), RibbonBase)
         Ribbon.RaiseLoad()
-        If s_hostLast IsNot Nothing Then s_hostLast.m_tmrDialogs.Stop()
-        s_hostLast = Me
+        s_hostActive = Me
         m_tmrDialogs.Start()
     End Sub
 
@@ -55,6 +54,7 @@ Public Class AddinHost
 
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
+        If s_hostActive IsNot Me Then m_tmrDialogs.Stop() : Return
         For Each frm As Form In Application.OpenForms
             If frm.GetType().Name = "MessageBoxForm" Then
                 Dim fld = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
