@@ -5,15 +5,7 @@ Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 Public Class LayoutJobTests
     Implements IDisposable
 
-    Private m_hostLazy As AddinHost
-
-    ''' <summary>Started on the test's own thread, where its message-box timer runs.</summary>
-    Private ReadOnly Property m_host As AddinHost
-        Get
-            If m_hostLazy Is Nothing Then m_hostLazy = New AddinHost()
-            Return m_hostLazy
-        End Get
-    End Property
+    Private ReadOnly m_host As New AddinHost()
 
     Private ReadOnly Property Slide As PowerPoint.Slide
         Get
