@@ -1,6 +1,6 @@
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
-' One Windows Forms message loop at a time: the hosts' dialog timers see every open form.
+' Windows Forms and the clipboard belong to one thread: the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
@@ -15,7 +15,8 @@ Public Class AddinHost
     Public ReadOnly Property Messages As New List(Of String)
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
-    Private Shared s_hostLatest As AddinHost
+    ' Only the newest host answers message boxes; the timers of earlier tests' hosts stop.
+    Private Shared s_hostActive As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -23,7 +24,7 @@ Public Class AddinHost
         AddIn.RaiseStartup()
         Ribbon = DirectCast(AddIn.GetRibbons()(0), RibbonBase)
         Ribbon.RaiseLoad()
-        s_hostLatest = Me
+        s_hostActive = Me
         m_tmrDialogs.Start()
     End Sub
 
@@ -60,18 +61,56 @@ Public Class AddinHost
         DirectCast(Find(sName), RibbonButton).PerformClick()
     End Sub
 
+    ''' <summary>Raises the button's Click, hands the dialog of that type to check once it shows, then closes it.</summary>
+    Public Sub ClickAndCheckForm(sButton As String, sForm As String, check As Action(Of Form))
+        Dim bSeen As Boolean = False
+        Dim exCheck As Exception = Nothing
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each frm As Form In Application.OpenForms
+                                     If frm.GetType().Name = sForm AndAlso frm.Visible Then
+                                         tmr.Stop()
+                                         bSeen = True
+                                         Try
+                                             check(frm)
+                                         Catch ex As Exception
+                                             exCheck = ex
+                                         Finally
+                                             frm.Close()
+                                         End Try
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Click(sButton)
+        tmr.Stop()
+        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
+        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
+    End Sub
+
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
-        ' Only the newest host answers, so an earlier test's host does not take this test's messages.
-        If s_hostLatest IsNot Me Then m_tmrDialogs.Stop() : Return
+        If s_hostActive IsNot Me Then m_tmrDialogs.Stop() : Return
         For Each frm As Form In Application.OpenForms
             If frm.GetType().Name = "MessageBoxForm" Then
                 Dim fld = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Messages.Add(frm.Text & ": " & CStr(fld.GetValue(frm)))
+                ' Freed from its owner dialog here: Mono's finalizer would otherwise lay out the disposed dialog.
+                frm.Owner = Nothing
                 frm.Close()
                 Exit For
             End If
         Next
+    End Sub
+
+    ''' <summary>Holds Shift and/or Ctrl down for Control.ModifierKeys (Mono keeps them in its X11 keyboard state); Keys.None lets go.</summary>
+    Public Shared Sub HoldKeys(nKeys As Keys)
+        Const FLAGS As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim kb As Object = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", FLAGS).GetValue(Nothing)
+        Dim ary As Byte() = kb.GetType().GetField("key_state_table", FLAGS).GetValue(kb)
+        ary(Keys.ShiftKey) = If((nKeys And Keys.Shift) = Keys.Shift, &H80, 0)
+        ary(Keys.ControlKey) = If((nKeys And Keys.Control) = Keys.Control, &H80, 0)
     End Sub
 
 End Class
