@@ -45,21 +45,6 @@ Public Class LayoutJobTests
         AddinHost.HoldKeys(Keys.None)
     End Sub
 
-    ''' <summary>Runs act on the first open form of type T once the add-in shows it (modal dialogs).</summary>
-    Private Sub OnShown(Of T As Form)(act As Action(Of T))
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If TypeOf frm Is T AndAlso frm.Visible Then
-                                         tmr.Stop()
-                                         act(DirectCast(frm, T))
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
-
     Private Function Selected() As List(Of PowerPoint.Shape)
         Dim lst As New List(Of PowerPoint.Shape)
         For Each shp As PowerPoint.Shape In m_host.App.ActiveWindow.Selection.ShapeRange
@@ -117,11 +102,11 @@ Public Class LayoutJobTests
     <Fact>
     Public Sub GridArrangementOnTheSlideCentresShapesInTheCellsTheFormSets()
         Dim lst = {Add(10, 10, 40, 20), Add(30, 30, 40, 20), Add(50, 50, 40, 20), Add(70, 70, 40, 20)}
-        OnShown(Of PowerPointAddinRenroRen.frmGridLocation)(Sub(f)
-                                                                 DirectCast(f.Controls.Find("nudMargin", True)(0), NumericUpDown).Value = 10
-                                                                 DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                                                             End Sub)
-        m_host.Click("btnGridArrangementSlide")
+        m_host.ClickAndCheckForm("btnGridArrangementSlide", "frmGridLocation",
+                                 Sub(f)
+                                     DirectCast(f.Controls.Find("nudMargin", True)(0), NumericUpDown).Value = 10
+                                     DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                                 End Sub)
         ' 2 x 2 cells of 470 x 260 inside a 10 pt margin.
         Frame(lst(0), 225, 130, 40, 20)
         Frame(lst(1), 695, 130, 40, 20)
@@ -136,8 +121,7 @@ Public Class LayoutJobTests
         m_host.Click("btnGridArrangementMount")
         Assert.Equal({"グリッド配置: 台紙の角度は0度にして下さい。"}, m_host.Messages)
         shpMount.Rotation = 0
-        OnShown(Of PowerPointAddinRenroRen.frmGridLocation)(Sub(f) DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick())
-        m_host.Click("btnGridArrangementMount")
+        m_host.ClickAndCheckForm("btnGridArrangementMount", "frmGridLocation", Sub(f) DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick())
         Frame(a, 140, 140, 20, 20)
         Frame(b, 240, 140, 20, 20)
     End Sub
@@ -494,6 +478,49 @@ Public Class LayoutJobTests
         Dim fPt As Single = nPx * 72.0F / 150
         Frame(shp, 480 - fPt / 2, 270 - fPt / 2, fPt, fPt)
         Assert.Equal({RGB(217, 217, 217), MsoTriState.msoFalse}, {shp.Fill.ForeColor.RGB, shp.Line.Visible})
+    End Sub
+
+    ''' <summary>A 300 x 150 px picture file (96 dpi), which is 144 x 72 pt at the add-in's 150 px an inch.</summary>
+    Private Shared Function PictureFile() As String
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "LayoutJobTests.png")
+        Using bmp As New Bitmap(300, 150)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.Teal)
+            End Using
+            bmp.Save(sFile, Imaging.ImageFormat.Png)
+        End Using
+        Return sFile
+    End Function
+
+    <Theory>
+    <InlineData("Open", 1)>
+    <InlineData("Cancel", 0)>
+    Public Sub ImportImageFileInsertsThePictureAtItsPixelSize(sAnswer As String, nShapes As Integer)
+        Dim sFile As String = PictureFile()
+        m_host.ClickAndCheckForm("btnImportImageFile", "DialogForm",
+                                 Sub(f)
+                                     f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = sFile
+                                     f.Controls.OfType(Of Button)().First(Function(c) c.Text = sAnswer).PerformClick()
+                                 End Sub)
+        Assert.Equal(nShapes, Slide.Shapes.Count)
+        If nShapes = 0 Then Return
+        Assert.Same(Slide.Shapes(1), Selected()(0))
+        Frame(Slide.Shapes(1), 408, 234, 144, 72)
+        Assert.Equal(MsoShapeType.msoPicture, Slide.Shapes(1).Type)
+    End Sub
+
+    <Fact>
+    Public Sub ImportImageClipboardPastesACopiedPictureAtItsPixelSize()
+        Clipboard.Clear()
+        m_host.Click("btnImportImageClipboard")
+        Assert.Equal({"画像の挿入: 画像データがクリップボードにありません。"}, m_host.Messages)
+        Dim shp = Slide.Shapes.AddPicture(PictureFile(), MsoTriState.msoFalse, MsoTriState.msoTrue, 0, 0)
+        shp.Copy()
+        shp.Delete()
+        m_host.Click("btnImportImageClipboard")
+        Assert.Equal(1, Slide.Shapes.Count)
+        Assert.Same(Slide.Shapes(1), Selected()(0))
+        Frame(Slide.Shapes(1), 408, 234, 144, 72)
     End Sub
 #End Region
 
