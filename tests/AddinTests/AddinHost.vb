@@ -47,6 +47,15 @@ Public Class AddinHost
         Return Nothing
     End Function
 
+    ''' <summary>Asserts the ribbon shows only the free group and the activation group, as before activation.</summary>
+    Public Sub AssertDeactivated()
+        Assert.True(Find("grpShape").Visible)
+        Assert.True(Find("grpActivation").Visible)
+        For Each sName As String In {"grpLayout", "grpConstruction", "grpStandard", "TabImage"}
+            Assert.False(Find(sName).Visible, sName)
+        Next
+    End Sub
+
     ''' <summary>Raises the button's Click as a ribbon click does.</summary>
     Public Sub Click(sName As String)
         DirectCast(Find(sName), RibbonButton).PerformClick()
@@ -87,10 +96,21 @@ Public Class AddinHost
             If frm.GetType().Name = "MessageBoxForm" Then
                 Dim fld = frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Messages.Add(frm.Text & ": " & CStr(fld.GetValue(frm)))
+                ' Freed from its owner dialog here: Mono's finalizer would otherwise lay out the disposed dialog.
+                frm.Owner = Nothing
                 frm.Close()
                 Exit For
             End If
         Next
+    End Sub
+
+    ''' <summary>Holds Shift and/or Ctrl down for Control.ModifierKeys (Mono keeps them in its X11 keyboard state); Keys.None lets go.</summary>
+    Public Shared Sub HoldKeys(nKeys As Keys)
+        Const FLAGS As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        Dim kb As Object = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", FLAGS).GetValue(Nothing)
+        Dim ary As Byte() = kb.GetType().GetField("key_state_table", FLAGS).GetValue(kb)
+        ary(Keys.ShiftKey) = If((nKeys And Keys.Shift) = Keys.Shift, &H80, 0)
+        ary(Keys.ControlKey) = If((nKeys And Keys.Control) = Keys.Control, &H80, 0)
     End Sub
 
 End Class
