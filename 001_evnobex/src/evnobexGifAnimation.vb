@@ -89,9 +89,10 @@ Public Class evnobexGifAnimation
         Dim nPacked As Byte = frame.nPackedFields
         Dim nTransIndex As Integer = 0
         If clTransparent.HasValue Then
+            'Compared at 5 bits a channel: the encoder may keep no more (white comes back as 248,248,248)
             Dim c As Color = clTransparent.Value
             For i As Integer = 0 To nTableSize \ 3 - 1
-                If bytGif(13 + i * 3) = c.R AndAlso bytGif(14 + i * 3) = c.G AndAlso bytGif(15 + i * 3) = c.B Then
+                If ((bytGif(13 + i * 3) Xor c.R) Or (bytGif(14 + i * 3) Xor c.G) Or (bytGif(15 + i * 3) Xor c.B)) < 8 Then
                     nTransIndex = i
                     nPacked = nPacked Or CByte(1)
                     Exit For

@@ -218,9 +218,10 @@ Public Class ucGifAnimation
                 dlg.ShowDialog(Me)
                 dlg.Dispose()
             Else
-                Dim img As Image = System.Drawing.Image.FromStream(fp)
+                ' The stream is written as it is: decoding it and saving the image again would
+                ' re-encode the frames and drop their delays, disposal and transparency.
                 Try
-                    img.Save(m_sGifFileName)
+                    IO.File.WriteAllBytes(m_sGifFileName, fp.ToArray())
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     Exit Sub
