@@ -16,7 +16,7 @@ Public Class AddinHost
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
     ' Only the newest host answers message boxes; the timers of earlier tests' hosts stop.
-    Private Shared s_hostActive As AddinHost
+    Friend Shared s_hostActive As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -114,3 +114,28 @@ Public Class AddinHost
     End Sub
 
 End Class
+
+''' <summary>
+''' Task panes driven as a user does, on the newest AddinHost.
+''' </summary>
+Public Module PaneDriver
+
+    ''' <summary>Raises the ribbon button's Click and shows the pane it adds in a form, as the host docks it.</summary>
+    Public Function OpenPane(sButton As String) As UserControl
+        Dim host As AddinHost = AddinHost.s_hostActive
+        host.Click(sButton)
+        Dim uc As UserControl = host.AddIn.CustomTaskPanes(host.AddIn.CustomTaskPanes.Count - 1).Control
+        Dim frm As New Form()
+        frm.Controls.Add(uc)
+        frm.Show()
+        Return uc
+    End Function
+
+    ''' <summary>Presses a button or clickable picture of a pane or dialog.</summary>
+    Public Sub Press(uc As Control, sName As String)
+        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+End Module

@@ -15,16 +15,6 @@ Public Class GeneratorPaneTests
         End Get
     End Property
 
-    ''' <summary>Clicks the ribbon button and shows the pane it adds in a form, as the host docks it.</summary>
-    Private Function OpenPane(sButton As String) As UserControl
-        m_host.Click(sButton)
-        Dim uc As UserControl = m_host.AddIn.CustomTaskPanes(m_host.AddIn.CustomTaskPanes.Count - 1).Control
-        Dim frm As New Form()
-        frm.Controls.Add(uc)
-        frm.Show()
-        Return uc
-    End Function
-
     ''' <summary>Sets a field of the pane (Value, Checked, Text or SelectedIndex by the control's kind).</summary>
     Private Shared Sub SetField(uc As Control, sName As String, oValue As Object)
         Dim ctl As Control = uc.Controls.Find(sName, True)(0)
@@ -35,13 +25,6 @@ Public Class GeneratorPaneTests
             Case TypeOf ctl Is ComboBox : DirectCast(ctl, ComboBox).SelectedIndex = oValue
             Case Else : ctl.Text = oValue
         End Select
-    End Sub
-
-    ''' <summary>Presses a button (or clickable picture) of the pane.</summary>
-    Private Shared Sub Press(uc As Control, sName As String)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     Private Function AddShape(nType As MsoAutoShapeType, fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single) As PowerPoint.Shape

@@ -15,23 +15,6 @@ Public Class GifAnimationTests
         Return shp
     End Function
 
-    ''' <summary>Clicks the ribbon button and shows the pane it adds in a form, as the host docks it.</summary>
-    Private Function OpenPane(sButton As String) As UserControl
-        m_host.Click(sButton)
-        Dim uc As UserControl = m_host.AddIn.CustomTaskPanes(m_host.AddIn.CustomTaskPanes.Count - 1).Control
-        Dim frm As New Form()
-        frm.Controls.Add(uc)
-        frm.Show()
-        Return uc
-    End Function
-
-    ''' <summary>Presses a button or clickable picture of the pane.</summary>
-    Private Shared Sub Press(uc As Control, sName As String)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>Runs the message loop (the pane's timer reads the clipboard frame by frame) until a message shows.</summary>
     Private Sub WaitForMessage()
         Dim dtEnd As Date = Now.AddSeconds(30)

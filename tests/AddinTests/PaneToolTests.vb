@@ -40,13 +40,6 @@ Public Class PaneToolTests
         End If
     End Sub
 
-    ''' <summary>Clicks a button or picture box of the pane.</summary>
-    Private Shared Sub Press(uc As Control, sName As String)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        ctl.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     Private Function AddShape(nType As MsoAutoShapeType, fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single, Optional bSelect As Boolean = True) As PowerPoint.Shape
         Dim shp As PowerPoint.Shape = Shapes.AddShape(nType, fLeft, fTop, fWidth, fHeight)
         If bSelect Then shp.Select(MsoTriState.msoFalse)
