@@ -43,7 +43,7 @@ Partial Class ATSPfrmFileOverlap
         Me.lblFileSrc.AutoEllipsis = True
         Me.lblFileSrc.Location = New System.Drawing.Point(12, 36)
         Me.lblFileSrc.Name = "lblFileSrc"
-        Me.lblFileSrc.Size = New System.Drawing.Size(400, 12)
+        Me.lblFileSrc.Size = New System.Drawing.Size(400, 16)
         Me.lblFileSrc.TabIndex = 1
         '
         'lblFileDst
@@ -51,7 +51,7 @@ Partial Class ATSPfrmFileOverlap
         Me.lblFileDst.AutoEllipsis = True
         Me.lblFileDst.Location = New System.Drawing.Point(12, 56)
         Me.lblFileDst.Name = "lblFileDst"
-        Me.lblFileDst.Size = New System.Drawing.Size(400, 12)
+        Me.lblFileDst.Size = New System.Drawing.Size(400, 16)
         Me.lblFileDst.TabIndex = 2
         '
         'btnOK

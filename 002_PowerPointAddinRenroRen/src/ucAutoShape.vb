@@ -1185,7 +1185,7 @@ Public Class ucAutoShape
         sOper = xmlElmData.GetAttribute("oper")
         sFileSrc = xmlElmData.GetAttribute("file")
         ' The part keeps its file name; only the folder changes.
-        sFileDst = tvFolder.SelectedNode.Tag & "\" & IO.Path.GetFileName(sFileSrc)
+        sFileDst = IO.Path.Combine(tvFolder.SelectedNode.Tag, IO.Path.GetFileName(sFileSrc))
 
         ' Pasting into the folder the file came from is refused.
         If sFileSrc = sFileDst Then

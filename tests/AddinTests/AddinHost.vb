@@ -63,6 +63,11 @@ Public Class AddinHost
 
     ''' <summary>Raises the button's Click, hands the dialog of that type to check once it shows, then closes it.</summary>
     Public Sub ClickAndCheckForm(sButton As String, sForm As String, check As Action(Of Form))
+        DoAndCheckForm(Sub() Click(sButton), sForm, check)
+    End Sub
+
+    ''' <summary>Does act (a click that opens a dialog), hands the dialog of that type to check once it shows, then closes it.</summary>
+    Public Sub DoAndCheckForm(act As Action, sForm As String, check As Action(Of Form))
         Dim bSeen As Boolean = False
         Dim exCheck As Exception = Nothing
         Dim tmr As New Timer With {.Interval = 100}
@@ -83,7 +88,7 @@ Public Class AddinHost
                                  Next
                              End Sub
         tmr.Start()
-        Click(sButton)
+        act()
         tmr.Stop()
         If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
         Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
