@@ -434,10 +434,11 @@ Public Class cShapeUtil
             Dim nLen As Single = rctSrc.Width
             If rctSrc.Height > rctSrc.Width Then nLen = rctSrc.Height
             For n = 0 To lstDiv.Count - 1
-                ' The arc's box is a square on the larger visible side.
-                shpRadial = slideSrc.Shapes.AddShape(MsoAutoShapeType.msoShapeArc, 0, 0, nLen, nLen)
-                shpRadial.Left = rctSrc.Left + (rctSrc.Width / 2)
-                shpRadial.Top = rctSrc.Top - (rctSrc.Height / 2)
+                ' The arc's box is a square centred on the shape, its radius the larger visible side,
+                ' so every sector reaches past the shape's corners.
+                shpRadial = slideSrc.Shapes.AddShape(MsoAutoShapeType.msoShapeArc, 0, 0, nLen * 2, nLen * 2)
+                shpRadial.Left = rctSrc.Left + (rctSrc.Width / 2) - nLen
+                shpRadial.Top = rctSrc.Top + (rctSrc.Height / 2) - nLen
                 ' The two adjustments are the arc's end angles, negated and offset by nStartAngle.
                 ' For example, 4 pieces from 0 give piece 1 the values -180 and -90.
                 shpRadial.Adjustments.Item(1) = (-1 * angUnit * (n + 1)) - nStartAngle

@@ -42,8 +42,12 @@ Public Class PaneToolTests
 
     ''' <summary>Clicks a button or picture box of the pane.</summary>
     Private Shared Sub Press(uc As Control, sName As String)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        ctl.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+        Raise(uc.Controls.Find(sName, True)(0))
+    End Sub
+
+    ''' <summary>Raises the control's Click (or MouseDown) with the left button, as a mouse click does.</summary>
+    Private Shared Sub Raise(ctl As Control, Optional sEvent As String = "OnClick")
+        ctl.GetType().GetMethod(sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
         Application.DoEvents()
     End Sub
 
@@ -55,6 +59,28 @@ Public Class PaneToolTests
 
     Private Function Rect(fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single) As PowerPoint.Shape
         Return AddShape(MsoAutoShapeType.msoShapeRectangle, fLeft, fTop, fWidth, fHeight)
+    End Function
+
+    ''' <summary>Left, top, width and height of every shape on the slide.</summary>
+    Private Function Boxes() As List(Of String)
+        Dim lst As New List(Of String)
+        For Each shp As PowerPoint.Shape In Shapes
+            lst.Add(String.Format("{0:0.#},{1:0.#},{2:0.#},{3:0.#}", shp.Left, shp.Top, shp.Width, shp.Height))
+        Next
+        Return lst
+    End Function
+
+    ''' <summary>Presses the pane's button and checks that it shows only this message and leaves the slide as it was.</summary>
+    Private Sub AssertRefused(uc As Control, sButton As String, sMessage As String)
+        Dim lstBefore As List(Of String) = Boxes()
+        Press(uc, sButton)
+        Assert.Equal({sMessage}, m_host.Messages)
+        Assert.Equal(lstBefore, Boxes())
+    End Sub
+
+    Private Function FilledRect(fLeft As Single, nColor As Integer) As PowerPoint.Shape
+        FilledRect = Rect(fLeft, 100, 50, 40)
+        FilledRect.Fill.ForeColor.RGB = nColor
     End Function
 
     Private Shared Sub AssertBox(fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single, shp As PowerPoint.Shape)
@@ -92,8 +118,7 @@ Public Class PaneToolTests
     <Fact>
     Public Sub ShapeMove_NothingSelectedAsksForAShape()
         Dim uc = OpenPane("btnShapesMove")
-        Press(uc, "pbxRight")
-        Assert.Equal({"図形選択: 図形を選択して下さい。"}, m_host.Messages)
+        AssertRefused(uc, "pbxRight", "図形選択: 図形を選択して下さい。")
     End Sub
 
     <Fact>
@@ -108,13 +133,11 @@ Public Class PaneToolTests
 
     <Fact>
     Public Sub Resize_BothRatesZeroIsRefused()
-        Dim shp = Rect(100, 100, 200, 100)
+        Rect(100, 100, 200, 100)
         Dim uc = OpenPane("btnResize")
         SetField(uc, "nudWidthRate", 0)
         SetField(uc, "nudHeightRate", 0)
-        Press(uc, "btnResize")
-        Assert.Equal({"図形リサイズ: 横幅・高さ共に0にはできません。"}, m_host.Messages)
-        AssertBox(100, 100, 200, 100, shp)
+        AssertRefused(uc, "btnResize", "図形リサイズ: 横幅・高さ共に0にはできません。")
     End Sub
 
     <Theory>
@@ -134,9 +157,7 @@ Public Class PaneToolTests
         Dim shp = Rect(100, 100, 50, 40)
         shp.Rotation = 30
         Dim uc = OpenPane("btnResizeByPoint")
-        Press(uc, "pbxRightInc")
-        Assert.Equal({"リージョンサイズ変更: リージョンサイズ変更は回転角が0度でなければいけません。"}, m_host.Messages)
-        AssertBox(100, 100, 50, 40, shp)
+        AssertRefused(uc, "pbxRightInc", "リージョンサイズ変更: リージョンサイズ変更は回転角が0度でなければいけません。")
     End Sub
 
     <Fact>
@@ -167,11 +188,9 @@ Public Class PaneToolTests
 
     <Fact>
     Public Sub ShapeJoin_NeedsTwoShapes()
-        Dim shp = Rect(300, 300, 40, 20)
+        Rect(300, 300, 40, 20)
         Dim uc = OpenPane("btnJoinShape")
-        Press(uc, "pbxLeftTop")
-        Assert.Equal({"図形選択: 図形を2つ選択して下さい。"}, m_host.Messages)
-        AssertBox(300, 300, 40, 20, shp)
+        AssertRefused(uc, "pbxLeftTop", "図形選択: 図形を2つ選択して下さい。")
     End Sub
 
     ''' <summary>
@@ -271,11 +290,9 @@ Public Class PaneToolTests
 
     <Fact>
     Public Sub TriangleIsosceles_RefusesOtherShapes()
-        Dim shp = Rect(100, 100, 100, 50)
+        Rect(100, 100, 100, 50)
         Dim uc = OpenPane("btnTriangleIsosceles")
-        Press(uc, "btnOK")
-        Assert.Equal({"三角形: 二等辺三角形を選択して下さい。"}, m_host.Messages)
-        AssertBox(100, 100, 100, 50, shp)
+        AssertRefused(uc, "btnOK", "三角形: 二等辺三角形を選択して下さい。")
     End Sub
 
     <Fact>
@@ -292,9 +309,7 @@ Public Class PaneToolTests
         Dim shp = AddShape(MsoAutoShapeType.msoShapeRightTriangle, 100, 100, 100, 50)
         shp.Rotation = 10
         Dim uc = OpenPane("btnTriangleRight")
-        Press(uc, "btnOK")
-        Assert.Equal({"角度: 回転角が0度ではありません。"}, m_host.Messages)
-        AssertBox(100, 100, 100, 50, shp)
+        AssertRefused(uc, "btnOK", "角度: 回転角が0度ではありません。")
     End Sub
 
     <Theory>
@@ -316,8 +331,7 @@ Public Class PaneToolTests
         Dim uc = OpenPane("btnArc")
         SetField(uc, "nudAngleStart", 45)
         SetField(uc, "nudAngleEnd", 45)
-        Press(uc, "btnOK")
-        Assert.Equal({"円弧: 開始角度と終了角度が同じです。"}, m_host.Messages)
+        AssertRefused(uc, "btnOK", "円弧: 開始角度と終了角度が同じです。")
         Assert.Equal({-90.0F, 0.0F}, {shp.Adjustments(1), shp.Adjustments(2)})
     End Sub
 
@@ -340,9 +354,7 @@ Public Class PaneToolTests
     Public Sub DevideRectangle_RefusesOtherShapes()
         AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 300, 200)
         Dim uc = OpenPane("btnDevideRectangle")
-        Press(uc, "btnOK")
-        Assert.Equal({"四角形分割: 四角形を選択して下さい。"}, m_host.Messages)
-        Assert.Equal(1, Shapes.Count)
+        AssertRefused(uc, "btnOK", "四角形分割: 四角形を選択して下さい。")
     End Sub
 
     <Fact>
@@ -367,12 +379,9 @@ Public Class PaneToolTests
 
     <Fact>
     Public Sub ColorFind_SelectsTheShapesWithTheFirstOnesFillAndDeletesThem()
-        Dim shpRed1 = Rect(100, 100, 50, 40)
-        Dim shpBlue = Rect(200, 100, 50, 40)
-        Dim shpRed2 = Rect(300, 100, 50, 40)
-        shpRed1.Fill.ForeColor.RGB = RGB(255, 0, 0)
-        shpRed2.Fill.ForeColor.RGB = RGB(255, 0, 0)
-        shpBlue.Fill.ForeColor.RGB = RGB(0, 0, 255)
+        Dim shpRed1 = FilledRect(100, RGB(255, 0, 0))
+        Dim shpBlue = FilledRect(200, RGB(0, 0, 255))
+        Dim shpRed2 = FilledRect(300, RGB(255, 0, 0))
         Dim uc = OpenPane("btnColorFind")
         Press(uc, "btnSearch")
         Dim sel = m_host.App.ActiveWindow.Selection.ShapeRange
@@ -390,8 +399,147 @@ Public Class PaneToolTests
         Rect(200, 100, 50, 40)
         Dim uc = OpenPane("btnColorFind")
         SetField(uc, "rbtnSlide", True)
-        Press(uc, "btnSearch")
-        Assert.Equal({"図形選択: 図形を1つ選択して下さい。"}, m_host.Messages)
+        AssertRefused(uc, "btnSearch", "図形選択: 図形を1つ選択して下さい。")
+    End Sub
+
+#End Region
+
+#Region "塗りつぶし"
+
+    ''' <summary>The 16 x 16 swatches of a palette tab, row by row.</summary>
+    Private Shared Function Swatches(uc As Control, sTab As String) As List(Of PictureBox)
+        Return uc.Controls.Find(sTab, True)(0).Controls.OfType(Of PictureBox)().Where(Function(p) p.Width = 16).
+            OrderBy(Function(p) p.Top).ThenBy(Function(p) p.Left).ToList()
+    End Function
+
+    Private Shared Function Swatch(uc As Control, sTab As String, clr As Color) As PictureBox
+        Return Swatches(uc, sTab).First(Function(p) p.BackColor.ToArgb() = clr.ToArgb())
+    End Function
+
+    ''' <summary>Runs the action with the application-data folder (quick palette) in a new empty folder.</summary>
+    Private Shared Sub WithAppData(act As Action)
+        Dim sOld As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "PaneToolTests" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sDir)
+        Try
+            ' The ribbon's Load makes this folder; here it is made for the new application-data folder.
+            IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\WeOfficeAddin\PowerPoint")
+            act()
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", sOld)
+            IO.Directory.Delete(sDir, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ColorPaint_SwatchesPaintTheFillOrTheLine()
+        Dim shp1 = Rect(100, 100, 50, 40)
+        Dim shp2 = Rect(200, 100, 50, 40)
+        Dim uc = OpenPane("btnColorPaint")
+        Raise(Swatch(uc, "tpClassicColor", Color.FromArgb(255, 0, 0)))
+        SetField(uc, "rbtnLine", True)
+        Raise(Swatch(uc, "tpColor", Color.FromArgb(237, 125, 49)), "OnMouseDown")
+        For Each shp In {shp1, shp2}
+            Assert.Equal(RGB(255, 0, 0), shp.Fill.ForeColor.RGB)
+            Assert.Equal(RGB(237, 125, 49), shp.Line.ForeColor.RGB)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ColorPaint_FillIsRefusedWhenALineIsSelected()
+        Dim shp = Rect(100, 100, 50, 40)
+        Dim nColor As Integer = shp.Fill.ForeColor.RGB
+        Shapes.AddLine(100, 200, 200, 200).Select(MsoTriState.msoFalse)
+        Dim uc = OpenPane("btnColorPaint")
+        Raise(Swatch(uc, "tpClassicColor", Color.FromArgb(255, 0, 0)))
+        Assert.Equal({"塗りつぶし: 選択図形に線が含まれています。"}, m_host.Messages)
+        Assert.Equal(nColor, shp.Fill.ForeColor.RGB)
+    End Sub
+
+    <Fact>
+    Public Sub ColorPaint_TransparencyButtonsAndNoFill()
+        Dim shp = Rect(100, 100, 50, 40)
+        Dim uc = OpenPane("btnColorPaint")
+        SetField(uc, "nudTransparency", 40)
+        Press(uc, "btnTransparencyGo")
+        Assert.Equal(0.4F, shp.Fill.Transparency, 3)
+        Press(uc, "btnTransparentNon")
+        Assert.Equal(0.0F, shp.Fill.Transparency)
+        Press(uc, "btnTransparentFull")
+        Assert.Equal(MsoTriState.msoFalse, shp.Fill.Visible)
+        SetField(uc, "rbtnLine", True)
+        Press(uc, "pbxUnavailable")
+        Assert.Equal(MsoTriState.msoFalse, shp.Line.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ColorPaint_EyedropperPaletteIsQuickSavedAndLoaded()
+        WithAppData(
+            Sub()
+                FilledRect(100, RGB(255, 0, 0))
+                FilledRect(200, RGB(0, 0, 255))
+                FilledRect(300, RGB(255, 0, 0))
+                Dim uc = OpenPane("btnColorPaint")
+                Press(uc, "pbxInjecter")
+                Dim lst = Swatches(uc, "tpExtraction")
+                Assert.Equal({Color.Red.ToArgb(), Color.Blue.ToArgb(), Color.White.ToArgb()}, lst.Take(3).Select(Function(p) p.BackColor.ToArgb()))
+                Press(uc, "pbxPalleteSaveQuick")
+
+                Dim shpGreen = FilledRect(400, RGB(0, 128, 0))
+                shpGreen.Select()
+                Press(uc, "pbxInjecter")
+                Assert.Equal(Color.FromArgb(0, 128, 0).ToArgb(), lst(0).BackColor.ToArgb())
+                Press(uc, "pbxPalleteLoadQuick")
+                Assert.Equal({Color.Red.ToArgb(), Color.Blue.ToArgb(), Color.White.ToArgb()}, lst.Take(3).Select(Function(p) p.BackColor.ToArgb()))
+                ' A loaded swatch paints like any other; an empty one does nothing.
+                Raise(lst(2))
+                Assert.Equal(RGB(0, 128, 0), shpGreen.Fill.ForeColor.RGB)
+                Raise(lst(1))
+                Assert.Equal(RGB(0, 0, 255), shpGreen.Fill.ForeColor.RGB)
+                Assert.Empty(m_host.Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColorPaint_QuickLoadWithoutAQuickSave()
+        WithAppData(
+            Sub()
+                Dim uc = OpenPane("btnColorPaint")
+                AssertRefused(uc, "pbxPalleteLoadQuick", "クイック読込: クイック保存されていません。")
+            End Sub)
+    End Sub
+
+#End Region
+
+#Region "放射分割"
+
+    <Theory>
+    <InlineData("rbtnStarAngle00", "100,100,100,50", "100,150,100,50")>
+    <InlineData("rbtnStarAngle90", "100,100,50,100", "150,100,50,100")>
+    Public Sub SliceRadial_CutsHalvesFromTheStartAngle(sStart As String, sPiece1 As String, sPiece2 As String)
+        AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 100, 100)
+        Dim uc = OpenPane("btnSliceByRadial")
+        SetField(uc, "nudPices", 2)
+        SetField(uc, sStart, True)
+        Press(uc, "btnOK")
+        Assert.Equal({sPiece1, sPiece2}, Boxes())
+        Assert.Equal(2, m_host.App.ActiveWindow.Selection.ShapeRange.Count)
+    End Sub
+
+    ''' <summary>Four pieces from 0°: the first ends at 3 o'clock, the next ones follow counter-clockwise.</summary>
+    <Fact>
+    Public Sub SliceRadial_SectorsOfARectangleReachItsCorners()
+        Dim shp = Rect(100, 100, 120, 80)
+        Dim lst = PowerPointAddinRenroRen.cShapeUtil.SliceRadial(shp, 4, 0)
+        Assert.Equal(4, lst.Count)
+        Assert.Equal({"160,100,60,40", "100,100,60,40", "100,140,60,40", "160,140,60,40"}, Boxes())
+    End Sub
+
+    <Fact>
+    Public Sub SliceRadial_RefusesALine()
+        Shapes.AddLine(100, 100, 200, 150).Select()
+        Dim uc = OpenPane("btnSliceByRadial")
+        AssertRefused(uc, "btnOK", "リージョン: 線は指定できません。")
     End Sub
 
 #End Region
