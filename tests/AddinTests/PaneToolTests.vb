@@ -6,25 +6,14 @@ Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 ''' the pane's fields and presses its buttons as a user does, then checks the shapes.
 ''' </summary>
 Public Class PaneToolTests
-    Implements IDisposable
 
     Private ReadOnly m_host As New AddinHost()
-    Private ReadOnly m_frm As New Form()
 
     Private ReadOnly Property Shapes As PowerPoint.Shapes
         Get
             Return m_host.App.ActiveWindow.View.Slide.Shapes
         End Get
     End Property
-
-    ''' <summary>Raises the button's Click and shows the pane it adds in a form, as the host docks it.</summary>
-    Private Function OpenPane(sButton As String) As UserControl
-        m_host.Click(sButton)
-        Dim uc As UserControl = m_host.AddIn.CustomTaskPanes(m_host.AddIn.CustomTaskPanes.Count - 1).Control
-        m_frm.Controls.Add(uc)
-        m_frm.Show()
-        Return uc
-    End Function
 
     ''' <summary>Sets a field of the pane: a NumericUpDown's Value, a check or radio button's Checked.</summary>
     Private Shared Sub SetField(uc As Control, sName As String, objValue As Object)
@@ -38,11 +27,6 @@ Public Class PaneToolTests
         Else
             ctl.Text = CStr(objValue)
         End If
-    End Sub
-
-    ''' <summary>Clicks a button or picture box of the pane.</summary>
-    Private Shared Sub Press(uc As Control, sName As String)
-        Raise(uc.Controls.Find(sName, True)(0))
     End Sub
 
     ''' <summary>Raises the control's Click (or MouseDown) with the left button, as a mouse click does.</summary>
@@ -96,10 +80,6 @@ Public Class PaneToolTests
             Return 0
         End Function
     End Class
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_frm.Dispose()
-    End Sub
 
 #Region "移動・リサイズ"
 
