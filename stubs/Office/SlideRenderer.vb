@@ -152,6 +152,8 @@ Namespace Microsoft.Office.Interop.PowerPoint
                     Case Else : sf.Alignment = StringAlignment.Near
                 End Select
                 sf.LineAlignment = If(shp.m_nType = MsoShapeType.msoTextBox, StringAlignment.Near, StringAlignment.Center)
+                ' A box sized to its text keeps the text on one line at any zoom.
+                If txf.m_nAutoSize = PpAutoSize.ppAutoSizeShapeToFitText Then sf.FormatFlags = StringFormatFlags.NoWrap
                 Using br As New SolidBrush(ToColor(txf.m_font.Color.m_nRGB, 0))
                     Dim ln As Core.LineFormat = shp.m_txf2.TextRange.Font.Line
                     If ln.Visible <> MsoTriState.msoFalse Then

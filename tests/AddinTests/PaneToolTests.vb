@@ -149,6 +149,8 @@ Public Class PaneToolTests
         Press(uc, "btnResize")
         AssertBox(100, 100, 144, 72, shp)
         Assert.Equal(MsoTriState.msoFalse, shp.Line.Visible)
+        Assert.Equal({"5.08", "2.54"}, {uc.Controls.Find("txbCmWidth", True)(0).Text, uc.Controls.Find("txbCmHeight", True)(0).Text})
+        Assert.Equal(150D, DirectCast(uc.Controls.Find("nudPxHeight", True)(0), NumericUpDown).Value)
     End Sub
 
 #End Region
@@ -344,9 +346,15 @@ Public Class PaneToolTests
         SetField(uc, "nudScale", 10)
         SetField(uc, "nudWidth", 10)
         SetField(uc, "nudHeight", 5)
+        SetField(uc, "ckbxAddAlsoLabel", True)
         Press(uc, "btnAddScale")
         AssertBox(100, 100, 28.35, 14.17, shp)
         Assert.Equal(MsoTriState.msoFalse, shp.Line.Visible)
+        ' The cm labels: the width centred above, the height at the right side.
+        Dim shpW As PowerPoint.Shape = Shapes(2), shpH As PowerPoint.Shape = Shapes(3)
+        Assert.Equal({"10.0", "5.0"}, {shpW.TextFrame.TextRange.Text, shpH.TextFrame.TextRange.Text})
+        Assert.Equal({114.17F, 100.0F, 128.35F}, {shpW.Left + shpW.Width / 2, shpW.Top + shpW.Height, shpH.Left}, New SingleNear())
+        Assert.Equal(3, m_host.App.ActiveWindow.Selection.ShapeRange.Count)
         Rect(300, 100, 72, 36).Select()
         Press(uc, "btnMeasure")
         Assert.Equal(25.4D, DirectCast(uc.Controls.Find("nudWidth", True)(0), NumericUpDown).Value, 1)
@@ -371,6 +379,24 @@ Public Class PaneToolTests
         Press(uc, "btnDelete")
         Assert.Equal(1, Shapes.Count)
         Assert.Same(shpBlue, Shapes(1))
+    End Sub
+
+    <Fact>
+    Public Sub ColorFind_WholeSlideByLineColour()
+        Dim shpRef = Rect(100, 100, 50, 40)
+        Dim shpSame = Rect(200, 100, 50, 40)
+        Dim shpOther = Rect(300, 100, 50, 40)
+        shpRef.Line.ForeColor.RGB = RGB(0, 128, 0)
+        shpSame.Line.ForeColor.RGB = RGB(0, 128, 0)
+        shpRef.Select()
+        Dim uc = OpenPane("btnColorFind")
+        SetField(uc, "rbtnSlide", True)
+        SetField(uc, "rbtnLine", True)
+        Press(uc, "btnSearch")
+        Dim sel = m_host.App.ActiveWindow.Selection.ShapeRange
+        Assert.Equal(2, sel.Count)
+        Assert.Same(shpRef, sel(1))
+        Assert.Same(shpSame, sel(2))
     End Sub
 
     <Fact>
