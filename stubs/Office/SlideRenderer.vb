@@ -502,8 +502,16 @@ Namespace Microsoft.Office.Interop.PowerPoint
 #End Region
 
 #Region "Clipboard"
+        ''' <summary>The picture as PowerPoint puts it: "PNG" with its alpha, and the device-independent bitmap without, on white.</summary>
         Private Shared Sub PutImage(ByVal dob As DataObject, ByVal bmp As Bitmap)
-            dob.SetData(DataFormats.Bitmap, True, bmp)
+            Dim bmpDib As New Bitmap(bmp.Width, bmp.Height, Imaging.PixelFormat.Format24bppRgb)
+            If bmp.HorizontalResolution > 0 AndAlso bmp.VerticalResolution > 0 Then bmpDib.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
+            Using g As Graphics = Graphics.FromImage(bmpDib)
+                g.Clear(Color.White)
+                g.DrawImage(bmp, 0, 0, bmp.Width, bmp.Height)
+            End Using
+            dob.SetData(DataFormats.Bitmap, True, bmpDib)
+            dob.SetData("PNG", False, New MemoryStream(PngBytes(bmp)))
         End Sub
 
         ''' <summary>Shapes (in z-order) to the clipboard: our format, "Art::GVML ClipFormat" bytes and a rendered picture.</summary>

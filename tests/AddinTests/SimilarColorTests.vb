@@ -43,7 +43,7 @@ Friend Module FormDriver
     ''' <summary>The pixels of a picture on the slide, read back through the clipboard as a user's copy does.</summary>
     Public Function PicturePixels(shp As PowerPoint.Shape) As Bitmap
         shp.Copy()
-        Return CType(Clipboard.GetData("System.Drawing.Bitmap"), Bitmap)
+        Return New Bitmap(CType(Clipboard.GetData("PNG"), IO.Stream))
     End Function
 
     ''' <summary>Adds a picture made by the test to the slide and selects it.</summary>
