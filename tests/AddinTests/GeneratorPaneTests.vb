@@ -101,6 +101,13 @@ Public Class GeneratorPaneTests
         Assert.Equal(1, Slide.Shapes.Count)
     End Sub
 
+    ''' <summary>Adds 6 pt dots centred on the points and selects them in that order.</summary>
+    Private Sub SelectDots(pts As PointF())
+        For n = 0 To pts.Length - 1
+            AddShape(MsoAutoShapeType.msoShapeOval, pts(n).X - 3, pts(n).Y - 3, 6, 6).Select(If(n = 0, MsoTriState.msoTrue, MsoTriState.msoFalse))
+        Next
+    End Sub
+
     Private Function AddTextBox(sText As String) As PowerPoint.Shape
         Dim shp = Slide.Shapes.AddTextbox(MsoTextOrientation.msoTextOrientationHorizontal, 100, 120, 200, 60)
         shp.TextFrame.TextRange.Text = sText
@@ -110,10 +117,7 @@ Public Class GeneratorPaneTests
     <Fact>
     Public Sub FreeForm_DrawsThroughTheSelectedDotsAndDeletesThem()
         Dim pts = {New PointF(100, 100), New PointF(200, 100), New PointF(150, 180)}
-        For n = 0 To 2
-            Dim dot = AddShape(MsoAutoShapeType.msoShapeOval, pts(n).X - 3, pts(n).Y - 3, 6, 6)
-            dot.Select(If(n = 0, MsoTriState.msoTrue, MsoTriState.msoFalse))
-        Next
+        SelectDots(pts)
         Dim uc = OpenPane("btnFreeForm")
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
@@ -201,12 +205,16 @@ Public Class GeneratorPaneTests
         AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnSandPattern")
         SetField(uc, "rbtnFormFigure", True)
+        SetField(uc, "rbtnLengthFixed", True)
         SetField(uc, "nudDotNumbers", 500)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
         Assert.Equal(2, Slide.Shapes.Count)
         Dim grp = Slide.Shapes(2)
         Assert.Equal(500, grp.GroupItems.Count)
+        For Each dot As PowerPoint.Shape In grp.GroupItems
+            Assert.True(New RectangleF(50, 60, 300, 200).Contains(dot.Left + dot.Width / 2, dot.Top + dot.Height / 2))
+        Next
         Assert.Equal(200, grp.Left + grp.Width / 2, 1)
         Assert.Equal(160, grp.Top + grp.Height / 2, 1)
     End Sub
@@ -245,6 +253,163 @@ Public Class GeneratorPaneTests
         Press(uc, "btnAddThroughPoint")
         Dim lstCentres = Enumerable.Range(2, Slide.Shapes.Count - 1).Select(Function(n) New PointF(Slide.Shapes(n).Left + 3, Slide.Shapes(n).Top + 3)).Distinct().ToArray()
         Assert.Equal({New PointF(140, 100), New PointF(180, 160), New PointF(100, 160)}, lstCentres)
+    End Sub
+
+    <Fact>
+    Public Sub Curve_AllPassCurveRunsThroughTheSelectedDotsBehindThem()
+        SelectDots({New PointF(100, 100), New PointF(200, 120), New PointF(150, 200)})
+        Dim uc = OpenPane("btnCurve")
+        Press(uc, "btnAllPass")
+        Assert.Empty(m_host.Messages)
+        Assert.Equal(4, Slide.Shapes.Count)
+        Dim shp = Slide.Shapes(1)
+        Assert.Equal(MsoShapeType.msoFreeform, shp.Type)
+        Dim ary As Single(,) = shp.Nodes(shp.Nodes.Count).Points
+        Assert.Equal({100.0F, 100.0F}, {ary(1, 1), ary(1, 2)})
+        Assert.Same(shp, m_host.App.ActiveWindow.Selection.ShapeRange(1))
+    End Sub
+
+    ' ---- each pane's own input check ----
+
+    ''' <summary>The pane showed only this message and left the slide with this many shapes.</summary>
+    Private Sub AssertRefused(sMessage As String, nShapes As Integer)
+        Assert.Equal({sMessage}, m_host.Messages)
+        Assert.Equal(nShapes, Slide.Shapes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub RotationCopy_RandomMinimumNotBelowMaximumIsRefused()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 100, 20, 80).Select()
+        Dim uc = OpenPane("btnRotationCopy")
+        SetField(uc, "rbtnRandomOuter", True)
+        SetField(uc, "nudRandomMax", 80)
+        Press(uc, "btnCopyRotate")
+        AssertRefused("長さランダム: ランダム値の最小値は最大値より小さくして下さい。", 1)
+    End Sub
+
+    <Fact>
+    Public Sub Concentric_TwoSelectedShapesAreRefused()
+        AddShape(MsoAutoShapeType.msoShapeOval, 10, 10, 20, 20).Select()
+        AddShape(MsoAutoShapeType.msoShapeOval, 50, 10, 20, 20).Select(MsoTriState.msoFalse)
+        Press(OpenPane("btnConcentric"), "btnOK")
+        AssertRefused("図形選択: 図形を1つ選択して下さい。", 2)
+    End Sub
+
+    <Fact>
+    Public Sub Spiral_ShapeSourceWithNothingSelectedIsRefused()
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "rbtnSrcShape", True)
+        Press(uc, "btnOK")
+        AssertRefused("図形選択: 図形を選択して下さい。", 0)
+    End Sub
+
+    <Fact>
+    Public Sub FreeForm_AGroupAmongTheDotsIsRefused()
+        AddShape(MsoAutoShapeType.msoShapeOval, 10, 10, 6, 6).Select()
+        AddShape(MsoAutoShapeType.msoShapeOval, 50, 10, 6, 6).Select(MsoTriState.msoFalse)
+        m_host.App.ActiveWindow.Selection.ShapeRange.Group()
+        AddShape(MsoAutoShapeType.msoShapeOval, 90, 90, 6, 6).Select(MsoTriState.msoFalse)
+        Press(OpenPane("btnFreeForm"), "btnOK")
+        AssertRefused("フリーフォーム: 選択図形にグループが含まれています。", 2)
+    End Sub
+
+    <Fact>
+    Public Sub Curve_RegenerationNeedsThreeNPlusOneDots()
+        SelectDots(Enumerable.Range(0, 5).Select(Function(n) New PointF(10 + n * 20, 10)).ToArray())
+        Press(OpenPane("btnCurve"), "btnBuildCurveShape")
+        AssertRefused("曲線図形再生: 選択したポイントは曲線図形の条件を満たしていません。", 5)
+    End Sub
+
+    <Theory>
+    <InlineData("btnDecoMoji", "袋文字")>
+    <InlineData("btnFaintCharacter", "かすれ文字")>
+    <InlineData("btnBugEatenMoji", "虫食い文字")>
+    Public Sub Lettering_AShapeThatIsNotATextBoxIsRefused(sButton As String, sTitle As String)
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 100, 200, 60).Select()
+        Press(OpenPane(sButton), "btnOK")
+        AssertRefused(sTitle & ": テキストボックスを選択して下さい。", 1)
+    End Sub
+
+    <Fact>
+    Public Sub Calendar_MoreThanTwelveMonthsAreRefused()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 20, 20, 30, 20).Select()
+        Dim uc = OpenPane("btnCalendar")
+        SetField(uc, "cbxStyle", 1)
+        DirectCast(uc.Controls.Find("dtpFirst", True)(0), DateTimePicker).Value = New Date(2027, 1, 1)
+        DirectCast(uc.Controls.Find("dtpLast", True)(0), DateTimePicker).Value = New Date(2028, 1, 1)
+        Press(uc, "btnOK")
+        Assert.Equal({"カレンダー作成: 作成できるのは最大12か月までです。"}, m_host.Messages)
+        Assert.Equal(1, m_host.App.ActivePresentation.Slides.Count)
+    End Sub
+
+    <Theory>
+    <InlineData("btnSandPattern", "砂状パターン")>
+    <InlineData("btnMaterialPattern", "素材パターン")>
+    Public Sub Pattern_AMountThatIsNotARectangleIsRefused(sButton As String, sTitle As String)
+        AddShape(MsoAutoShapeType.msoShapeOval, 50, 60, 300, 200).Select()
+        Press(OpenPane(sButton), "btnOK")
+        AssertRefused(sTitle & ": 台紙が四角形ではありません。", 1)
+    End Sub
+
+    ' ---- the rules the panes rest on ----
+
+    <Theory>
+    <InlineData("rbtnDiameterIncreaseMethodExponential", "135,90,60,40")>
+    <InlineData("rbtnDiameterIncreaseMethodFibonacci", "80,60,48,40")>
+    Public Sub Concentric_GrowthSeries(sGrowth As String, sWidths As String)
+        AddShape(MsoAutoShapeType.msoShapeOval, 200, 200, 40, 20).Select()
+        Dim uc = OpenPane("btnConcentric")
+        SetField(uc, "nudTimes", 3)
+        SetField(uc, "nudRadix", 1.5D)
+        SetField(uc, sGrowth, True)
+        Press(uc, "btnOK")
+        AssertWidths(sWidths, Enumerable.Range(1, Slide.Shapes.Count).Select(Function(n) Slide.Shapes(n)))
+    End Sub
+
+    <Theory>
+    <InlineData("rbtnDiameterIncreaseMethodProgression", "20,44,70.4,99.44")>
+    <InlineData("rbtnDiameterIncreaseMethodExponential", "20,45,101.25,227.8125")>
+    <InlineData("rbtnDiameterIncreaseMethodFibonacci", "20,20.8,22.048,24.2528")>
+    Public Sub Spiral_GrowthSeries(sGrowth As String, sWidths As String)
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "nudRadius", 10)
+        SetField(uc, "nudTimes", 2)
+        SetField(uc, "nudRadix", 1.5D)
+        SetField(uc, sGrowth, True)
+        Press(uc, "btnOK")
+        Dim grp = Slide.Shapes(1)
+        AssertWidths(sWidths, Enumerable.Range(1, grp.GroupItems.Count).Select(Function(n) grp.GroupItems(n)))
+    End Sub
+
+    Private Shared Sub AssertWidths(sWidths As String, shps As IEnumerable(Of PowerPoint.Shape))
+        Dim fExpected = sWidths.Split(","c).Select(Function(s) CSng(Val(s))).ToArray()
+        Dim fActual = shps.Select(Function(shp) shp.Width).ToArray()
+        Assert.Equal(fExpected.Length, fActual.Length)
+        For n = 0 To fExpected.Length - 1
+            Assert.Equal(fExpected(n), fActual(n), 2)
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("rbtnDirectionOutToIn", True)>
+    <InlineData("rbtnDirectionInToOut", False)>
+    Public Sub RotationCopy_RandomHeightOfATwoPieceGroupKeepsTheChosenEnds(sDirection As String, bKeepOuterEnds As Boolean)
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 100, 20, 40).Select()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 140, 20, 40).Select(MsoTriState.msoFalse)
+        Dim uc = OpenPane("btnRotationCopy")
+        SetField(uc, "rbtnRandomOuter", True)
+        SetField(uc, "nudRandomMin", 50)
+        SetField(uc, "nudRandomMax", 51)
+        SetField(uc, "nudAngle", 90)
+        SetField(uc, sDirection, True)
+        Press(uc, "btnCopyRotate")
+        Assert.Empty(m_host.Messages)
+        Dim grpCopy = Slide.Shapes(Slide.Shapes.Count)
+        Assert.Equal(90, grpCopy.Rotation)
+        Dim shpTop = grpCopy.GroupItems(1), shpBottom = grpCopy.GroupItems(2)
+        Assert.Equal({20.0F, 20.0F}, {shpTop.Height, shpBottom.Height})
+        ' 0 (outside to inside) keeps the first piece's top and the second's bottom; 1 keeps the inner ends
+        Assert.Equal(If(bKeepOuterEnds, {100.0F, 180.0F}, {120.0F, 160.0F}), {shpTop.Top, shpBottom.Top + shpBottom.Height})
     End Sub
 
 End Class
