@@ -94,7 +94,7 @@ Public Class GifAnimationTests
 
     <Fact>
     Public Sub PaneRefusesNoFramesAndADisplayTimeThatIsNotANumber()
-        Dim uc As UserControl = OpenPane("btnGifAnimationFree")
+        Dim uc As UserControl = OpenPane("btnGifAnimation")
         Press(uc, "btnPreview")
         WaitForMessage()
         Assert.Equal({"アニメーションGIF作成: 図形又はスライドを選択し、取り込んで下さい。"}, m_host.Messages)
