@@ -15,16 +15,6 @@ Public Class GeneratorPaneTests
         End Get
     End Property
 
-    ''' <summary>Clicks the ribbon button and shows the pane it adds in a form, as the host docks it.</summary>
-    Private Function OpenPane(sButton As String) As UserControl
-        m_host.Click(sButton)
-        Dim uc As UserControl = m_host.AddIn.CustomTaskPanes(m_host.AddIn.CustomTaskPanes.Count - 1).Control
-        Dim frm As New Form()
-        frm.Controls.Add(uc)
-        frm.Show()
-        Return uc
-    End Function
-
     ''' <summary>Sets a field of the pane (Value, Checked, Text or SelectedIndex by the control's kind).</summary>
     Private Shared Sub SetField(uc As Control, sName As String, oValue As Object)
         Dim ctl As Control = uc.Controls.Find(sName, True)(0)
@@ -35,13 +25,6 @@ Public Class GeneratorPaneTests
             Case TypeOf ctl Is ComboBox : DirectCast(ctl, ComboBox).SelectedIndex = oValue
             Case Else : ctl.Text = oValue
         End Select
-    End Sub
-
-    ''' <summary>Presses a button (or clickable picture) of the pane.</summary>
-    Private Shared Sub Press(uc As Control, sName As String)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     Private Function AddShape(nType As MsoAutoShapeType, fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single) As PowerPoint.Shape
@@ -95,8 +78,13 @@ Public Class GeneratorPaneTests
         Assert.Equal(1, Slide.Shapes.Count)
         Dim grp = Slide.Shapes(1)
         Assert.Equal(4, grp.GroupItems.Count)
-        ' arcs of radius 10, 20, 30, 40
+        ' arcs of radius 10, 20, 30, 40 on one centre line, the ends of each meeting the next: left ends for 1-2, right for 2-3
         Assert.Equal({20.0F, 40.0F, 60.0F, 80.0F}, Enumerable.Range(1, 4).Select(Function(n) grp.GroupItems(n).Width).ToArray())
+        For n = 1 To 4
+            Assert.Equal(grp.Top + grp.Height / 2, grp.GroupItems(n).Top + grp.GroupItems(n).Height / 2, 2)
+        Next
+        Assert.Equal(grp.GroupItems(1).Left, grp.GroupItems(2).Left, 2)
+        Assert.Equal(grp.GroupItems(2).Left + 40, grp.GroupItems(3).Left + 60, 2)
         Dim prs = m_host.App.ActivePresentation
         Assert.Equal(prs.PageSetup.SlideWidth / 2, grp.Left + grp.Width / 2, 2)
         Assert.Equal(prs.PageSetup.SlideHeight / 2, grp.Top + grp.Height / 2, 2)
@@ -248,6 +236,15 @@ Public Class GeneratorPaneTests
         Assert.Equal(50, res.Left)
         Assert.Equal(300, res.Width)
         Assert.InRange(res.Top, 60, 260)
+    End Sub
+
+    <Fact>
+    Public Sub FreeForm_ThroughPointsSitOnTheShapesNodes()
+        AddShape(MsoAutoShapeType.msoShapeIsoscelesTriangle, 100, 100, 80, 60).Select()
+        Dim uc = OpenPane("btnFreeForm")
+        Press(uc, "btnAddThroughPoint")
+        Dim lstCentres = Enumerable.Range(2, Slide.Shapes.Count - 1).Select(Function(n) New PointF(Slide.Shapes(n).Left + 3, Slide.Shapes(n).Top + 3)).Distinct().ToArray()
+        Assert.Equal({New PointF(140, 100), New PointF(180, 160), New PointF(100, 160)}, lstCentres)
     End Sub
 
 End Class
