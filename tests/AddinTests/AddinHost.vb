@@ -65,29 +65,39 @@ Public Class AddinHost
     Public Sub ClickAndCheckForm(sButton As String, sForm As String, check As Action(Of Form))
         Dim bSeen As Boolean = False
         Dim exCheck As Exception = Nothing
+        Dim tmr As Timer = WhenShown(sForm, Sub(frm)
+                                                bSeen = True
+                                                Try
+                                                    check(frm)
+                                                Catch ex As Exception
+                                                    exCheck = ex
+                                                End Try
+                                            End Sub)
+        Click(sButton)
+        tmr.Stop()
+        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
+        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
+    End Sub
+
+    ''' <summary>Once a dialog of that type shows (also one opened from inside another), hands it to act, then closes it if still open.</summary>
+    Public Shared Function WhenShown(sForm As String, act As Action(Of Form)) As Timer
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In Application.OpenForms
                                      If frm.GetType().Name = sForm AndAlso frm.Visible Then
                                          tmr.Stop()
-                                         bSeen = True
                                          Try
-                                             check(frm)
-                                         Catch ex As Exception
-                                             exCheck = ex
+                                             act(frm)
                                          Finally
-                                             frm.Close()
+                                             If frm.Visible Then frm.Close()
                                          End Try
                                          Exit For
                                      End If
                                  Next
                              End Sub
         tmr.Start()
-        Click(sButton)
-        tmr.Stop()
-        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
-        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
-    End Sub
+        Return tmr
+    End Function
 
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick

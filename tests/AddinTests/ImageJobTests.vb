@@ -164,4 +164,165 @@ Public Class ImageJobTests
         Assert.Equal(1, Slide(host).Shapes.Count)
     End Sub
 
+    ''' <summary>Answers the next file dialog (Mono's DialogForm): types the file name and presses Save.</summary>
+    Private Shared Sub AnswerFileDialog(sFile As String)
+        AddinHost.WhenShown("DialogForm", Sub(f)
+                                              f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = sFile
+                                              f.Controls.OfType(Of Button)().First(Function(c) c.Text = "Save").PerformClick()
+                                          End Sub)
+    End Sub
+
+    ''' <summary>Grey bands: each x below a bound in aryBounds gets the matching grey level, the rest the last one.</summary>
+    Private Shared Function Greys(aryBounds As Integer(), aryGreys As Integer()) As Bitmap
+        Return Picture(42, 20, Function(x, y)
+                                   Dim i As Integer = 0
+                                   Do While i < aryBounds.Length AndAlso x >= aryBounds(i) : i += 1 : Loop
+                                   Return Color.FromArgb(aryGreys(i), aryGreys(i), aryGreys(i))
+                               End Function)
+    End Function
+
+    Private Shared Sub ShowTab(frm As Form, sTab As String)
+        CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = CType(Ctl(frm, sTab), TabPage)
+    End Sub
+
+    <Fact>
+    Public Sub BinarySingleLayerUsesTheThresholdSliderAndInsertsTwoColours()
+        Dim host As New AddinHost()
+        AddPicture(host, Greys({14, 28}, {50, 150, 250}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpSingle")
+                              Dim trb As TrackBar = Ctl(frm, "trbThresholdSingle")
+                              trb.Value = 200
+                              Raise(trb, "OnScroll", EventArgs.Empty)
+                              Pump(1500)
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(20, 10).ToArgb())
+        Assert.Equal(0, bmp.GetPixel(35, 10).A)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryLayersStackTheirThresholdsAndInsertCombinedOrGrouped()
+        Dim host As New AddinHost()
+        ' The default profile: three layers, thresholds 255, 171, 87, greys 128, 64, 32, the last on top.
+        AddPicture(host, Greys({14, 28}, {50, 100, 200}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpAny")
+                              CType(Ctl(frm, "ckbxCombineLayer"), CheckBox).Checked = True
+                              ClickCtl(frm, "pbxBinaryInsertToSlide")
+                              CType(Ctl(frm, "ckbxCombineLayer"), CheckBox).Checked = False
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim shapes = Slide(host).Shapes
+        Assert.Equal(3, shapes.Count)
+        Dim bmp As Bitmap = PicturePixels(shapes(2))
+        Assert.Equal(Color.FromArgb(32, 32, 32).ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(64, 64, 64).ToArgb(), bmp.GetPixel(20, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+        Assert.Equal(MsoShapeType.msoGroup, shapes(3).Type)
+        Assert.Equal(3, shapes(3).GroupItems.Count)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryProfilesAreAddedAndRemovedByNameAndABlankNameIsRefused()
+        Dim host As New AddinHost()
+        AddPicture(host, Greys({21}, {50, 200}))
+        Dim sFile As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "WeOfficeAddin", "PowerPoint", "profile.xml")
+        Dim sName As String = "テスト" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim bAdded As Boolean
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              Dim cbx As ComboBox = Ctl(frm, "cbxProfile")
+                              cbx.Text = " "
+                              ClickCtl(frm, "pbxProfileAdd")
+                              CType(Ctl(frm, "nudColorNumber"), NumericUpDown).Value = 5
+                              cbx.Text = sName
+                              ClickCtl(frm, "pbxProfileAdd")
+                              Assert.Equal(sName, cbx.Text)
+                              bAdded = IO.File.ReadAllText(sFile).Contains("name=""" & sName & """ blur=""0"" colorNumber=""5""")
+                              ClickCtl(frm, "pbxProfileRemove")
+                          End Sub)
+        Assert.Equal({"プロファイル追加: プロファイル名を入力してください。"}, host.Messages)
+        Assert.True(bAdded)
+        Assert.DoesNotContain(sName, IO.File.ReadAllText(sFile))
+    End Sub
+
+    <Fact>
+    Public Sub BinarySavesPngAndRefusesAnUnsupportedExtension()
+        Dim host As New AddinHost()
+        AddPicture(host, Greys({21}, {50, 200}))
+        Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "ImageJobTests" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(sDir)
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpSingle")
+                              AnswerFileDialog(IO.Path.Combine(sDir, "a.tif"))
+                              ClickCtl(frm, "pbxImageSave")
+                              AnswerFileDialog(IO.Path.Combine(sDir, "a.png"))
+                              ClickCtl(frm, "pbxImageSave")
+                          End Sub)
+        Assert.Equal({"画像保存: 対応していない画像フォーマットです。"}, host.Messages)
+        Assert.Equal({IO.Path.Combine(sDir, "a.png")}, IO.Directory.GetFiles(sDir))
+        Using bmp As New Bitmap(IO.Path.Combine(sDir, "a.png"))
+            Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BinaryCutOutKeepsTheDarkPartAndThePreviewInsertsIt()
+        Dim host As New AddinHost()
+        AddPicture(host, Picture(40, 20, Function(x, y) If(x < 20, Color.FromArgb(0, 0, 120), Color.FromArgb(250, 250, 100))))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpSingle")
+                              AddinHost.WhenShown("frmImageFilterPreviewWhole", Sub(frmPreview) ClickCtl(frmPreview, "pbxBinaryInsertToSlide"))
+                              ClickCtl(frm, "pbxCutOutSource")
+                          End Sub)
+        Assert.Equal({"スライドへ挿入: スライドへ挿入しました。"}, host.Messages)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(Color.FromArgb(0, 0, 120).ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(0, bmp.GetPixel(35, 10).A)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryTakesASecondSelectedPictureAsItsTemplate()
+        Dim host As New AddinHost()
+        Dim shpImage = AddPicture(host, Greys({21}, {50, 200}))
+        Dim shpTemplate = AddPicture(host, Picture(30, 30, Function(x, y) If(y < 15, Color.Green, Color.White)))
+        shpImage.Select()
+        shpTemplate.Select(MsoTriState.msoFalse)
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpSingle")
+                              ClickCtl(frm, "pbxTemplateImageSet")
+                              ShowTab(frm, "tbpTool")
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(New Size(30, 30), bmp.Size)
+        Assert.Equal(Color.Green.ToArgb(), bmp.GetPixel(5, 5).ToArgb())
+        Assert.Equal(0, bmp.GetPixel(5, 25).A)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryWithoutAPictureOpensEmptyAndRefusesToPaint()
+        Dim host As New AddinHost()
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              Assert.Equal("0", Ctl(frm, "txbOriginWidth").Text)
+                              Raise(Ctl(frm, "pbxColorPaintSingle"), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+                              ClickCtl(frm, "pbxCutOutSource")
+                          End Sub)
+        Assert.Equal({"2色化: 加工画像が読み込まれていません。", "画像切出し: 元画像がありません。"}, host.Messages)
+        Assert.Equal(0, Slide(host).Shapes.Count)
+    End Sub
+
 End Class
