@@ -262,7 +262,10 @@ Public Class frmImageFilterPreviewWhole
 
         Try
             ' Always written as PNG, whatever extension m_sQuickFile has.
-            bmpTemp.Save(m_sQuickFile, System.Drawing.Imaging.ImageFormat.Png)
+            ' Through a FileStream, which maps the backslash path under Mono (MONO_IOMAP).
+            Using fs As New IO.FileStream(m_sQuickFile, IO.FileMode.Create)
+                bmpTemp.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "画像クイック保存")
             Return

@@ -682,8 +682,6 @@ Partial Public Class frmImageFilterSimilarColor
             Case sender Is tsmiSketchKindPortraitDarkVeryRough
                 m_nExecProc = 20
                 lblSketchKind.Text = "似顔絵調濃(粗い・黒枠)人"
-                m_nExecProc = 7
-                lblSketchKind.Text = "劇画調(粗い・黒枠)人"
                 txbSketchKindNotice.Text = "似顔絵画像を作成します。" & vbCrLf &
                 "絵画度は最強です。" & vbCrLf &
                 "マンガ調に比べて色が薄く、影が濃くなります。"

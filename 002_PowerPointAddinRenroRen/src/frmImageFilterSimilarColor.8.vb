@@ -440,7 +440,10 @@ Partial Public Class frmImageFilterSimilarColor
             ' Saved from a copy of the displayed result, always as PNG. With no result image the
             ' copy throws and the message box shows the error.
             Dim bmp As New Bitmap(Me.pbxBinary.Image)
-            bmp.Save(Me.m_sQuickFile, System.Drawing.Imaging.ImageFormat.Png)
+            ' Through a FileStream, which maps the backslash path under Mono (MONO_IOMAP).
+            Using fs As New IO.FileStream(Me.m_sQuickFile, IO.FileMode.Create)
+                bmp.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
             bmp.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation, "クイック保存")
