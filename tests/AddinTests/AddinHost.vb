@@ -16,7 +16,7 @@ Public Class AddinHost
 
     Private WithEvents m_tmrDialogs As New Timer With {.Interval = 50}
     ' Only the newest host answers message boxes; the timers of earlier tests' hosts stop.
-    Private Shared s_hostActive As AddinHost
+    Friend Shared s_hostActive As AddinHost
 
     Public Sub New()
         App.Presentations.Add().Slides.Add(1, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -65,29 +65,39 @@ Public Class AddinHost
     Public Sub ClickAndCheckForm(sButton As String, sForm As String, check As Action(Of Form))
         Dim bSeen As Boolean = False
         Dim exCheck As Exception = Nothing
+        Dim tmr As Timer = WhenShown(sForm, Sub(frm)
+                                                bSeen = True
+                                                Try
+                                                    check(frm)
+                                                Catch ex As Exception
+                                                    exCheck = ex
+                                                End Try
+                                            End Sub)
+        Click(sButton)
+        tmr.Stop()
+        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
+        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
+    End Sub
+
+    ''' <summary>Once a dialog of that type shows (also one opened from inside another), hands it to act, then closes it if still open.</summary>
+    Public Shared Function WhenShown(sForm As String, act As Action(Of Form)) As Timer
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  For Each frm As Form In Application.OpenForms
                                      If frm.GetType().Name = sForm AndAlso frm.Visible Then
                                          tmr.Stop()
-                                         bSeen = True
                                          Try
-                                             check(frm)
-                                         Catch ex As Exception
-                                             exCheck = ex
+                                             act(frm)
                                          Finally
-                                             frm.Close()
+                                             If frm.Visible Then frm.Close()
                                          End Try
                                          Exit For
                                      End If
                                  Next
                              End Sub
         tmr.Start()
-        Click(sButton)
-        tmr.Stop()
-        If exCheck IsNot Nothing Then Throw New Exception("check of " & sForm & " failed", exCheck)
-        Assert.True(bSeen, sForm & " did not open; messages: " & String.Join(" / ", Messages))
-    End Sub
+        Return tmr
+    End Function
 
     ''' <summary>Answers an open message box (Mono's MessageBoxForm) and keeps its text.</summary>
     Private Sub m_tmrDialogs_Tick(sender As Object, e As EventArgs) Handles m_tmrDialogs.Tick
@@ -114,3 +124,28 @@ Public Class AddinHost
     End Sub
 
 End Class
+
+''' <summary>
+''' Task panes driven as a user does, on the newest AddinHost.
+''' </summary>
+Public Module PaneDriver
+
+    ''' <summary>Raises the ribbon button's Click and shows the pane it adds in a form, as the host docks it.</summary>
+    Public Function OpenPane(sButton As String) As UserControl
+        Dim host As AddinHost = AddinHost.s_hostActive
+        host.Click(sButton)
+        Dim uc As UserControl = host.AddIn.CustomTaskPanes(host.AddIn.CustomTaskPanes.Count - 1).Control
+        Dim frm As New Form()
+        frm.Controls.Add(uc)
+        frm.Show()
+        Return uc
+    End Function
+
+    ''' <summary>Presses a button or clickable picture of a pane or dialog.</summary>
+    Public Sub Press(uc As Control, sName As String)
+        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+End Module

@@ -65,24 +65,9 @@ Friend Module FormDriver
         Loop
     End Sub
 
-    ''' <summary>Once a form of this type shows (a dialog the form under test opens), hands it to the action.</summary>
-    Public Sub WhenShown(sForm As String, act As Action(Of Form))
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If frm.GetType().Name = sForm AndAlso frm.Visible Then
-                                         tmr.Stop()
-                                         act(frm)
-                                         Exit For
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
-
     ''' <summary>Answers the next open or save file dialog with this file name, as a user types it and presses OK.</summary>
     Public Sub AnswerFileDialog(sFile As String)
-        WhenShown("DialogForm", Sub(dlg)
+        AddinHost.WhenShown("DialogForm", Sub(dlg)
                                     Dim stk As New Stack(Of Control)({dlg})
                                     Do While stk.Count > 0
                                         Dim c As Control = stk.Pop()
@@ -97,7 +82,7 @@ Friend Module FormDriver
     ''' <summary>The pixels of a picture on the slide, read back through the clipboard as a user's copy does.</summary>
     Public Function PicturePixels(shp As PowerPoint.Shape) As Bitmap
         shp.Copy()
-        Return CType(Clipboard.GetData("System.Drawing.Bitmap"), Bitmap)
+        Return New Bitmap(CType(Clipboard.GetData("PNG"), IO.Stream))
     End Function
 
     ''' <summary>Adds a picture made by the test to the slide and selects it.</summary>

@@ -96,7 +96,7 @@ Public Class SimilarColorTests
                               Assert.Equal(s_clRed.ToArgb(), Shown(frm).GetPixel(5, 10).ToArgb())
                               Assert.NotEqual(s_clNavy.ToArgb(), Shown(frm).GetPixel(35, 10).ToArgb())
                               ' Red to navy inside the dragged area only.
-                              WhenShown("frmImageFilterSimilarColorChange",
+                              AddinHost.WhenShown("frmImageFilterSimilarColorChange",
                                         Sub(dlg)
                                             Dim dgvSrc As DataGridView = Ctl(dlg, "dgvColorComponentSrc")
                                             Dim dgvAlt As DataGridView = Ctl(dlg, "dgvColorComponentAlt")
@@ -264,7 +264,7 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               MajorColourLayers(frm)
-                              WhenShown("frmImageFilterPreviewWhole",
+                              AddinHost.WhenShown("frmImageFilterPreviewWhole",
                                         Sub(dlg)
                                             ClickCtl(dlg, "pbxBinaryInsertToSlide")
                                             Raise(Ctl(dlg, "pbxSource"), "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
