@@ -317,6 +317,9 @@ Partial Public Class frmImageFilterBinary
             ' A Bitmap built from a file path keeps that file open until the bitmap is disposed.
             Me.m_imgAtom = New Bitmap(ofd.FileName)
             Me.Initialize()
+            ' Initialize disposed the old result, which the open tab may still show; the tab's
+            ' processing runs again on the new picture.
+            Me.tbcOperation_SelectedIndexChanged(Me, EventArgs.Empty)
         End If
     End Sub
 
@@ -379,7 +382,11 @@ Partial Public Class frmImageFilterBinary
         gr.DrawImage(bmpSrc, 0, 0)
         gr.Dispose()
         Try
-            bmpSave.Save(sFileName, imgfmt)
+            ' Through a FileStream, which maps the backslash path of the quick file under Mono
+            ' (MONO_IOMAP).
+            Using fs As New IO.FileStream(sFileName, IO.FileMode.Create)
+                bmpSave.Save(fs, imgfmt)
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "画像保存")
             bmpSave.Dispose()
@@ -404,6 +411,7 @@ Partial Public Class frmImageFilterBinary
         Me.m_imgAtom = Image.FromStream(fs)
         fs.Close()
         Me.Initialize()
+        Me.tbcOperation_SelectedIndexChanged(Me, EventArgs.Empty)
     End Sub
 
     Private Sub pbxImageSaveQuick_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pbxImageSaveQuick.Click

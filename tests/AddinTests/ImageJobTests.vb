@@ -186,7 +186,7 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
-    Public Sub BinarySingleLayerUsesTheThresholdSliderAndInsertsTwoColours()
+    Public Sub BinarySingleLayerUsesTheThresholdSliderAndQuickSavesAndReloadsTheResult()
         Dim host As New AddinHost()
         AddPicture(host, Greys({14, 28}, {50, 150, 250}))
         host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
@@ -196,9 +196,12 @@ Public Class ImageJobTests
                               trb.Value = 200
                               Raise(trb, "OnScroll", EventArgs.Empty)
                               Pump(1500)
+                              ClickCtl(frm, "pbxImageSaveQuick")
+                              ClickCtl(frm, "pbxImageLoadQuick")
+                              Assert.Equal(Color.Black.ToArgb(), CType(CType(Ctl(frm, "pbxSource"), PictureBox).Image, Bitmap).GetPixel(20, 10).ToArgb())
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
-        Assert.Empty(host.Messages)
+        Assert.Equal({"クイック保存: クイック保存しました。"}, host.Messages)
         Dim bmp As Bitmap = PicturePixels(LastShape(host))
         Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
         Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(20, 10).ToArgb())
