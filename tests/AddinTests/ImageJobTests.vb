@@ -23,10 +23,10 @@ Public Class ImageJobTests
         Return Slide(host).Shapes(Slide(host).Shapes.Count)
     End Function
 
-    ''' <summary>Pumps messages for a while, so the add-in's timers tick.</summary>
-    Private Shared Sub Pump(nMs As Integer)
-        Dim dtEnd As Date = Now.AddMilliseconds(nMs)
-        Do While Now < dtEnd
+    ''' <summary>Pumps messages, so the add-in's timers tick, until done holds (at most 10 s).</summary>
+    Private Shared Sub PumpUntil(done As Func(Of Boolean))
+        Dim dtEnd As Date = Now.AddSeconds(10)
+        Do Until done() OrElse Now > dtEnd
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
@@ -78,7 +78,8 @@ Public Class ImageJobTests
                           Sub(frm)
                               Dim pbx As PictureBox = Ctl(frm, "pbxSource")
                               Dim w As Integer = pbx.Image.Width, h As Integer = pbx.Image.Height
-                              Drag(pbx, New Point(w \ 4, h * 5 \ 8), New Point(w * 3 \ 4, h * 7 \ 8))
+                              ' Dragged up and to the left: the rectangle is the same.
+                              Drag(pbx, New Point(w * 3 \ 4, h * 7 \ 8), New Point(w \ 4, h * 5 \ 8))
                               szCrop = New Size(w * 3 \ 4 - w \ 4 + 1, h * 7 \ 8 - h * 5 \ 8 + 1)
                               CType(Ctl(frm, "ckbxTransparent"), CheckBox).Checked = False
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
@@ -128,7 +129,7 @@ Public Class ImageJobTests
         shp.Fill.ForeColor.RGB = RGB(255, 0, 0)
         shp.Line.Visible = MsoTriState.msoFalse
         host.Click("btnTracePaper")
-        Pump(1500)
+        PumpUntil(Function() Slide(host).Shapes.Count = 0)
         Assert.Empty(host.Messages)
         Assert.Equal(0, Slide(host).Shapes.Count)
         Assert.Equal(MsoTriState.msoFalse, Slide(host).FollowMasterBackground)
@@ -141,7 +142,7 @@ Public Class ImageJobTests
     Public Sub GraphPaperDrawsGreyLinesEveryHalfStepFromTheCentre()
         Dim host As New AddinHost()
         host.Click("btnGraphPaper")
-        Pump(1500)
+        PumpUntil(Function() Slide(host).Shapes.Count = 0)
         Assert.Empty(host.Messages)
         Assert.Equal(0, Slide(host).Shapes.Count)
         Dim bmp As Bitmap = SlidePixels(host)
@@ -159,7 +160,6 @@ Public Class ImageJobTests
         Dim host As New AddinHost()
         Slide(host).Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 90, 60)
         host.Click("btnGraphPaper")
-        Pump(800)
         Assert.Equal({"方眼紙: 図形があるため方眼紙にできません。"}, host.Messages)
         Assert.Equal(1, Slide(host).Shapes.Count)
     End Sub
@@ -194,8 +194,9 @@ Public Class ImageJobTests
                               ShowTab(frm, "tbpSingle")
                               Dim trb As TrackBar = Ctl(frm, "trbThresholdSingle")
                               trb.Value = 200
+                              Dim imgBefore As Image = CType(Ctl(frm, "pbxBinary"), PictureBox).Image
                               Raise(trb, "OnScroll", EventArgs.Empty)
-                              Pump(1500)
+                              PumpUntil(Function() CType(Ctl(frm, "pbxBinary"), PictureBox).Image IsNot imgBefore)
                               ClickCtl(frm, "pbxImageSaveQuick")
                               ClickCtl(frm, "pbxImageLoadQuick")
                               Assert.Equal(Color.Black.ToArgb(), CType(CType(Ctl(frm, "pbxSource"), PictureBox).Image, Bitmap).GetPixel(20, 10).ToArgb())
