@@ -317,6 +317,38 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
+    Public Sub BinaryToolReplacesAColourPickedFromThePaletteOfSelectedShapes()
+        Dim host As New AddinHost()
+        Dim lstShapes As New List(Of PowerPoint.Shape) From {AddPicture(host, Greys({14, 28}, {50, 100, 200}))}
+        ' Shape 2 gives the starting colour, shapes 3 on fill the palette.
+        For Each nRGB As Integer In {RGB(255, 0, 0), RGB(50, 50, 50), RGB(0, 255, 0)}
+            lstShapes.Add(Slide(host).Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 300, 300, 20, 20))
+            lstShapes.Last().Fill.ForeColor.RGB = nRGB
+        Next
+        lstShapes(0).Select()
+        lstShapes.Skip(1).ToList().ForEach(Sub(shp) shp.Select(MsoTriState.msoFalse))
+        Dim nBefore As Integer = Slide(host).Shapes.Count
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), Ctl(frm, "pbxColorPaintSingle").BackColor.ToArgb())
+                              ShowTab(frm, "tbpTool")
+                              Dim eLeft As New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)
+                              Raise(Ctl(frm, "pbxColorReplaceSrc"), "OnMouseDown", eLeft)
+                              Dim lstPalette = Ctl(frm, "lblPalette").Parent.Controls.OfType(Of PictureBox)().Where(Function(p) TypeOf p.Tag Is PictureBox).OrderBy(Function(p) p.Left).ToList()
+                              Raise(lstPalette(1), "OnClick", eLeft)
+                              Raise(Ctl(frm, "pbxColorReplaceDest"), "OnMouseDown", eLeft)
+                              ClickCtl(frm, "btnColorReplace")
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Assert.Equal(nBefore + 1, Slide(host).Shapes.Count)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(Color.FromArgb(0, 255, 0).ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(100, 100, 100).ToArgb(), bmp.GetPixel(20, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(200, 200, 200).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub BinaryWithoutAPictureOpensEmptyAndRefusesToPaint()
         Dim host As New AddinHost()
         host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
