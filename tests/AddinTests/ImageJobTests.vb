@@ -349,6 +349,32 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
+    Public Sub BinaryTopLayerCutsItsAreaFromTheLowerLayersAndFromTheSource()
+        Dim host As New AddinHost()
+        ' Default profile: the top layer (threshold 87) paints only the darkest band.
+        AddPicture(host, Greys({14, 28}, {50, 100, 200}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpAny")
+                              ShowTab(frm, "tbpTool")
+                              ClickCtl(frm, "btnTopLayerColorTransparent")
+                              ClickCtl(frm, "btnSrcImgTrimingByTopLayerColor")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim shapes = Slide(host).Shapes
+        Assert.Equal(3, shapes.Count)
+        Dim shpGroup = shapes(2)
+        Assert.Equal(2, shpGroup.GroupItems.Count)
+        Dim bmp As Bitmap = PicturePixels(shpGroup.GroupItems(1))
+        Assert.Equal(0, bmp.GetPixel(5, 10).A)
+        Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+        bmp = PicturePixels(shapes(3))
+        Assert.Equal(0, bmp.GetPixel(5, 10).A)
+        Assert.Equal(Color.FromArgb(100, 100, 100).ToArgb(), bmp.GetPixel(20, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(200, 200, 200).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub BinaryWithoutAPictureOpensEmptyAndRefusesToPaint()
         Dim host As New AddinHost()
         host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
