@@ -434,10 +434,11 @@ Public Class cShapeUtil
             Dim nLen As Single = rctSrc.Width
             If rctSrc.Height > rctSrc.Width Then nLen = rctSrc.Height
             For n = 0 To lstDiv.Count - 1
-                ' The arc's box is a square on the larger visible side.
-                shpRadial = slideSrc.Shapes.AddShape(MsoAutoShapeType.msoShapeArc, 0, 0, nLen, nLen)
-                shpRadial.Left = rctSrc.Left + (rctSrc.Width / 2)
-                shpRadial.Top = rctSrc.Top - (rctSrc.Height / 2)
+                ' The arc's box is a square centred on the shape, its radius the larger visible side,
+                ' so every sector reaches past the shape's corners.
+                shpRadial = slideSrc.Shapes.AddShape(MsoAutoShapeType.msoShapeArc, 0, 0, nLen * 2, nLen * 2)
+                shpRadial.Left = rctSrc.Left + (rctSrc.Width / 2) - nLen
+                shpRadial.Top = rctSrc.Top + (rctSrc.Height / 2) - nLen
                 ' The two adjustments are the arc's end angles, negated and offset by nStartAngle.
                 ' For example, 4 pieces from 0 give piece 1 the values -180 and -90.
                 shpRadial.Adjustments.Item(1) = (-1 * angUnit * (n + 1)) - nStartAngle
@@ -1140,7 +1141,11 @@ RetryPosition:
         Dim bmpConv As New Bitmap(bmpSrc)
         If bTransparent Then bmpConv.MakeTransparent(clBack)
         Try
-            bmpConv.Save(sTempFile, System.Drawing.Imaging.ImageFormat.Png)
+            ' Written through a FileStream, which maps the backslash path under Mono (MONO_IOMAP);
+            ' GDI+'s own save to a file name there does not.
+            Using fs As New IO.FileStream(sTempFile, IO.FileMode.Create)
+                bmpConv.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "2値画像保存")
             Return Nothing
