@@ -1135,7 +1135,8 @@ Namespace Microsoft.Office.Interop.PowerPoint
             End Get
         End Property
 
-        ''' <summary>ppAutoSizeShapeToFitText sizes the shape to its text whenever the text changes.</summary>
+        ''' <summary>ppAutoSizeShapeToFitText fits the shape's height to its text whenever the text changes; word wrap is on,
+        ''' as in a text box PowerPoint adds, so the width stays.</summary>
         Public Property AutoSize As PpAutoSize
             Get
                 Return m_nAutoSize
@@ -1148,8 +1149,7 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
         Friend Sub FitText()
             If m_nAutoSize <> PpAutoSize.ppAutoSizeShapeToFitText OrElse m_shp.IsGroup Then Return
-            Dim sz As SizeF = SlideRenderer.MeasureText(Me)
-            m_shp.m_fWidth = sz.Width + 14.4F
+            Dim sz As SizeF = SlideRenderer.MeasureText(Me, m_shp.m_fWidth - 14.4F)
             m_shp.m_fHeight = sz.Height + 7.2F
             m_shp.Changed()
         End Sub

@@ -134,10 +134,10 @@ Namespace Microsoft.Office.Interop.PowerPoint
             Return New System.Drawing.Font(ff, Math.Max(1.0F, txf.m_font.m_fSize), If(txf.m_font.m_bBold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Pixel)
         End Function
 
-        Friend Shared Function MeasureText(ByVal txf As TextFrame) As SizeF
+        Friend Shared Function MeasureText(ByVal txf As TextFrame, ByVal fWidth As Single) As SizeF
             Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp), fnt As System.Drawing.Font = TextFont(txf)
                 g.PageUnit = GraphicsUnit.Pixel
-                Return g.MeasureString(txf.m_sText, fnt)
+                Return g.MeasureString(txf.m_sText, fnt, New SizeF(Math.Max(1.0F, fWidth), 0))
             End Using
         End Function
 

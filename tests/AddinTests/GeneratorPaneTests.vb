@@ -155,21 +155,16 @@ Public Class GeneratorPaneTests
     End Sub
 
     <Fact>
-    Public Sub FaintCharacter_UnionOfThousandsOfDotsIntersectedWithTheText()
-        Dim txb = AddTextBox("かすれ")
-        txb.Select()
+    Public Sub FaintCharacter_StrokesIntersectedWithTheText()
+        AddTextBox("かすれ").Select()
         Dim uc = OpenPane("btnFaintCharacter")
-        SetField(uc, "rbtnCircle", True)
-        SetField(uc, "nudDotNumbers", 5000)
-        Dim sw = Diagnostics.Stopwatch.StartNew()
+        SetField(uc, "nudDotNumbers", 3000)
         Press(uc, "btnOK")
-        Assert.InRange(sw.ElapsedMilliseconds, 0, 10000)
         Assert.Empty(m_host.Messages)
         Assert.Equal(1, Slide.Shapes.Count)
         Dim shp = Slide.Shapes(1)
         Assert.Equal(MsoShapeType.msoFreeform, shp.Type)
-        Assert.InRange(shp.Left, 100, 300)
-        Assert.InRange(shp.Top, 120, 180)
+        Assert.True(New RectangleF(100, 120, 200, 60).Contains(New RectangleF(shp.Left, shp.Top, shp.Width, shp.Height)))
     End Sub
 
     <Fact>
@@ -197,7 +192,18 @@ Public Class GeneratorPaneTests
         DirectCast(uc.Controls.Find("dtpLast", True)(0), DateTimePicker).Value = New Date(2027, 3, 1)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
-        Assert.Equal(3, m_host.App.ActivePresentation.Slides.Count)
+        Dim prs = m_host.App.ActivePresentation
+        Assert.Equal(3, prs.Slides.Count)
+        For n = 1 To 3
+            ' one group a slide (placeholders gone): title, 7 weekday cells, 42 day cells; 2027/01 starts on a Friday
+            Assert.Equal(1, prs.Slides(n).Shapes.Count)
+            Dim grp = prs.Slides(n).Shapes(1)
+            Assert.Equal(20, grp.Left)
+            Assert.Equal(7, grp.GroupItems(1).GroupItems.Count)
+            Assert.Equal(42, grp.GroupItems(2).GroupItems.Count)
+            Assert.Equal("2027/0" & n, grp.GroupItems(3).TextFrame.TextRange.Text)
+        Next
+        Assert.Equal({"", "1", "2"}, {5, 6, 7}.Select(Function(n) prs.Slides(1).Shapes(1).GroupItems(2).GroupItems(n).TextFrame.TextRange.Text))
     End Sub
 
     <Fact>
@@ -220,11 +226,13 @@ Public Class GeneratorPaneTests
     End Sub
 
     <Fact>
-    Public Sub SandPattern_PatternCutsTheDotsFromTheMount()
+    Public Sub SandPattern_PatternCutsTenThousandDotsFromTheMountInSeconds()
         AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnSandPattern")
-        SetField(uc, "nudDotNumbers", 2000)
+        SetField(uc, "nudDotNumbers", 10000)
+        Dim sw = Diagnostics.Stopwatch.StartNew()
         Press(uc, "btnOK")
+        Assert.InRange(sw.ElapsedMilliseconds, 0, 10000)
         Assert.Empty(m_host.Messages)
         Assert.Equal(1, Slide.Shapes.Count)
         Dim res = Slide.Shapes(1)
