@@ -23,10 +23,10 @@ Public Class ImageJobTests
         Return Slide(host).Shapes(Slide(host).Shapes.Count)
     End Function
 
-    ''' <summary>Pumps messages for a while, so the add-in's timers tick.</summary>
-    Private Shared Sub Pump(nMs As Integer)
-        Dim dtEnd As Date = Now.AddMilliseconds(nMs)
-        Do While Now < dtEnd
+    ''' <summary>Pumps messages, so the add-in's timers tick, until done holds (at most 10 s).</summary>
+    Private Shared Sub PumpUntil(done As Func(Of Boolean))
+        Dim dtEnd As Date = Now.AddSeconds(10)
+        Do Until done() OrElse Now > dtEnd
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
@@ -78,7 +78,8 @@ Public Class ImageJobTests
                           Sub(frm)
                               Dim pbx As PictureBox = Ctl(frm, "pbxSource")
                               Dim w As Integer = pbx.Image.Width, h As Integer = pbx.Image.Height
-                              Drag(pbx, New Point(w \ 4, h * 5 \ 8), New Point(w * 3 \ 4, h * 7 \ 8))
+                              ' Dragged up and to the left: the rectangle is the same.
+                              Drag(pbx, New Point(w * 3 \ 4, h * 7 \ 8), New Point(w \ 4, h * 5 \ 8))
                               szCrop = New Size(w * 3 \ 4 - w \ 4 + 1, h * 7 \ 8 - h * 5 \ 8 + 1)
                               CType(Ctl(frm, "ckbxTransparent"), CheckBox).Checked = False
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
@@ -128,7 +129,7 @@ Public Class ImageJobTests
         shp.Fill.ForeColor.RGB = RGB(255, 0, 0)
         shp.Line.Visible = MsoTriState.msoFalse
         host.Click("btnTracePaper")
-        Pump(1500)
+        PumpUntil(Function() Slide(host).Shapes.Count = 0)
         Assert.Empty(host.Messages)
         Assert.Equal(0, Slide(host).Shapes.Count)
         Assert.Equal(MsoTriState.msoFalse, Slide(host).FollowMasterBackground)
@@ -141,7 +142,7 @@ Public Class ImageJobTests
     Public Sub GraphPaperDrawsGreyLinesEveryHalfStepFromTheCentre()
         Dim host As New AddinHost()
         host.Click("btnGraphPaper")
-        Pump(1500)
+        PumpUntil(Function() Slide(host).Shapes.Count = 0)
         Assert.Empty(host.Messages)
         Assert.Equal(0, Slide(host).Shapes.Count)
         Dim bmp As Bitmap = SlidePixels(host)
@@ -159,7 +160,6 @@ Public Class ImageJobTests
         Dim host As New AddinHost()
         Slide(host).Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 90, 60)
         host.Click("btnGraphPaper")
-        Pump(800)
         Assert.Equal({"方眼紙: 図形があるため方眼紙にできません。"}, host.Messages)
         Assert.Equal(1, Slide(host).Shapes.Count)
     End Sub
@@ -186,7 +186,7 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
-    Public Sub BinarySingleLayerUsesTheThresholdSliderAndInsertsTwoColours()
+    Public Sub BinarySingleLayerUsesTheThresholdSliderAndQuickSavesAndReloadsTheResult()
         Dim host As New AddinHost()
         AddPicture(host, Greys({14, 28}, {50, 150, 250}))
         host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
@@ -194,11 +194,15 @@ Public Class ImageJobTests
                               ShowTab(frm, "tbpSingle")
                               Dim trb As TrackBar = Ctl(frm, "trbThresholdSingle")
                               trb.Value = 200
+                              Dim imgBefore As Image = CType(Ctl(frm, "pbxBinary"), PictureBox).Image
                               Raise(trb, "OnScroll", EventArgs.Empty)
-                              Pump(1500)
+                              PumpUntil(Function() CType(Ctl(frm, "pbxBinary"), PictureBox).Image IsNot imgBefore)
+                              ClickCtl(frm, "pbxImageSaveQuick")
+                              ClickCtl(frm, "pbxImageLoadQuick")
+                              Assert.Equal(Color.Black.ToArgb(), CType(CType(Ctl(frm, "pbxSource"), PictureBox).Image, Bitmap).GetPixel(20, 10).ToArgb())
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
-        Assert.Empty(host.Messages)
+        Assert.Equal({"クイック保存: クイック保存しました。"}, host.Messages)
         Dim bmp As Bitmap = PicturePixels(LastShape(host))
         Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
         Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(20, 10).ToArgb())
@@ -310,6 +314,64 @@ Public Class ImageJobTests
         Assert.Equal(New Size(30, 30), bmp.Size)
         Assert.Equal(Color.Green.ToArgb(), bmp.GetPixel(5, 5).ToArgb())
         Assert.Equal(0, bmp.GetPixel(5, 25).A)
+    End Sub
+
+    <Fact>
+    Public Sub BinaryToolReplacesAColourPickedFromThePaletteOfSelectedShapes()
+        Dim host As New AddinHost()
+        Dim lstShapes As New List(Of PowerPoint.Shape) From {AddPicture(host, Greys({14, 28}, {50, 100, 200}))}
+        ' Shape 2 gives the starting colour, shapes 3 on fill the palette.
+        For Each nRGB As Integer In {RGB(255, 0, 0), RGB(50, 50, 50), RGB(0, 255, 0)}
+            lstShapes.Add(Slide(host).Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 300, 300, 20, 20))
+            lstShapes.Last().Fill.ForeColor.RGB = nRGB
+        Next
+        lstShapes(0).Select()
+        lstShapes.Skip(1).ToList().ForEach(Sub(shp) shp.Select(MsoTriState.msoFalse))
+        Dim nBefore As Integer = Slide(host).Shapes.Count
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), Ctl(frm, "pbxColorPaintSingle").BackColor.ToArgb())
+                              ShowTab(frm, "tbpTool")
+                              Dim eLeft As New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)
+                              Raise(Ctl(frm, "pbxColorReplaceSrc"), "OnMouseDown", eLeft)
+                              Dim lstPalette = Ctl(frm, "lblPalette").Parent.Controls.OfType(Of PictureBox)().Where(Function(p) TypeOf p.Tag Is PictureBox).OrderBy(Function(p) p.Left).ToList()
+                              Raise(lstPalette(1), "OnClick", eLeft)
+                              Raise(Ctl(frm, "pbxColorReplaceDest"), "OnMouseDown", eLeft)
+                              ClickCtl(frm, "btnColorReplace")
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Assert.Equal(nBefore + 1, Slide(host).Shapes.Count)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(Color.FromArgb(0, 255, 0).ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(100, 100, 100).ToArgb(), bmp.GetPixel(20, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(200, 200, 200).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub BinaryTopLayerCutsItsAreaFromTheLowerLayersAndFromTheSource()
+        Dim host As New AddinHost()
+        ' Default profile: the top layer (threshold 87) paints only the darkest band.
+        AddPicture(host, Greys({14, 28}, {50, 100, 200}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpAny")
+                              ShowTab(frm, "tbpTool")
+                              ClickCtl(frm, "btnTopLayerColorTransparent")
+                              ClickCtl(frm, "btnSrcImgTrimingByTopLayerColor")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim shapes = Slide(host).Shapes
+        Assert.Equal(3, shapes.Count)
+        Dim shpGroup = shapes(2)
+        Assert.Equal(2, shpGroup.GroupItems.Count)
+        Dim bmp As Bitmap = PicturePixels(shpGroup.GroupItems(1))
+        Assert.Equal(0, bmp.GetPixel(5, 10).A)
+        Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+        bmp = PicturePixels(shapes(3))
+        Assert.Equal(0, bmp.GetPixel(5, 10).A)
+        Assert.Equal(Color.FromArgb(100, 100, 100).ToArgb(), bmp.GetPixel(20, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(200, 200, 200).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
     End Sub
 
     <Fact>
