@@ -156,15 +156,6 @@ Partial Public Class frmImageFilterSimilarColor
             ' Every new layer starts as Basic; Kind holds a LayerKind value as an Integer.
             m_nKind = LayerKind.Basic
         End Sub
-        ''' <summary>
-        ''' レイヤー種別（LayerKind と同じ値）。COLOR_EXTERACTION_MANUAL は LayerKind に相当がなく、
-        ''' これを持つレイヤーは作られない。
-        ''' </summary>
-        Public Enum eKind
-            COLOR_EXTERACTION = LayerKind.Basic
-            EMBOSS = LayerKind.Emboss
-            COLOR_EXTERACTION_MANUAL = LayerKind.Sketch + 1
-        End Enum
 
     End Class
     ''' <summary>

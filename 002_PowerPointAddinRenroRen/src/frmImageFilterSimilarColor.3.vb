@@ -15,8 +15,8 @@ Partial Public Class frmImageFilterSimilarColor
                 If dgvLayer.CurrentRow IsNot Nothing Then
                     Dim lyr As cLayer = dgvLayer.CurrentRow.Tag
                     ' On the layer tab, the colour grid and the binary preview are enabled only
-                    ' for COLOR_EXTERACTION layers.
-                    If lyr.Kind <> cLayer.eKind.COLOR_EXTERACTION Then
+                    ' for colour-extraction (Basic) layers.
+                    If lyr.Kind <> LayerKind.Basic Then
                         dgvColorComponent.Enabled = False
                         pbxBinary.Enabled = False
                     Else
@@ -46,9 +46,9 @@ Partial Public Class frmImageFilterSimilarColor
                 '次の段階で機能制御
                 If dgvLayer.CurrentRow IsNot Nothing Then
                     Dim lyr As cLayer = dgvLayer.CurrentRow.Tag
-                    ' On the colour component tab, both automatic and manual extraction layers
-                    ' allow colour toggling. Any other kind is view-only.
-                    If lyr.Kind = cLayer.eKind.COLOR_EXTERACTION OrElse lyr.Kind = cLayer.eKind.COLOR_EXTERACTION_MANUAL Then
+                    ' On the colour component tab, extraction layers, automatic and manual alike
+                    ' (both Basic), allow colour toggling. Any other kind is view-only.
+                    If lyr.Kind = LayerKind.Basic Then
                         dgvColorComponent.Enabled = True
                         pbxBinary.Enabled = True
                     Else
@@ -113,7 +113,7 @@ Partial Public Class frmImageFilterSimilarColor
     ''' Builds a layer row without selecting it. The caller chooses whether to move the current
     ''' cell.
     ''' </summary>
-    Private Sub AddLayer(ByVal bmpSrc As Bitmap, ByVal lstColors As List(Of Color), ByVal nKind As cLayer.eKind)
+    Private Sub AddLayer(ByVal bmpSrc As Bitmap, ByVal lstColors As List(Of Color), ByVal nKind As LayerKind)
         Dim lyrSrc As cLayer
         lyrSrc = New cLayer(bmpSrc, lstColors)
         lyrSrc.Kind = nKind
@@ -122,7 +122,7 @@ Partial Public Class frmImageFilterSimilarColor
         row.CreateCells(Me.dgvLayer)
         row.Cells(0).Value = MakeThumbnail(bmpSrc)
         Dim strLayerText As String = "レイヤー" & (Me.dgvLayer.Rows.Count + 1)
-        If nKind <> cLayer.eKind.COLOR_EXTERACTION Then
+        If nKind <> LayerKind.Basic Then
             strLayerText &= "*"
         End If
         row.Cells(1).Value = strLayerText
@@ -467,11 +467,11 @@ Partial Public Class frmImageFilterSimilarColor
             pbxBinary.Image = Nothing
         Else
             ' Names are renumbered from 1 after removal. A trailing "*" marks any layer whose kind
-            ' is not COLOR_EXTERACTION, the same rule AddLayer uses.
+            ' is not Basic, the same rule AddLayer uses.
             For i As Integer = 0 To dgvLayer.Rows.Count - 1
                 Dim lyr As cLayer = dgvLayer.Rows(i).Tag
                 Dim strLayerText As String = "レイヤー" & (i + 1)
-                If lyr.Kind <> cLayer.eKind.COLOR_EXTERACTION Then
+                If lyr.Kind <> LayerKind.Basic Then
                     strLayerText &= "*"
                 End If
                 dgvLayer.Rows(i).Cells(1).Value = strLayerText
@@ -610,7 +610,7 @@ Partial Public Class frmImageFilterSimilarColor
         'レイヤーに加える
         Me.p_bmpAlt.ResetBmps(bmpCombine)
         Dim lstColors As List(Of Color) = CreateColorList(bmpCombine, 0, 0, bmpCombine.Width - 1, bmpCombine.Height - 1)
-        AddLayer(New Bitmap(bmpCombine), lstColors, cLayer.eKind.EMBOSS)
+        AddLayer(New Bitmap(bmpCombine), lstColors, LayerKind.Emboss)
         ' The newly added layer is selected.
         Me.dgvLayer.CurrentCell = Me.dgvLayer.Rows(Me.dgvLayer.Rows.Count - 1).Cells(0)
     End Sub
