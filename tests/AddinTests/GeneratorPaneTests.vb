@@ -277,6 +277,56 @@ Public Class GeneratorPaneTests
         Assert.Same(shp, m_host.App.ActiveWindow.Selection.ShapeRange(1))
     End Sub
 
+    <Fact>
+    Public Sub Spiral_ShapeSourceChainsHalfFramesAndFitsTheSlide()
+        Dim shp = AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 200, 200)
+        shp.Select()
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "rbtnSrcShape", True)
+        SetField(uc, "nudTimes", 3)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        ' the source is gone; six half frames grouped, too tall for the slide, so fitted at the top left
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim grp = Slide.Shapes(1)
+        Assert.Equal(6, grp.GroupItems.Count)
+        Dim prs = m_host.App.ActivePresentation
+        Assert.Equal({0.0F, 0.0F}, {grp.Left, grp.Top})
+        Assert.True(grp.Width <= prs.PageSetup.SlideWidth + 0.01 AndAlso grp.Height <= prs.PageSetup.SlideHeight + 0.01)
+    End Sub
+
+    <Fact>
+    Public Sub Spiral_ThreeDViewFlattensTheArcCoil()
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "rbtn3D", True)
+        SetField(uc, "nudRadius", 30)
+        SetField(uc, "nudTimes", 3)
+        SetField(uc, "nudAngleView", 45)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        Dim grp = Slide.Shapes(1)
+        ' a left and a right half a turn, the right one squashed by the view (45 / 90), in the same circle box
+        Assert.Equal(6, grp.GroupItems.Count)
+        For n = 1 To 5 Step 2
+            Assert.Equal(grp.GroupItems(n).Left, grp.GroupItems(n + 1).Left, 2)
+            Assert.Equal(grp.GroupItems(n).Height / 2, grp.GroupItems(n + 1).Height, 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Kaleidoscope_HalfTurnGroupsCopiesOverHalfACircle()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 300, 100, 40, 100).Select()
+        Dim uc = OpenPane("btnKaleidoscope")
+        SetField(uc, "nudTimes", 8)
+        SetField(uc, "rbtnRotateHalf", True)
+        SetField(uc, "rbtnGroup", True)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim grp = Slide.Shapes(1)
+        Assert.Equal({0.0F, 45.0F, 90.0F, 135.0F}, Enumerable.Range(1, grp.GroupItems.Count).Select(Function(n) grp.GroupItems(n).Rotation).ToArray())
+    End Sub
+
     ' ---- each pane's own input check ----
 
     ''' <summary>The pane showed only this message and left the slide with this many shapes.</summary>
