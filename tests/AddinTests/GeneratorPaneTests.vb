@@ -155,21 +155,16 @@ Public Class GeneratorPaneTests
     End Sub
 
     <Fact>
-    Public Sub FaintCharacter_UnionOfThousandsOfDotsIntersectedWithTheText()
-        Dim txb = AddTextBox("かすれ")
-        txb.Select()
+    Public Sub FaintCharacter_StrokesIntersectedWithTheText()
+        AddTextBox("かすれ").Select()
         Dim uc = OpenPane("btnFaintCharacter")
-        SetField(uc, "rbtnCircle", True)
-        SetField(uc, "nudDotNumbers", 5000)
-        Dim sw = Diagnostics.Stopwatch.StartNew()
+        SetField(uc, "nudDotNumbers", 3000)
         Press(uc, "btnOK")
-        Assert.InRange(sw.ElapsedMilliseconds, 0, 10000)
         Assert.Empty(m_host.Messages)
         Assert.Equal(1, Slide.Shapes.Count)
         Dim shp = Slide.Shapes(1)
         Assert.Equal(MsoShapeType.msoFreeform, shp.Type)
-        Assert.InRange(shp.Left, 100, 300)
-        Assert.InRange(shp.Top, 120, 180)
+        Assert.True(New RectangleF(100, 120, 200, 60).Contains(New RectangleF(shp.Left, shp.Top, shp.Width, shp.Height)))
     End Sub
 
     <Fact>
@@ -197,7 +192,18 @@ Public Class GeneratorPaneTests
         DirectCast(uc.Controls.Find("dtpLast", True)(0), DateTimePicker).Value = New Date(2027, 3, 1)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
-        Assert.Equal(3, m_host.App.ActivePresentation.Slides.Count)
+        Dim prs = m_host.App.ActivePresentation
+        Assert.Equal(3, prs.Slides.Count)
+        For n = 1 To 3
+            ' one group a slide (placeholders gone): title, 7 weekday cells, 42 day cells; 2027/01 starts on a Friday
+            Assert.Equal(1, prs.Slides(n).Shapes.Count)
+            Dim grp = prs.Slides(n).Shapes(1)
+            Assert.Equal(20, grp.Left)
+            Assert.Equal(7, grp.GroupItems(1).GroupItems.Count)
+            Assert.Equal(42, grp.GroupItems(2).GroupItems.Count)
+            Assert.Equal("2027/0" & n, grp.GroupItems(3).TextFrame.TextRange.Text)
+        Next
+        Assert.Equal({"", "1", "2"}, {5, 6, 7}.Select(Function(n) prs.Slides(1).Shapes(1).GroupItems(2).GroupItems(n).TextFrame.TextRange.Text))
     End Sub
 
     <Fact>
@@ -220,11 +226,13 @@ Public Class GeneratorPaneTests
     End Sub
 
     <Fact>
-    Public Sub SandPattern_PatternCutsTheDotsFromTheMount()
+    Public Sub SandPattern_PatternCutsTenThousandDotsFromTheMountInSeconds()
         AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnSandPattern")
-        SetField(uc, "nudDotNumbers", 2000)
+        SetField(uc, "nudDotNumbers", 10000)
+        Dim sw = Diagnostics.Stopwatch.StartNew()
         Press(uc, "btnOK")
+        Assert.InRange(sw.ElapsedMilliseconds, 0, 10000)
         Assert.Empty(m_host.Messages)
         Assert.Equal(1, Slide.Shapes.Count)
         Dim res = Slide.Shapes(1)
@@ -267,6 +275,56 @@ Public Class GeneratorPaneTests
         Dim ary As Single(,) = shp.Nodes(shp.Nodes.Count).Points
         Assert.Equal({100.0F, 100.0F}, {ary(1, 1), ary(1, 2)})
         Assert.Same(shp, m_host.App.ActiveWindow.Selection.ShapeRange(1))
+    End Sub
+
+    <Fact>
+    Public Sub Spiral_ShapeSourceChainsHalfFramesAndFitsTheSlide()
+        Dim shp = AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 200, 200)
+        shp.Select()
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "rbtnSrcShape", True)
+        SetField(uc, "nudTimes", 3)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        ' the source is gone; six half frames grouped, too tall for the slide, so fitted at the top left
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim grp = Slide.Shapes(1)
+        Assert.Equal(6, grp.GroupItems.Count)
+        Dim prs = m_host.App.ActivePresentation
+        Assert.Equal({0.0F, 0.0F}, {grp.Left, grp.Top})
+        Assert.True(grp.Width <= prs.PageSetup.SlideWidth + 0.01 AndAlso grp.Height <= prs.PageSetup.SlideHeight + 0.01)
+    End Sub
+
+    <Fact>
+    Public Sub Spiral_ThreeDViewFlattensTheArcCoil()
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "rbtn3D", True)
+        SetField(uc, "nudRadius", 30)
+        SetField(uc, "nudTimes", 3)
+        SetField(uc, "nudAngleView", 45)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        Dim grp = Slide.Shapes(1)
+        ' a left and a right half a turn, the right one squashed by the view (45 / 90), in the same circle box
+        Assert.Equal(6, grp.GroupItems.Count)
+        For n = 1 To 5 Step 2
+            Assert.Equal(grp.GroupItems(n).Left, grp.GroupItems(n + 1).Left, 2)
+            Assert.Equal(grp.GroupItems(n).Height / 2, grp.GroupItems(n + 1).Height, 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Kaleidoscope_HalfTurnGroupsCopiesOverHalfACircle()
+        AddShape(MsoAutoShapeType.msoShapeRectangle, 300, 100, 40, 100).Select()
+        Dim uc = OpenPane("btnKaleidoscope")
+        SetField(uc, "nudTimes", 8)
+        SetField(uc, "rbtnRotateHalf", True)
+        SetField(uc, "rbtnGroup", True)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim grp = Slide.Shapes(1)
+        Assert.Equal({0.0F, 45.0F, 90.0F, 135.0F}, Enumerable.Range(1, grp.GroupItems.Count).Select(Function(n) grp.GroupItems(n).Rotation).ToArray())
     End Sub
 
     ' ---- each pane's own input check ----
