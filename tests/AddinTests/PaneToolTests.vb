@@ -67,6 +67,15 @@ Public Class PaneToolTests
         FilledRect.Fill.ForeColor.RGB = nColor
     End Function
 
+    ''' <summary>X and Y of every node of the shape.</summary>
+    Private Shared Function NodePoints(shp As PowerPoint.Shape) As List(Of PointF)
+        Dim lst As New List(Of PointF)
+        For Each nd As PowerPoint.ShapeNode In shp.Nodes
+            lst.Add(New PointF(nd.Points(1, 1), nd.Points(1, 2)))
+        Next
+        Return lst
+    End Function
+
     Private Shared Sub AssertBox(fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single, shp As PowerPoint.Shape)
         Assert.Equal({fLeft, fTop, fWidth, fHeight}, {shp.Left, shp.Top, shp.Width, shp.Height}, New SingleNear())
     End Sub
@@ -242,12 +251,9 @@ Public Class PaneToolTests
         Assert.Equal(MsoShapeType.msoFreeform, shp.Type)
         AssertBox(100, 100, 100, 60, shp)
         ' The outer outline and the hole cut 5 pt inside it.
-        Dim lstX As New List(Of Single), lstY As New List(Of Single)
-        For Each nd As PowerPoint.ShapeNode In shp.Nodes
-            lstX.Add(nd.Points(1, 1)) : lstY.Add(nd.Points(1, 2))
-        Next
-        Assert.Contains(105.0F, lstX) : Assert.Contains(195.0F, lstX)
-        Assert.Contains(105.0F, lstY) : Assert.Contains(155.0F, lstY)
+        Dim lst = NodePoints(shp)
+        Assert.Contains(New PointF(105, 105), lst)
+        Assert.Contains(New PointF(195, 155), lst)
     End Sub
 
     <Fact>
@@ -546,6 +552,37 @@ Public Class PaneToolTests
         Shapes.AddLine(100, 100, 200, 150).Select()
         Dim uc = OpenPane("btnSliceByRadial")
         AssertRefused(uc, "btnOK", "リージョン: 線は指定できません。")
+    End Sub
+
+#End Region
+
+#Region "枠化の規則"
+
+    <Fact>
+    Public Sub MakeFrameshape_RotatedShapeGetsTheHoleOnItsVisibleCentre()
+        Dim shp = Rect(100, 100, 100, 60)
+        shp.Rotation = 90
+        Dim shpFrame = PowerPointAddinRenroRen.cShapeUtil.MakeFrameshape(shp, 5)
+        Assert.Equal(1, Shapes.Count)
+        AssertBox(120, 80, 60, 100, shpFrame)
+        Dim lst = NodePoints(shpFrame)
+        Assert.Contains(lst, Function(p) Math.Abs(p.X - 125) < 0.05 AndAlso Math.Abs(p.Y - 85) < 0.05)
+        Assert.Contains(lst, Function(p) Math.Abs(p.X - 175) < 0.05 AndAlso Math.Abs(p.Y - 175) < 0.05)
+    End Sub
+
+    ''' <summary>A line drawn from top right to bottom left (flipped) becomes a bar along that diagonal.</summary>
+    <Fact>
+    Public Sub MakeFrameshapeLine_FlippedLineGivesABarAlongItsDiagonal()
+        Dim shpLine = Shapes.AddLine(200, 100, 100, 200)
+        Dim shpBar = PowerPointAddinRenroRen.cShapeUtil.MakeFrameshapeLine(shpLine, 6)
+        Assert.Equal(1, Shapes.Count)
+        Assert.Equal(100.0F, shpBar.Left, 1)
+        Assert.Equal(100.0F, shpBar.Top, 1)
+        Dim lst = NodePoints(shpBar)
+        ' The topmost corner is at the right, the lowest at the left.
+        Dim ptTop = lst.OrderBy(Function(p) p.Y).First()
+        Dim ptBottom = lst.OrderBy(Function(p) p.Y).Last()
+        Assert.True(ptTop.X > 190 AndAlso ptBottom.X < 110, ptTop.ToString() & " " & ptBottom.ToString())
     End Sub
 
 #End Region
