@@ -33,15 +33,15 @@ Friend Module FormDriver
         Raise(ctrl, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, ptTo.X, ptTo.Y, 0))
     End Sub
 
-    ''' <summary>Moves a track bar as a user's drag does, then lets its timer run.</summary>
+    ''' <summary>Moves a track bar as a user's drag does, then lets the form's timers apply it.</summary>
     Public Sub Slide(frm As Form, sName As String, nValue As Integer)
         Dim trb As TrackBar = Ctl(frm, sName)
         trb.Value = nValue
         Raise(trb, "OnScroll", EventArgs.Empty)
-        Pump(1500)
+        Settle(frm)
     End Sub
 
-    ''' <summary>Pumps messages for a while, so that the form's timers run.</summary>
+    ''' <summary>Pumps messages for a while.</summary>
     Public Sub Pump(nMilliseconds As Integer)
         Dim dtEnd As Date = Now.AddMilliseconds(nMilliseconds)
         Do While Now < dtEnd
@@ -50,18 +50,20 @@ Friend Module FormDriver
         Loop
     End Sub
 
-    ''' <summary>Pumps messages until the form's background workers have finished and their results are handled.</summary>
-    Public Sub WaitWorkers(frm As Form)
-        Dim lstWorkers As New List(Of ComponentModel.BackgroundWorker)
+    ''' <summary>Pumps messages until the form's background workers and timers have all finished and their results are handled.</summary>
+    Public Sub Settle(frm As Form)
+        Dim lstBusy As New List(Of Func(Of Boolean))
         For Each fi In frm.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            If fi.FieldType Is GetType(ComponentModel.BackgroundWorker) Then lstWorkers.Add(fi.GetValue(frm))
+            Dim obj As Object = fi.GetValue(frm)
+            If TypeOf obj Is ComponentModel.BackgroundWorker Then lstBusy.Add(Function() CType(obj, ComponentModel.BackgroundWorker).IsBusy)
+            If TypeOf obj Is Timer Then lstBusy.Add(Function() CType(obj, Timer).Enabled)
         Next
         Dim dtEnd As Date = Now.AddSeconds(60)
         Dim nIdle As Integer = 0
         Do While nIdle < 20 AndAlso Now < dtEnd
             Application.DoEvents()
             Threading.Thread.Sleep(10)
-            If lstWorkers.Exists(Function(w) w IsNot Nothing AndAlso w.IsBusy) Then nIdle = 0 Else nIdle += 1
+            If lstBusy.Exists(Function(f) f()) Then nIdle = 0 Else nIdle += 1
         Loop
     End Sub
 

@@ -32,7 +32,7 @@ Public Class SimilarColorTests
     Private Shared Sub MajorColourLayers(frm As Form)
         CType(Ctl(frm, "ckbxLayerSingleGeneral"), CheckBox).Checked = False
         ClickCtl(frm, "pbxAutoStart")
-        WaitWorkers(frm)
+        Settle(frm)
     End Sub
 
     <Fact>
@@ -44,7 +44,7 @@ Public Class SimilarColorTests
                           Sub(frm)
                               ClickCtl(frm, "pbxBinaryInsertToSlide")
                               Drag(Ctl(frm, "pbxSource"), New Point(2, 2), New Point(10, 10))
-                              WaitWorkers(frm)
+                              Settle(frm)
                               Assert.Equal(1, Layers(frm).Rows.Count)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
@@ -86,13 +86,13 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
-                              WaitWorkers(frm)
+                              Settle(frm)
                               CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = Ctl(frm, "tbpColorComponent")
                               Dim dgvColours As DataGridView = Ctl(frm, "dgvColorComponent")
                               Assert.Equal(2, dgvColours.Rows.Count)
                               ' Navy off: the layer is drawn again without it.
                               dgvColours(0, 1).Value = False
-                              WaitWorkers(frm)
+                              Settle(frm)
                               Assert.Equal(s_clRed.ToArgb(), Shown(frm).GetPixel(5, 10).ToArgb())
                               Assert.NotEqual(s_clNavy.ToArgb(), Shown(frm).GetPixel(35, 10).ToArgb())
                               ' Red to navy inside the dragged area only.
@@ -120,7 +120,7 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               ClickCtl(frm, sButton)
-                              WaitWorkers(frm)
+                              Settle(frm)
                               Assert.Equal("レイヤー1*", Layers(frm).Rows(0).Cells(1).Value)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
@@ -231,10 +231,10 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
-                              WaitWorkers(frm)
+                              Settle(frm)
                               CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = Ctl(frm, "tbpColorComponent")
                               CType(Ctl(frm, "dgvColorComponent"), DataGridView)(0, 1).Value = False
-                              WaitWorkers(frm)
+                              Settle(frm)
                               AnswerFileDialog(sFile)
                               ClickCtl(frm, "pbxProjectSave")
                           End Sub)
