@@ -20,6 +20,11 @@ Public Class SimilarColorTests
         Return bmp
     End Function
 
+    ''' <summary>The quick file the ribbon hands the form (%APPDATA%\WeOfficeAddin\PowerPoint\QuickFile.png).</summary>
+    Private Shared Function QuickFile() As String
+        Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "WeOfficeAddin", "PowerPoint", "QuickFile.png")
+    End Function
+
     Private Shared Function Layers(frm As Form) As DataGridView
         Return CType(Ctl(frm, "dgvLayer"), DataGridView)
     End Function
@@ -184,8 +189,7 @@ Public Class SimilarColorTests
     Public Sub QuickSaveAndQuickLoad()
         Dim host As New AddinHost()
         AddPicture(host, TwoColours())
-        Dim sQuick As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "WeOfficeAddin", "PowerPoint", "QuickFile.png")
-        IO.File.Delete(sQuick)
+        IO.File.Delete(QuickFile())
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               ClickCtl(frm, "pbxImageLoadQuick")
@@ -257,21 +261,28 @@ Public Class SimilarColorTests
     End Sub
 
     <Fact>
-    Public Sub WholePreviewInsertsTheResult()
+    Public Sub WholePreviewRefusesAnUnknownExtensionQuickSavesAndInsertsTheResult()
         Dim host As New AddinHost()
         AddPicture(host, TwoColours())
+        IO.File.Delete(QuickFile())
         Dim nBefore As Integer = host.App.ActiveWindow.View.Slide.Shapes.Count
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               MajorColourLayers(frm)
                               AddinHost.WhenShown("frmImageFilterPreviewWhole",
                                         Sub(dlg)
+                                            AnswerFileDialog(IO.Path.Combine(IO.Path.GetTempPath(), "preview.txt"))
+                                            ClickCtl(dlg, "pbxImageSave")
+                                            ClickCtl(dlg, "pbxImageSaveQuick")
                                             ClickCtl(dlg, "pbxBinaryInsertToSlide")
                                             Raise(Ctl(dlg, "pbxSource"), "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                         End Sub)
                               ClickCtl(frm, "pbxPreviewWholeImage")
                           End Sub)
-        Assert.Equal({"スライドへ挿入: スライドへ挿入しました。", CLOSE_PROMPT}, host.Messages)
+        Assert.Equal({"画像保存: 対応していない画像フォーマットです。", "クイック保存: クイック保存しました。", "スライドへ挿入: スライドへ挿入しました。", CLOSE_PROMPT}, host.Messages)
+        Using bmpQuick As New Bitmap(QuickFile())
+            Assert.Equal(s_clNavy.ToArgb(), bmpQuick.GetPixel(35, 10).ToArgb())
+        End Using
         Assert.Equal(nBefore + 1, host.App.ActiveWindow.View.Slide.Shapes.Count)
         Dim bmp As Bitmap = PicturePixels(LastShape(host))
         Assert.Equal(s_clRed.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
