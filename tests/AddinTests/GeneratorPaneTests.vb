@@ -327,6 +327,73 @@ Public Class GeneratorPaneTests
         Assert.Equal({0.0F, 45.0F, 90.0F, 135.0F}, Enumerable.Range(1, grp.GroupItems.Count).Select(Function(n) grp.GroupItems(n).Rotation).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub RotationCopy_HalfTurnDeletesTheRedMarkedPieces()
+        Dim shpKeep = AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 100, 20, 40)
+        Dim shpMark = AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 140, 20, 40)
+        shpMark.Select()
+        Dim uc = OpenPane("btnRotationCopy")
+        Press(uc, "btnDeleteColorSet")
+        shpKeep.Select()
+        shpMark.Select(MsoTriState.msoFalse)
+        SetField(uc, "nudAngle", 30)
+        Press(uc, "btnCopyRotateHalf")
+        Assert.Empty(m_host.Messages)
+        ' the group and 5 copies up to 150 degrees are opened, the red pieces deleted, the others kept
+        ' turned about the group's centre (110, 140)
+        Assert.Equal(6, Slide.Shapes.Count)
+        For n = 1 To 6
+            Dim shp = Slide.Shapes(n)
+            Assert.Equal((n - 1) * 30.0F, shp.Rotation)
+            Dim a As Double = shp.Rotation * Math.PI / 180
+            Assert.Equal(110 + 20 * Math.Sin(a), shp.Left + 10, 2)
+            Assert.Equal(140 - 20 * Math.Cos(a), shp.Top + 20, 2)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Curve_LocalCurveIsAddedThroughTheDots()
+        SelectDots({New PointF(100, 100), New PointF(200, 120), New PointF(150, 200), New PointF(120, 160)})
+        Press(OpenPane("btnCurve"), "btnLocal")
+        Assert.Empty(m_host.Messages)
+        Dim shp = Slide.Shapes(1)
+        ' 4 dots and the closing one padded to 7 points (3n + 1)
+        Assert.Equal(7, shp.Nodes.Count)
+        Dim ary As Single(,) = shp.Nodes(5).Points
+        Assert.Equal({100.0F, 100.0F}, {ary(1, 1), ary(1, 2)})
+    End Sub
+
+    <Fact>
+    Public Sub Calendar_MemoStyleMakesDayCellsFromTheTemplatePair()
+        Dim shpDay = AddShape(MsoAutoShapeType.msoShapeRectangle, 20, 40, 40, 20)
+        Dim shpMemo = AddShape(MsoAutoShapeType.msoShapeRectangle, 20, 60, 40, 30)
+        shpDay.Select()
+        shpMemo.Select(MsoTriState.msoFalse)
+        Dim uc = OpenPane("btnCalendar")
+        SetField(uc, "cbxStyle", 2)
+        SetField(uc, "txbMemoInitValue", "メモ")
+        DirectCast(uc.Controls.Find("dtpFirst", True)(0), DateTimePicker).Value = New Date(2027, 2, 1)
+        DirectCast(uc.Controls.Find("dtpLast", True)(0), DateTimePicker).Value = New Date(2027, 2, 1)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        Assert.Equal(1, Slide.Shapes.Count)
+        Dim lstTexts As New List(Of String)
+        Dim addTexts As Action(Of PowerPoint.Shape) = Nothing
+        addTexts = Sub(shp)
+                       If shp.Type = MsoShapeType.msoGroup Then
+                           For Each m As PowerPoint.Shape In shp.GroupItems : addTexts(m) : Next
+                       Else
+                           lstTexts.Add(shp.TextFrame.TextRange.Text)
+                       End If
+                   End Sub
+        addTexts(Slide.Shapes(1))
+        ' 2027/02 has 28 days, each with its memo
+        Assert.Contains("2027/02", lstTexts)
+        Assert.Contains("28", lstTexts)
+        Assert.DoesNotContain("29", lstTexts)
+        Assert.Equal(28, lstTexts.Where(Function(t) t = "メモ").Count())
+    End Sub
+
     ' ---- each pane's own input check ----
 
     ''' <summary>The pane showed only this message and left the slide with this many shapes.</summary>
