@@ -20,6 +20,11 @@ Public Class SimilarColorTests
         Return bmp
     End Function
 
+    ''' <summary>The quick file the ribbon hands the form (%APPDATA%\WeOfficeAddin\PowerPoint\QuickFile.png).</summary>
+    Private Shared Function QuickFile() As String
+        Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "WeOfficeAddin", "PowerPoint", "QuickFile.png")
+    End Function
+
     Private Shared Function Layers(frm As Form) As DataGridView
         Return CType(Ctl(frm, "dgvLayer"), DataGridView)
     End Function
@@ -32,7 +37,7 @@ Public Class SimilarColorTests
     Private Shared Sub MajorColourLayers(frm As Form)
         CType(Ctl(frm, "ckbxLayerSingleGeneral"), CheckBox).Checked = False
         ClickCtl(frm, "pbxAutoStart")
-        WaitWorkers(frm)
+        Settle(frm)
     End Sub
 
     <Fact>
@@ -44,7 +49,7 @@ Public Class SimilarColorTests
                           Sub(frm)
                               ClickCtl(frm, "pbxBinaryInsertToSlide")
                               Drag(Ctl(frm, "pbxSource"), New Point(2, 2), New Point(10, 10))
-                              WaitWorkers(frm)
+                              Settle(frm)
                               Assert.Equal(1, Layers(frm).Rows.Count)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
@@ -86,13 +91,13 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
-                              WaitWorkers(frm)
+                              Settle(frm)
                               CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = Ctl(frm, "tbpColorComponent")
                               Dim dgvColours As DataGridView = Ctl(frm, "dgvColorComponent")
                               Assert.Equal(2, dgvColours.Rows.Count)
                               ' Navy off: the layer is drawn again without it.
                               dgvColours(0, 1).Value = False
-                              WaitWorkers(frm)
+                              Settle(frm)
                               Assert.Equal(s_clRed.ToArgb(), Shown(frm).GetPixel(5, 10).ToArgb())
                               Assert.NotEqual(s_clNavy.ToArgb(), Shown(frm).GetPixel(35, 10).ToArgb())
                               ' Red to navy inside the dragged area only.
@@ -120,7 +125,7 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               ClickCtl(frm, sButton)
-                              WaitWorkers(frm)
+                              Settle(frm)
                               Assert.Equal("レイヤー1*", Layers(frm).Rows(0).Cells(1).Value)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
@@ -184,8 +189,7 @@ Public Class SimilarColorTests
     Public Sub QuickSaveAndQuickLoad()
         Dim host As New AddinHost()
         AddPicture(host, TwoColours())
-        Dim sQuick As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "WeOfficeAddin", "PowerPoint", "QuickFile.png")
-        IO.File.Delete(sQuick)
+        IO.File.Delete(QuickFile())
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               ClickCtl(frm, "pbxImageLoadQuick")
@@ -231,10 +235,10 @@ Public Class SimilarColorTests
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
-                              WaitWorkers(frm)
+                              Settle(frm)
                               CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = Ctl(frm, "tbpColorComponent")
                               CType(Ctl(frm, "dgvColorComponent"), DataGridView)(0, 1).Value = False
-                              WaitWorkers(frm)
+                              Settle(frm)
                               AnswerFileDialog(sFile)
                               ClickCtl(frm, "pbxProjectSave")
                           End Sub)
@@ -257,21 +261,28 @@ Public Class SimilarColorTests
     End Sub
 
     <Fact>
-    Public Sub WholePreviewInsertsTheResult()
+    Public Sub WholePreviewRefusesAnUnknownExtensionQuickSavesAndInsertsTheResult()
         Dim host As New AddinHost()
         AddPicture(host, TwoColours())
+        IO.File.Delete(QuickFile())
         Dim nBefore As Integer = host.App.ActiveWindow.View.Slide.Shapes.Count
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
                           Sub(frm)
                               MajorColourLayers(frm)
                               AddinHost.WhenShown("frmImageFilterPreviewWhole",
                                         Sub(dlg)
+                                            AnswerFileDialog(IO.Path.Combine(IO.Path.GetTempPath(), "preview.txt"))
+                                            ClickCtl(dlg, "pbxImageSave")
+                                            ClickCtl(dlg, "pbxImageSaveQuick")
                                             ClickCtl(dlg, "pbxBinaryInsertToSlide")
                                             Raise(Ctl(dlg, "pbxSource"), "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
                                         End Sub)
                               ClickCtl(frm, "pbxPreviewWholeImage")
                           End Sub)
-        Assert.Equal({"スライドへ挿入: スライドへ挿入しました。", CLOSE_PROMPT}, host.Messages)
+        Assert.Equal({"画像保存: 対応していない画像フォーマットです。", "クイック保存: クイック保存しました。", "スライドへ挿入: スライドへ挿入しました。", CLOSE_PROMPT}, host.Messages)
+        Using bmpQuick As New Bitmap(QuickFile())
+            Assert.Equal(s_clNavy.ToArgb(), bmpQuick.GetPixel(35, 10).ToArgb())
+        End Using
         Assert.Equal(nBefore + 1, host.App.ActiveWindow.View.Slide.Shapes.Count)
         Dim bmp As Bitmap = PicturePixels(LastShape(host))
         Assert.Equal(s_clRed.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
