@@ -141,12 +141,21 @@ Public Class GeneratorPaneTests
         SetField(uc, "ckbxTriple", True)
         SetField(uc, "nudWeight1", 6)
         SetField(uc, "nudWeight2", 12)
+        ' the front colour from the palette (frmColorSelecter) that the button opens: the swatch in row 1, column 6
+        Press(uc, "btnColorFront")
+        Dim frmPalette As Form = Application.OpenForms.OfType(Of PowerPointAddinRenroRen.frmColorSelecter)().Single()
+        Dim pbxSwatch As Control = frmPalette.Controls.Find("tpColor", True)(0).GetChildAtPoint(New Point(5 * 18 + 6, 6))
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pbxSwatch, {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+        Assert.False(frmPalette.Visible)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
         Assert.Equal(1, Slide.Shapes.Count)
         Dim grp = Slide.Shapes(1)
         Assert.Equal(3, grp.GroupItems.Count)
         Assert.Equal({12.0F, 6.0F}, {grp.GroupItems(1).TextFrame2.TextRange.Font.Line.Weight, grp.GroupItems(2).TextFrame2.TextRange.Font.Line.Weight})
+        Dim clSwatch As Color = pbxSwatch.BackColor
+        Assert.NotEqual(Color.Black.ToArgb(), clSwatch.ToArgb())
+        Assert.Equal({0, RGB(clSwatch.R, clSwatch.G, clSwatch.B)}, {grp.GroupItems(1).TextFrame2.TextRange.Font.Line.ForeColor.RGB, grp.GroupItems(2).TextFrame2.TextRange.Font.Line.ForeColor.RGB})
         Assert.Same(txb, grp.GroupItems(3))
         For n = 1 To 2
             Assert.Equal(txb.Left, grp.GroupItems(n).Left, 3)
@@ -206,10 +215,15 @@ Public Class GeneratorPaneTests
         Assert.Equal({"", "1", "2"}, {5, 6, 7}.Select(Function(n) prs.Slides(1).Shapes(1).GroupItems(2).GroupItems(n).TextFrame.TextRange.Text))
     End Sub
 
-    <Fact>
-    Public Sub SandPattern_FigureGroupsTheDotsOnTheMount()
+    <Theory>
+    <InlineData("rbtnPatternSurface")>
+    <InlineData("rbtnPatternDiagonal")>
+    <InlineData("rbtnPatternConcentric")>
+    <InlineData("rbtnPatternTop")>
+    Public Sub SandPattern_FigureGroupsTheDotsOnTheMount(sDistribution As String)
         AddShape(MsoAutoShapeType.msoShapeRectangle, 50, 60, 300, 200).Select()
         Dim uc = OpenPane("btnSandPattern")
+        SetField(uc, sDistribution, True)
         SetField(uc, "rbtnFormFigure", True)
         SetField(uc, "rbtnLengthFixed", True)
         SetField(uc, "nudDotNumbers", 500)
