@@ -365,7 +365,7 @@ Partial Public Class RibbonWe
         Dim uc As New ucFaintCharacter()
         Dim UserPaneNext As Microsoft.Office.Tools.CustomTaskPane
 
-        UserPaneNext = Globals.ThisAddIn.CustomTaskPanes.Add(uc, "袋文字")
+        UserPaneNext = Globals.ThisAddIn.CustomTaskPanes.Add(uc, "かすれ文字")
         UserPaneNext.Visible = True
 
     End Sub

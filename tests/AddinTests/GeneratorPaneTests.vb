@@ -167,6 +167,7 @@ Public Class GeneratorPaneTests
     Public Sub FaintCharacter_StrokesIntersectedWithTheText()
         AddTextBox("かすれ").Select()
         Dim uc = OpenPane("btnFaintCharacter")
+        Assert.Equal("かすれ文字", m_host.AddIn.CustomTaskPanes(m_host.AddIn.CustomTaskPanes.Count - 1).Title)
         SetField(uc, "nudDotNumbers", 3000)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
