@@ -454,10 +454,10 @@ Public Class GeneratorPaneTests
     End Sub
 
     <Fact>
-    Public Sub Curve_RegenerationNeedsThreeNPlusOneDots()
-        SelectDots(Enumerable.Range(0, 5).Select(Function(n) New PointF(10 + n * 20, 10)).ToArray())
-        Press(OpenPane("btnCurve"), "btnBuildCurveShape")
-        AssertRefused("曲線図形再生: 選択したポイントは曲線図形の条件を満たしていません。", 5)
+    Public Sub Curve_ACurveNeedsTwoDots()
+        SelectDots({New PointF(10, 10)})
+        Press(OpenPane("btnCurve"), "btnAllPass")
+        AssertRefused("図形選択: 図形を2つ選択して下さい。", 1)
     End Sub
 
     <Theory>
