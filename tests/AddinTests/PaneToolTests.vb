@@ -41,8 +41,8 @@ Public Class PaneToolTests
         Return shp
     End Function
 
-    Private Function Rect(fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single) As PowerPoint.Shape
-        Return AddShape(MsoAutoShapeType.msoShapeRectangle, fLeft, fTop, fWidth, fHeight)
+    Private Function Rect(fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single, Optional bSelect As Boolean = True) As PowerPoint.Shape
+        Return AddShape(MsoAutoShapeType.msoShapeRectangle, fLeft, fTop, fWidth, fHeight, bSelect)
     End Function
 
     ''' <summary>Left, top, width and height of every shape on the slide.</summary>
@@ -224,7 +224,7 @@ Public Class PaneToolTests
 
     <Fact>
     Public Sub CopyLocate_DeletesOnlyTheShapesMarkedRed()
-        Dim shp1 = AddShape(MsoAutoShapeType.msoShapeRectangle, 100, 100, 50, 40, False)
+        Dim shp1 = Rect(100, 100, 50, 40, False)
         Dim shp2 = Rect(200, 100, 50, 40)
         Dim uc = OpenPane("btnCopyLocate")
         Press(uc, "btnDeleteColorSet")
@@ -583,6 +583,47 @@ Public Class PaneToolTests
         Dim ptTop = lst.OrderBy(Function(p) p.Y).First()
         Dim ptBottom = lst.OrderBy(Function(p) p.Y).Last()
         Assert.True(ptTop.X > 190 AndAlso ptBottom.X < 110, ptTop.ToString() & " " & ptBottom.ToString())
+    End Sub
+
+#End Region
+
+#Region "各ペインの入力チェック"
+
+    <Fact>
+    Public Sub CopyLocate_EachCopyNeedsExactlyOneShape()
+        Rect(100, 100, 50, 40)
+        Rect(200, 100, 50, 40)
+        Dim uc = OpenPane("btnCopyLocate")
+        SetField(uc, "nudTimes", 2)
+        Dim lstBefore As List(Of String) = Boxes()
+        Press(uc, "pbxUpper")
+        Assert.Equal({"図形選択: 図形を1つ選択して下さい。", "図形選択: 図形を1つ選択して下さい。"}, m_host.Messages)
+        Assert.Equal(lstBefore, Boxes())
+    End Sub
+
+    <Fact>
+    Public Sub ShapeLine_NothingSelectedAsksForAShape()
+        Rect(100, 100, 50, 40, False)
+        Dim uc = OpenPane("btnShapeLine")
+        AssertRefused(uc, "btnOK", "図形選択: 図形を選択して下さい。")
+    End Sub
+
+    <Fact>
+    Public Sub Ruler_RotatedShapeIsNotMeasured()
+        Rect(100, 100, 72, 36).Rotation = 45
+        Dim uc = OpenPane("btnRuler")
+        SetField(uc, "nudWidth", 3)
+        AssertRefused(uc, "btnMeasure", "角度: 回転角が0度ではありません。")
+        Assert.Equal(3D, DirectCast(uc.Controls.Find("nudWidth", True)(0), NumericUpDown).Value)
+    End Sub
+
+    <Fact>
+    Public Sub PixelResize_BothSizesZeroIsRefused()
+        Rect(100, 100, 200, 100)
+        Dim uc = OpenPane("btnPixelResize")
+        SetField(uc, "nudPxWidth", 0)
+        SetField(uc, "nudPxHeight", 0)
+        AssertRefused(uc, "btnResize", "図形リサイズ: 横幅・高さ共に0にはできません。")
     End Sub
 
 #End Region
