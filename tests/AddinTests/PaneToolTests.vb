@@ -120,12 +120,14 @@ Public Class PaneToolTests
         AssertBox(100, 100, 100, 50, shp)
     End Sub
 
-    <Fact>
-    Public Sub Resize_BothRatesZeroIsRefused()
+    <Theory>
+    <InlineData("btnResize", "nudWidthRate", "nudHeightRate")>
+    <InlineData("btnPixelResize", "nudPxWidth", "nudPxHeight")>
+    Public Sub Resize_BothSizesZeroIsRefused(sButton As String, sWidth As String, sHeight As String)
         Rect(100, 100, 200, 100)
-        Dim uc = OpenPane("btnResize")
-        SetField(uc, "nudWidthRate", 0)
-        SetField(uc, "nudHeightRate", 0)
+        Dim uc = OpenPane(sButton)
+        SetField(uc, sWidth, 0)
+        SetField(uc, sHeight, 0)
         AssertRefused(uc, "btnResize", "図形リサイズ: 横幅・高さ共に0にはできません。")
     End Sub
 
@@ -615,15 +617,6 @@ Public Class PaneToolTests
         SetField(uc, "nudWidth", 3)
         AssertRefused(uc, "btnMeasure", "角度: 回転角が0度ではありません。")
         Assert.Equal(3D, DirectCast(uc.Controls.Find("nudWidth", True)(0), NumericUpDown).Value)
-    End Sub
-
-    <Fact>
-    Public Sub PixelResize_BothSizesZeroIsRefused()
-        Rect(100, 100, 200, 100)
-        Dim uc = OpenPane("btnPixelResize")
-        SetField(uc, "nudPxWidth", 0)
-        SetField(uc, "nudPxHeight", 0)
-        AssertRefused(uc, "btnResize", "図形リサイズ: 横幅・高さ共に0にはできません。")
     End Sub
 
 #End Region
