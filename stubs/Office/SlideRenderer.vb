@@ -134,10 +134,10 @@ Namespace Microsoft.Office.Interop.PowerPoint
             Return New System.Drawing.Font(ff, Math.Max(1.0F, txf.m_font.m_fSize), If(txf.m_font.m_bBold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Pixel)
         End Function
 
-        Friend Shared Function MeasureText(ByVal txf As TextFrame) As SizeF
+        Friend Shared Function MeasureText(ByVal txf As TextFrame, ByVal fWidth As Single) As SizeF
             Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp), fnt As System.Drawing.Font = TextFont(txf)
                 g.PageUnit = GraphicsUnit.Pixel
-                Return g.MeasureString(txf.m_sText, fnt)
+                Return g.MeasureString(txf.m_sText, fnt, New SizeF(Math.Max(1.0F, fWidth), 0))
             End Using
         End Function
 
@@ -152,6 +152,8 @@ Namespace Microsoft.Office.Interop.PowerPoint
                     Case Else : sf.Alignment = StringAlignment.Near
                 End Select
                 sf.LineAlignment = If(shp.m_nType = MsoShapeType.msoTextBox, StringAlignment.Near, StringAlignment.Center)
+                ' A box sized to its text keeps the text on one line at any zoom.
+                If txf.m_nAutoSize = PpAutoSize.ppAutoSizeShapeToFitText Then sf.FormatFlags = StringFormatFlags.NoWrap
                 Using br As New SolidBrush(ToColor(txf.m_font.Color.m_nRGB, 0))
                     Dim ln As Core.LineFormat = shp.m_txf2.TextRange.Font.Line
                     If ln.Visible <> MsoTriState.msoFalse Then
@@ -502,8 +504,16 @@ Namespace Microsoft.Office.Interop.PowerPoint
 #End Region
 
 #Region "Clipboard"
+        ''' <summary>The picture as PowerPoint puts it: "PNG" with its alpha, and the device-independent bitmap without, on white.</summary>
         Private Shared Sub PutImage(ByVal dob As DataObject, ByVal bmp As Bitmap)
-            dob.SetData(DataFormats.Bitmap, True, bmp)
+            Dim bmpDib As New Bitmap(bmp.Width, bmp.Height, Imaging.PixelFormat.Format24bppRgb)
+            If bmp.HorizontalResolution > 0 AndAlso bmp.VerticalResolution > 0 Then bmpDib.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
+            Using g As Graphics = Graphics.FromImage(bmpDib)
+                g.Clear(Color.White)
+                g.DrawImage(bmp, 0, 0, bmp.Width, bmp.Height)
+            End Using
+            dob.SetData(DataFormats.Bitmap, True, bmpDib)
+            dob.SetData("PNG", False, New MemoryStream(PngBytes(bmp)))
         End Sub
 
         ''' <summary>Shapes (in z-order) to the clipboard: our format, "Art::GVML ClipFormat" bytes and a rendered picture.</summary>

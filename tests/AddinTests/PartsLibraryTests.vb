@@ -55,9 +55,27 @@ Public Class PartsLibraryTests
         GetType(ToolStripItem).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Member(uc, sItem), {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Clicks a menu item that opens a dialog, and hands the dialog to act, which answers it, once it shows.</summary>
+    Private Shared Sub ClickMenu(uc As UserControl, sItem As String, sForm As String, act As Action(Of Form))
+        Dim exAct As Exception = Nothing
+        Dim bSeen As Boolean = False
+        Dim tmr As Timer = AddinHost.WhenShown(sForm, Sub(frm)
+                                                         bSeen = True
+                                                         Try
+                                                             act(frm)
+                                                         Catch ex As Exception
+                                                             exAct = ex
+                                                         End Try
+                                                     End Sub)
+        ClickMenu(uc, sItem)
+        tmr.Stop()
+        If exAct IsNot Nothing Then Throw New Exception(sForm, exAct)
+        Assert.True(bSeen, sForm & " did not open")
+    End Sub
+
     ''' <summary>Registers the selection through 部品登録 and ATSPfrmSaveAsOasx.</summary>
     Private Sub Register(uc As UserControl, sName As String, sTags As String)
-        m_host.DoAndCheckForm(Sub() ClickMenu(uc, "tsmiPasteFromClipboard"), "ATSPfrmSaveAsOasx",
+        ClickMenu(uc, "tsmiPasteFromClipboard", "ATSPfrmSaveAsOasx",
                               Sub(frm)
                                   frm.Controls.Find("txbFileName", True)(0).Text = sName
                                   frm.Controls.Find("txbTags", True)(0).Text = sTags
@@ -195,7 +213,7 @@ Public Class PartsLibraryTests
         dgv.CurrentCell = dgv(0, 0)
         ClickMenu(uc, "tsmiFileCut")
         tv.SelectedNode = nodeSrc.Nodes(0)
-        m_host.DoAndCheckForm(Sub() ClickMenu(uc, "tsmiFilePaste2"), "ATSPfrmFileOverlap", Sub(frm) Press(frm, "btnCancel"))
+        ClickMenu(uc, "tsmiFilePaste2", "ATSPfrmFileOverlap", Sub(frm) Press(frm, "btnCancel"))
         Assert.True(IO.File.Exists(m_sFolder & "\三角.oasx"))
         Assert.True(IO.File.Exists(sSub & "\三角.oasx"))
     End Sub
@@ -206,7 +224,7 @@ Public Class PartsLibraryTests
         Dim dgv As DataGridView = Member(uc, "dgvImage")
         Dim sFile As String = m_sFolder & "\三角.oasx"
         dgv.CurrentCell = dgv(0, 0)
-        m_host.DoAndCheckForm(Sub() ClickMenu(uc, "tsmiTagEdit"), "ATSPfrmSaveAsOasx",
+        ClickMenu(uc, "tsmiTagEdit", "ATSPfrmSaveAsOasx",
                               Sub(frm)
                                   Assert.Equal("山" & vbCrLf & "三角形" & vbCrLf, frm.Controls.Find("txbTags", True)(0).Text)
                                   frm.Controls.Find("txbTags", True)(0).Text = "ピラミッド"
@@ -220,7 +238,7 @@ Public Class PartsLibraryTests
         End Using
         Shapes.AddPicture(IO.Path.Combine(IO.Path.GetTempPath(), "PartsLibraryTests.png"), MsoTriState.msoFalse, MsoTriState.msoTrue, 0, 0).Copy()
         IO.File.Delete(IO.Path.Combine(IO.Path.GetTempPath(), "PartsLibraryTests.png"))
-        m_host.DoAndCheckForm(Sub() ClickMenu(uc, "tsmiReplaceImage"), "ATSPfrmReplaceImage",
+        ClickMenu(uc, "tsmiReplaceImage", "ATSPfrmReplaceImage",
                               Sub(frm)
                                   Press(frm, "btnClipboard")
                                   Press(frm, "btnOK")
