@@ -76,11 +76,11 @@ Public Class PartsLibraryTests
     ''' <summary>Registers the selection through 部品登録 and ATSPfrmSaveAsOasx.</summary>
     Private Sub Register(uc As UserControl, sName As String, sTags As String)
         ClickMenu(uc, "tsmiPasteFromClipboard", "ATSPfrmSaveAsOasx",
-                              Sub(frm)
-                                  frm.Controls.Find("txbFileName", True)(0).Text = sName
-                                  frm.Controls.Find("txbTags", True)(0).Text = sTags
-                                  Press(frm, "btnOK")
-                              End Sub)
+                    Sub(frm)
+                        frm.Controls.Find("txbFileName", True)(0).Text = sName
+                        frm.Controls.Find("txbTags", True)(0).Text = sTags
+                        Press(frm, "btnOK")
+                    End Sub)
     End Sub
 
     Private Shared Sub DoubleClickCell(dgv As DataGridView, nCol As Integer, nRow As Integer)
@@ -225,11 +225,11 @@ Public Class PartsLibraryTests
         Dim sFile As String = m_sFolder & "\三角.oasx"
         dgv.CurrentCell = dgv(0, 0)
         ClickMenu(uc, "tsmiTagEdit", "ATSPfrmSaveAsOasx",
-                              Sub(frm)
-                                  Assert.Equal("山" & vbCrLf & "三角形" & vbCrLf, frm.Controls.Find("txbTags", True)(0).Text)
-                                  frm.Controls.Find("txbTags", True)(0).Text = "ピラミッド"
-                                  Press(frm, "btnOK")
-                              End Sub)
+                    Sub(frm)
+                        Assert.Equal("山" & vbCrLf & "三角形" & vbCrLf, frm.Controls.Find("txbTags", True)(0).Text)
+                        frm.Controls.Find("txbTags", True)(0).Text = "ピラミッド"
+                        Press(frm, "btnOK")
+                    End Sub)
         Assert.Equal({"ピラミッド"}, Xml.Linq.XDocument.Load(sFile).Descendants("Tag").Select(Function(x) x.Attribute("value").Value).ToArray())
 
         Using bmp As New Bitmap(7, 5)
@@ -239,10 +239,10 @@ Public Class PartsLibraryTests
         Shapes.AddPicture(IO.Path.Combine(IO.Path.GetTempPath(), "PartsLibraryTests.png"), MsoTriState.msoFalse, MsoTriState.msoTrue, 0, 0).Copy()
         IO.File.Delete(IO.Path.Combine(IO.Path.GetTempPath(), "PartsLibraryTests.png"))
         ClickMenu(uc, "tsmiReplaceImage", "ATSPfrmReplaceImage",
-                              Sub(frm)
-                                  Press(frm, "btnClipboard")
-                                  Press(frm, "btnOK")
-                              End Sub)
+                    Sub(frm)
+                        Press(frm, "btnClipboard")
+                        Press(frm, "btnOK")
+                    End Sub)
         Dim sImage As String = Xml.Linq.XDocument.Load(sFile).Root.Element("AutoShape").Attribute("image").Value
         Using img As New Bitmap(New IO.MemoryStream(Convert.FromBase64String(sImage)))
             Assert.Equal(New Size(7, 5), img.Size)
