@@ -148,4 +148,16 @@ Public Module PaneDriver
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Sets a field of the pane (Value, Checked, Text or SelectedIndex by the control's kind).</summary>
+    Public Sub SetField(uc As Control, sName As String, oValue As Object)
+        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
+        Select Case True
+            Case TypeOf ctl Is NumericUpDown : DirectCast(ctl, NumericUpDown).Value = oValue
+            Case TypeOf ctl Is RadioButton : DirectCast(ctl, RadioButton).Checked = oValue
+            Case TypeOf ctl Is CheckBox : DirectCast(ctl, CheckBox).Checked = oValue
+            Case TypeOf ctl Is ComboBox : DirectCast(ctl, ComboBox).SelectedIndex = oValue
+            Case Else : ctl.Text = oValue
+        End Select
+    End Sub
+
 End Module

@@ -32,10 +32,6 @@ Public Class CartoonTests
         Return hs
     End Function
 
-    Private Shared Sub ShowTab(frm As Form, sTab As String)
-        CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = Ctl(frm, sTab)
-    End Sub
-
     <Fact>
     Public Sub NothingSelectedIsRefused()
         Dim host As New AddinHost()

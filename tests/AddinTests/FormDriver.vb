@@ -8,18 +8,23 @@ Friend Module FormDriver
         Return frm.Controls.Find(sName, True)(0)
     End Function
 
-    ''' <summary>A member of the form that is no control on it (a menu item, a field), found by its name.</summary>
-    Public Function Member(frm As Form, sName As String) As Object
+    ''' <summary>A member of the form or pane that is no control on it (a menu item, a field), found by its name.</summary>
+    Public Function Member(obj As Object, sName As String) As Object
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
-        Dim pi = frm.GetType().GetProperty(sName, flags)
-        If pi IsNot Nothing Then Return pi.GetValue(frm)
-        Return frm.GetType().GetField(sName, flags).GetValue(frm)
+        Dim pi = obj.GetType().GetProperty(sName, flags)
+        If pi IsNot Nothing Then Return pi.GetValue(obj)
+        Return obj.GetType().GetField(sName, flags).GetValue(obj)
     End Function
 
     ''' <summary>Raises a control's event through its protected On… method, as a click or drag does.</summary>
     Public Sub Raise(ctrl As Object, sOnMethod As String, e As EventArgs)
         Dim mi = ctrl.GetType().GetMethod(sOnMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
         mi.Invoke(ctrl, New Object() {e})
+    End Sub
+
+    ''' <summary>Brings the tab page of this Name to the front of the form's operation tabs.</summary>
+    Public Sub ShowTab(frm As Form, sTab As String)
+        CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = CType(Ctl(frm, sTab), TabPage)
     End Sub
 
     Public Sub ClickCtl(frm As Form, sName As String)

@@ -15,18 +15,6 @@ Public Class GeneratorPaneTests
         End Get
     End Property
 
-    ''' <summary>Sets a field of the pane (Value, Checked, Text or SelectedIndex by the control's kind).</summary>
-    Private Shared Sub SetField(uc As Control, sName As String, oValue As Object)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        Select Case True
-            Case TypeOf ctl Is NumericUpDown : DirectCast(ctl, NumericUpDown).Value = oValue
-            Case TypeOf ctl Is RadioButton : DirectCast(ctl, RadioButton).Checked = oValue
-            Case TypeOf ctl Is CheckBox : DirectCast(ctl, CheckBox).Checked = oValue
-            Case TypeOf ctl Is ComboBox : DirectCast(ctl, ComboBox).SelectedIndex = oValue
-            Case Else : ctl.Text = oValue
-        End Select
-    End Sub
-
     Private Function AddShape(nType As MsoAutoShapeType, fLeft As Single, fTop As Single, fWidth As Single, fHeight As Single) As PowerPoint.Shape
         Return Slide.Shapes.AddShape(nType, fLeft, fTop, fWidth, fHeight)
     End Function

@@ -19,10 +19,6 @@ Public Class ImageJobTests
         Return host.App.ActiveWindow.View.Slide
     End Function
 
-    Private Shared Function LastShape(host As AddinHost) As PowerPoint.Shape
-        Return Slide(host).Shapes(Slide(host).Shapes.Count)
-    End Function
-
     ''' <summary>Pumps messages, so the add-in's timers tick, until done holds (at most 10 s).</summary>
     Private Shared Sub PumpUntil(done As Func(Of Boolean))
         Dim dtEnd As Date = Now.AddSeconds(10)
@@ -180,10 +176,6 @@ Public Class ImageJobTests
                                    Return Color.FromArgb(aryGreys(i), aryGreys(i), aryGreys(i))
                                End Function)
     End Function
-
-    Private Shared Sub ShowTab(frm As Form, sTab As String)
-        CType(Ctl(frm, "tbcOperation"), TabControl).SelectedTab = CType(Ctl(frm, sTab), TabPage)
-    End Sub
 
     <Fact>
     Public Sub BinarySingleLayerUsesTheThresholdSliderAndQuickSavesAndReloadsTheResult()

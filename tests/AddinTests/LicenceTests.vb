@@ -4,10 +4,6 @@
 ''' </summary>
 Public Class LicenceTests
 
-    Private Shared Function Ctl(frm As Form, sName As String) As Control
-        Return frm.Controls.Find(sName, True)(0)
-    End Function
-
     ''' <summary>Types sText into the form's key box and presses its button sButton.</summary>
     Private Shared Sub Enter(frm As Form, sText As String, sButton As String)
         Ctl(frm, "txbProductKey").Text = sText

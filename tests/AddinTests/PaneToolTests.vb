@@ -15,20 +15,6 @@ Public Class PaneToolTests
         End Get
     End Property
 
-    ''' <summary>Sets a field of the pane: a NumericUpDown's Value, a check or radio button's Checked.</summary>
-    Private Shared Sub SetField(uc As Control, sName As String, objValue As Object)
-        Dim ctl As Control = uc.Controls.Find(sName, True)(0)
-        If TypeOf ctl Is NumericUpDown Then
-            DirectCast(ctl, NumericUpDown).Value = CDec(objValue)
-        ElseIf TypeOf ctl Is CheckBox Then
-            DirectCast(ctl, CheckBox).Checked = CBool(objValue)
-        ElseIf TypeOf ctl Is RadioButton Then
-            DirectCast(ctl, RadioButton).Checked = CBool(objValue)
-        Else
-            ctl.Text = CStr(objValue)
-        End If
-    End Sub
-
     ''' <summary>Raises the control's Click (or MouseDown) with the left button, as a mouse click does.</summary>
     Private Shared Sub Raise(ctl As Control, Optional sEvent As String = "OnClick")
         ctl.GetType().GetMethod(sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})

@@ -30,10 +30,6 @@ Public Class PartsLibraryTests
         End Get
     End Property
 
-    Private Shared Function Member(obj As Object, sName As String) As Object
-        Return obj.GetType().GetProperty(sName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(obj)
-    End Function
-
     ''' <summary>Opens the pane and selects this test's folder in its tree, which fills the grid.</summary>
     Private Function OpenLibrary(sButton As String, Optional sLeaf As String = Nothing) As UserControl
         Dim uc As UserControl = OpenPane(sButton)
