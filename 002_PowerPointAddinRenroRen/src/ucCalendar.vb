@@ -104,7 +104,7 @@ Public Class ucCalendar
         Select Case cbxStyle.SelectedIndex
             Case 1
                 shp = shpList(0)
-                shp.Fill.BackColor.RGB = RGB(pbxColorDirect.BackColor.R, pbxColorDirect.BackColor.G, pbxColorDirect.BackColor.B)
+                shp.Fill.ForeColor.RGB = RGB(pbxColorDirect.BackColor.R, pbxColorDirect.BackColor.G, pbxColorDirect.BackColor.B)
                 ' The 0 to 100 transparency becomes Office's 0.0 to 1.0 scale, so 30 gives 0.3.
                 shp.Fill.Transparency = Decimal.Divide(nudTransparency.Value, 100)
                 ' The template is copied after its fill is set but before CreateCalendar rewrites
@@ -115,7 +115,7 @@ Public Class ucCalendar
                 ' Both selected shapes get the fill and are copied together, so later slides paste
                 ' the template and the text area as a pair.
                 With objSel.ShapeRange
-                    .Fill.BackColor.RGB = RGB(pbxColorDirect.BackColor.R, pbxColorDirect.BackColor.G, pbxColorDirect.BackColor.B)
+                    .Fill.ForeColor.RGB = RGB(pbxColorDirect.BackColor.R, pbxColorDirect.BackColor.G, pbxColorDirect.BackColor.B)
                     .Fill.Transparency = Decimal.Divide(nudTransparency.Value, 100)
                     .Copy()
                 End With

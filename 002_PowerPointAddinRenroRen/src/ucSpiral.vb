@@ -483,17 +483,17 @@ Public Class ucSpiral
         Dim pre As PowerPoint.Presentation = Globals.ThisAddIn.Application.ActivePresentation
         If shpSrc.Width > pre.PageSetup.SlideWidth Then
             nSlideWidth = pre.PageSetup.SlideWidth
-            nSlideHeight = pre.PageSetup.SlideHeight * pre.PageSetup.SlideWidth / shpSrc.Width
+            nSlideHeight = shpSrc.Height * pre.PageSetup.SlideWidth / shpSrc.Width
             If nSlideHeight > pre.PageSetup.SlideHeight Then
-                nSlideHeight = pre.PageSetup.SlideHeight
                 nSlideWidth = nSlideWidth * pre.PageSetup.SlideHeight / nSlideHeight
+                nSlideHeight = pre.PageSetup.SlideHeight
             End If
         Else
             nSlideHeight = pre.PageSetup.SlideHeight
-            nSlideWidth = pre.PageSetup.SlideWidth * pre.PageSetup.SlideHeight / shpSrc.Height
+            nSlideWidth = shpSrc.Width * pre.PageSetup.SlideHeight / shpSrc.Height
             If nSlideWidth > pre.PageSetup.SlideWidth Then
-                nSlideWidth = pre.PageSetup.SlideWidth
                 nSlideHeight = nSlideHeight * pre.PageSetup.SlideWidth / nSlideWidth
+                nSlideWidth = pre.PageSetup.SlideWidth
             End If
 
         End If

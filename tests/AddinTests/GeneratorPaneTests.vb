@@ -186,6 +186,8 @@ Public Class GeneratorPaneTests
         shp.Select()
         Dim uc = OpenPane("btnCalendar")
         SetField(uc, "cbxStyle", 1)
+        uc.Controls.Find("pbxColorDirect", True)(0).BackColor = Color.FromArgb(200, 30, 40)
+        SetField(uc, "nudTransparency", 30)
         DirectCast(uc.Controls.Find("dtpFirst", True)(0), DateTimePicker).Value = New Date(2027, 1, 1)
         DirectCast(uc.Controls.Find("dtpLast", True)(0), DateTimePicker).Value = New Date(2027, 3, 1)
         Press(uc, "btnOK")
@@ -202,6 +204,9 @@ Public Class GeneratorPaneTests
             Assert.Equal("2027/0" & n, grp.GroupItems(3).TextFrame.TextRange.Text)
         Next
         Assert.Equal({"", "1", "2"}, {5, 6, 7}.Select(Function(n) prs.Slides(1).Shapes(1).GroupItems(2).GroupItems(n).TextFrame.TextRange.Text))
+        ' the day cells show the chosen background colour and transparency (the fill's fore colour)
+        Dim fill = prs.Slides(2).Shapes(1).GroupItems(2).GroupItems(9).Fill
+        Assert.Equal({RGB(200, 30, 40), 0.3F}, {fill.ForeColor.RGB, fill.Transparency})
     End Sub
 
     <Theory>
@@ -281,6 +286,20 @@ Public Class GeneratorPaneTests
     End Sub
 
     <Fact>
+    Public Sub Spiral_LargerThanTheSlideIsFittedWithItsProportions()
+        Dim uc = OpenPane("btnSpiral")
+        SetField(uc, "nudRadius", 50)
+        SetField(uc, "nudTimes", 5)
+        Press(uc, "btnOK")
+        Assert.Empty(m_host.Messages)
+        ' about 1000 x 1000 before, so 540 x 540 on the 960 x 540 slide, at the top left
+        Dim grp = Slide.Shapes(1)
+        Assert.Equal({0.0F, 0.0F}, {grp.Left, grp.Top})
+        Assert.Equal(540, grp.Height, 1)
+        Assert.Equal(grp.Height, grp.Width, 1)
+    End Sub
+
+    <Fact>
     Public Sub Spiral_ShapeSourceChainsHalfFramesAndFitsTheSlide()
         Dim shp = AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 200, 200)
         shp.Select()
@@ -289,13 +308,14 @@ Public Class GeneratorPaneTests
         SetField(uc, "nudTimes", 3)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
-        ' the source is gone; six half frames grouped, too tall for the slide, so fitted at the top left
+        ' the source is gone; six half frames grouped, 700 x 650: too tall for the slide, so fitted at the top left
         Assert.Equal(1, Slide.Shapes.Count)
         Dim grp = Slide.Shapes(1)
         Assert.Equal(6, grp.GroupItems.Count)
         Dim prs = m_host.App.ActivePresentation
         Assert.Equal({0.0F, 0.0F}, {grp.Left, grp.Top})
-        Assert.True(grp.Width <= prs.PageSetup.SlideWidth + 0.01 AndAlso grp.Height <= prs.PageSetup.SlideHeight + 0.01)
+        Assert.Equal(prs.PageSetup.SlideHeight, grp.Height, 2)
+        Assert.Equal(700 / 650, grp.Width / grp.Height, 3)
     End Sub
 
     <Fact>
@@ -375,18 +395,21 @@ Public Class GeneratorPaneTests
         Dim uc = OpenPane("btnCalendar")
         SetField(uc, "cbxStyle", 2)
         SetField(uc, "txbMemoInitValue", "メモ")
+        uc.Controls.Find("pbxColorDirect", True)(0).BackColor = Color.FromArgb(10, 120, 90)
         DirectCast(uc.Controls.Find("dtpFirst", True)(0), DateTimePicker).Value = New Date(2027, 2, 1)
         DirectCast(uc.Controls.Find("dtpLast", True)(0), DateTimePicker).Value = New Date(2027, 2, 1)
         Press(uc, "btnOK")
         Assert.Empty(m_host.Messages)
         Assert.Equal(1, Slide.Shapes.Count)
         Dim lstTexts As New List(Of String)
+        Dim setColours As New HashSet(Of Integer)
         Dim addTexts As Action(Of PowerPoint.Shape) = Nothing
         addTexts = Sub(shp)
                        If shp.Type = MsoShapeType.msoGroup Then
                            For Each m As PowerPoint.Shape In shp.GroupItems : addTexts(m) : Next
                        Else
                            lstTexts.Add(shp.TextFrame.TextRange.Text)
+                           setColours.Add(shp.Fill.ForeColor.RGB)
                        End If
                    End Sub
         addTexts(Slide.Shapes(1))
@@ -395,6 +418,8 @@ Public Class GeneratorPaneTests
         Assert.Contains("28", lstTexts)
         Assert.DoesNotContain("29", lstTexts)
         Assert.Equal(28, lstTexts.Where(Function(t) t = "メモ").Count())
+        ' every cell in the chosen background colour (the fill's fore colour)
+        Assert.Equal({RGB(10, 120, 90)}, setColours)
     End Sub
 
     ' ---- each pane's own input check ----
