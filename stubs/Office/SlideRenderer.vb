@@ -30,6 +30,13 @@ Namespace Microsoft.Office.Interop.PowerPoint
             DrawBackground(g, slide, New RectangleF(0, 0, pgs.SlideWidth, pgs.SlideHeight))
             For Each shp As Shape In slide.Shapes.m_lstItems
                 DrawShape(g, shp)
+                ' An empty placeholder shows as a thin dashed frame, as in PowerPoint's editing view.
+                If shp.m_nType = MsoShapeType.msoPlaceholder AndAlso shp.m_txf.m_sText.Length = 0 Then
+                    Using pen As New Pen(Color.Gray, 1 / scale)
+                        pen.DashStyle = DashStyle.Dash
+                        g.DrawPolygon(pen, FrameCorners(shp))
+                    End Using
+                End If
             Next
             Dim sel As Selection = slide.Presentation.Window.Selection
             If slide.Presentation.Window.View.Slide Is slide Then

@@ -1,5 +1,5 @@
 ' Host example window (PowerPoint's part, not Office code): the add-in's ribbon tabs, groups and controls
-' as Windows Forms controls that follow Label/Visible/Enabled, a toolbar to add plain shapes, the active
+' as Windows Forms controls that follow Label/Visible/Enabled, a toolbar to add plain shapes and slides, the active
 ' slide drawn by the stand-in's SlideRenderer (click / Ctrl+click selects) and the add-in's task panes.
 Imports Microsoft.Office.Core
 Imports Microsoft.Office.Tools
@@ -58,6 +58,7 @@ Public Class HostForm
         AddTool("Text box", AddressOf AddTextBox)
         AddTool("Picture...", AddressOf AddPicture)
         m_tsTools.Items.Add(New ToolStripSeparator)
+        AddTool("New slide", AddressOf AddSlide)
         AddTool("<", Sub() GoSlide(-1))
         m_tsTools.Items.Add(m_lblSlide)
         AddTool(">", Sub() GoSlide(1))
@@ -300,6 +301,13 @@ Public Class HostForm
             Dim pt As PointF = NextPosition()
             m_app.ActiveWindow.View.Slide.Shapes.AddPicture(dlg.FileName, MsoTriState.msoFalse, MsoTriState.msoTrue, pt.X, pt.Y).Select()
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Adds a slide after the current one with the title-and-content layout, PowerPoint's default, and shows it.
+    ''' </summary>
+    Private Sub AddSlide()
+        m_app.ActivePresentation.Slides.Add(m_app.ActiveWindow.View.Slide.SlideIndex + 1, PowerPoint.PpSlideLayout.ppLayoutText).Select()
     End Sub
 
     Private Sub GoSlide(nStep As Integer)
