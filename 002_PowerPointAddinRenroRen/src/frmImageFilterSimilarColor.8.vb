@@ -266,7 +266,7 @@ Partial Public Class frmImageFilterSimilarColor
 
         Dim shpEff As Microsoft.Office.Interop.PowerPoint.Shape
         For idx As Integer = 0 To Me.dgvLayer.Rows.Count - 1
-            Dim img As Bitmap = evnobex.evnobexBitmap.WhiteTranslucentToComplete(DirectCast(Me.dgvLayer.Rows(idx).Tag, cLayer).bmp)
+            Dim img As Bitmap = evnobex.evnobexBitmap.WhiteTranslucentToComplete(evnobex.evnobexBitmap.AddedBackColorBmp(DirectCast(Me.dgvLayer.Rows(idx).Tag, cLayer).bmp, Color.White))
             shpEff = cShapeUtil.InsertToSlide(img, True, Color.White, Me.m_sTempFile)
             img.Dispose()
             If idx = 0 Then

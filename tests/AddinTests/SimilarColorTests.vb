@@ -308,4 +308,20 @@ Public Class SimilarColorTests
         Assert.Equal({CLOSE_PROMPT}, host.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ALayerInsertedOnItsOwnKeepsItsClearBackground()
+        Dim host As New AddinHost()
+        AddPicture(host, TwoColours())
+        host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
+                          Sub(frm)
+                              Drag(Ctl(frm, "pbxSource"), New Point(2, 2), New Point(10, 10))
+                              Settle(frm)
+                              CType(Ctl(frm, "ckbxInsertDisplayImage"), CheckBox).Checked = False
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(s_clRed.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(0, bmp.GetPixel(35, 10).A)
+    End Sub
+
 End Class
