@@ -335,6 +335,7 @@ Partial Public Class frmImageFilterSimilarColor
 
                         ' 作り直した２色化を記憶・表示
                         m_imgBinary = New Bitmap(c.bmpNew)
+                        p_bmpAlt.ResetBmps(New Bitmap(c.bmpNew))
                         m_imgBinaryBackup = New Bitmap(c.bmpNew)
                         Dim bmpConvertDisp As Bitmap = CreateDisplayBitmap(m_imgBinary)
                         pbxBinary.Image.Dispose()

@@ -209,6 +209,7 @@ Partial Public Class frmImageFilterSimilarColor
         ' controls as they are.
         Dim lstRows As List(Of DataGridViewRow) = SelectedCellsToSelectedRows()
         Dim bmpCombine As Bitmap = CreateCombinedImage(lstRows, False)
+        p_bmpAlt.ResetBmps(New Bitmap(bmpCombine))
         m_imgBinary = bmpCombine
         If m_imgBinaryBackup IsNot Nothing Then m_imgBinaryBackup.Dispose()
         m_imgBinaryBackup = New Bitmap(m_imgBinary)

@@ -279,6 +279,7 @@ Partial Public Class frmImageFilterSimilarColor
         g.Dispose()
         bmpWorkTransparency.Dispose()
 
+        p_bmpAlt.ResetBmps(New Bitmap(bmpSrc))
         m_imgBinary = bmpSrc
 
         If Not m_imgBinaryBackup Is Nothing Then
@@ -498,6 +499,7 @@ Partial Public Class frmImageFilterSimilarColor
         Dim newLayer As New cLayer(bmpMerge, lstColor)
         ' The merged layer lists every colour, and lstEnable keeps the disabled ones disabled.
         newLayer.lstEnable = lstEnable
+        p_bmpAlt.ResetBmps(New Bitmap(bmpMerge))
         m_imgBinary = bmpMerge
         If Not m_imgBinaryBackup Is Nothing Then
             m_imgBinaryBackup.Dispose()

@@ -324,4 +324,26 @@ Public Class SimilarColorTests
         Assert.Equal(0, bmp.GetPixel(35, 10).A)
     End Sub
 
+    <Fact>
+    Public Sub TheDisplayedImageInsertedAfterARecolourIsTheRecolouredOne()
+        Dim host As New AddinHost()
+        AddPicture(host, TwoColours())
+        host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
+                          Sub(frm)
+                              Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
+                              Settle(frm)
+                              ShowTab(frm, "tbpColorComponent")
+                              AddinHost.WhenShown("frmImageFilterSimilarColorChange",
+                                        Sub(dlg)
+                                            Dim dgvAlt As DataGridView = Ctl(dlg, "dgvColorComponentAlt")
+                                            dgvAlt.CurrentCell = dgvAlt(0, 1)
+                                            CType(Ctl(dlg, "btnOK"), Button).PerformClick()
+                                        End Sub)
+                              Drag(Ctl(frm, "pbxBinary"), New Point(0, 0), New Point(9, 19))
+                              Assert.Equal(s_clNavy.ToArgb(), Shown(frm).GetPixel(5, 10).ToArgb())
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Equal(s_clNavy.ToArgb(), PicturePixels(LastShape(host)).GetPixel(5, 10).ToArgb())
+    End Sub
+
 End Class
