@@ -345,7 +345,7 @@ Partial Public Class frmImageFilterSimilarColor
         g.Dispose()
 
         Dim dComplement As New BitmapPlus(bmpComplement)
-        Dim dSrc As New BitmapPlus(bmpSrc)
+        Dim dSrc As New BitmapPlus(New Bitmap(bmpComplement))
 
         Dim nRedColor As Integer = 224
         Dim clPixel As Color

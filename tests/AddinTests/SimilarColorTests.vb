@@ -346,4 +346,21 @@ Public Class SimilarColorTests
         Assert.Equal(s_clNavy.ToArgb(), PicturePixels(LastShape(host)).GetPixel(5, 10).ToArgb())
     End Sub
 
+    <Fact>
+    Public Sub ComplementFillsAWhiteGapOnEvenRowsWithItsLeftColour()
+        Dim host As New AddinHost()
+        Dim bmp As Bitmap = TwoColours()
+        Graphics.FromImage(bmp).FillRectangle(Brushes.White, 16, 0, 8, 20)
+        AddPicture(host, bmp)
+        host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
+                          Sub(frm)
+                              Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
+                              Settle(frm)
+                              ClickCtl(frm, "pbxComplementWhiteH")
+                              Assert.Equal(s_clRed.ToArgb(), Shown(frm).GetPixel(20, 10).ToArgb())
+                              Assert.NotEqual(s_clRed.ToArgb(), Shown(frm).GetPixel(20, 11).ToArgb())
+                          End Sub)
+        Assert.Equal({CLOSE_PROMPT}, host.Messages)
+    End Sub
+
 End Class
