@@ -279,6 +279,7 @@ Partial Public Class frmImageFilterSimilarColor
         g.Dispose()
         bmpWorkTransparency.Dispose()
 
+        p_bmpAlt.ResetBmps(New Bitmap(bmpSrc))
         m_imgBinary = bmpSrc
 
         If Not m_imgBinaryBackup Is Nothing Then
@@ -344,7 +345,7 @@ Partial Public Class frmImageFilterSimilarColor
         g.Dispose()
 
         Dim dComplement As New BitmapPlus(bmpComplement)
-        Dim dSrc As New BitmapPlus(bmpSrc)
+        Dim dSrc As New BitmapPlus(New Bitmap(bmpComplement))
 
         Dim nRedColor As Integer = 224
         Dim clPixel As Color
@@ -498,6 +499,7 @@ Partial Public Class frmImageFilterSimilarColor
         Dim newLayer As New cLayer(bmpMerge, lstColor)
         ' The merged layer lists every colour, and lstEnable keeps the disabled ones disabled.
         newLayer.lstEnable = lstEnable
+        p_bmpAlt.ResetBmps(New Bitmap(bmpMerge))
         m_imgBinary = bmpMerge
         If Not m_imgBinaryBackup Is Nothing Then
             m_imgBinaryBackup.Dispose()

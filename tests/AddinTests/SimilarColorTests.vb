@@ -308,4 +308,59 @@ Public Class SimilarColorTests
         Assert.Equal({CLOSE_PROMPT}, host.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ALayerInsertedOnItsOwnKeepsItsClearBackground()
+        Dim host As New AddinHost()
+        AddPicture(host, TwoColours())
+        host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
+                          Sub(frm)
+                              Drag(Ctl(frm, "pbxSource"), New Point(2, 2), New Point(10, 10))
+                              Settle(frm)
+                              CType(Ctl(frm, "ckbxInsertDisplayImage"), CheckBox).Checked = False
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(s_clRed.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(0, bmp.GetPixel(35, 10).A)
+    End Sub
+
+    <Fact>
+    Public Sub TheDisplayedImageInsertedAfterARecolourIsTheRecolouredOne()
+        Dim host As New AddinHost()
+        AddPicture(host, TwoColours())
+        host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
+                          Sub(frm)
+                              Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
+                              Settle(frm)
+                              ShowTab(frm, "tbpColorComponent")
+                              AddinHost.WhenShown("frmImageFilterSimilarColorChange",
+                                        Sub(dlg)
+                                            Dim dgvAlt As DataGridView = Ctl(dlg, "dgvColorComponentAlt")
+                                            dgvAlt.CurrentCell = dgvAlt(0, 1)
+                                            CType(Ctl(dlg, "btnOK"), Button).PerformClick()
+                                        End Sub)
+                              Drag(Ctl(frm, "pbxBinary"), New Point(0, 0), New Point(9, 19))
+                              Assert.Equal(s_clNavy.ToArgb(), Shown(frm).GetPixel(5, 10).ToArgb())
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Equal(s_clNavy.ToArgb(), PicturePixels(LastShape(host)).GetPixel(5, 10).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub ComplementFillsAWhiteGapOnEvenRowsWithItsLeftColour()
+        Dim host As New AddinHost()
+        Dim bmp As Bitmap = TwoColours()
+        Graphics.FromImage(bmp).FillRectangle(Brushes.White, 16, 0, 8, 20)
+        AddPicture(host, bmp)
+        host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
+                          Sub(frm)
+                              Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(39, 19))
+                              Settle(frm)
+                              ClickCtl(frm, "pbxComplementWhiteH")
+                              Assert.Equal(s_clRed.ToArgb(), Shown(frm).GetPixel(20, 10).ToArgb())
+                              Assert.NotEqual(s_clRed.ToArgb(), Shown(frm).GetPixel(20, 11).ToArgb())
+                          End Sub)
+        Assert.Equal({CLOSE_PROMPT}, host.Messages)
+    End Sub
+
 End Class
