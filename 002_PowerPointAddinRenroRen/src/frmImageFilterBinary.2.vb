@@ -632,7 +632,7 @@ Nextproc:
 
         bmpTemp = CreateAppliedBasicEffectBefore(trbBrightnessBefore.Value, trbContrastBefore.Value, trbGammerBefore.Value)
 
-        If pbxSource.Image IsNot Nothing Then
+        If pbxSource.Image IsNot Nothing AndAlso pbxSource.Image IsNot m_imgOrigin Then
             pbxSource.Image.Dispose()
         End If
         ' Each picture box gets its own copy, so disposing one image on the next update leaves the

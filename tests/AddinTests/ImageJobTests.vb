@@ -202,6 +202,24 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
+    Public Sub BinaryBrightnessMovedAfterATabVisitLeavesTheOriginalForTheResults()
+        Dim host As New AddinHost()
+        AddPicture(host, Greys({21}, {50, 200}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpSingle")
+                              ShowTab(frm, "tbpSource")
+                              FormDriver.Slide(frm, "trbBrightnessBefore", 50)
+                              ShowTab(frm, "tbpSingle")
+                              ClickCtl(frm, "pbxBinaryInsertToSlideExit")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim bmp As Bitmap = PicturePixels(LastShape(host))
+        Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
+        Assert.Equal(0, bmp.GetPixel(35, 10).A)
+    End Sub
+
+    <Fact>
     Public Sub BinaryLayersStackTheirThresholdsAndInsertCombinedOrGrouped()
         Dim host As New AddinHost()
         ' The default profile: three layers, thresholds 255, 171, 87, greys 128, 64, 32, the last on top.
