@@ -555,14 +555,15 @@ Partial Public Class frmCartoon
         If m_imgContour IsNot Nothing AndAlso ckbxUseContour.Checked Then
             Dim bmpContour As New Bitmap(m_imgContour)
             Dim bmpTrans As Bitmap
-            ' At 100 the white background of the contour is made transparent so only the
-            ' strokes cover the picture. Below 100 the factor is 1 - value / 100, for example
+            ' The white background of the contour is made transparent so only the strokes
+            ' cover the picture. Below 100 the factor is 1 - value / 100, for example
             ' 30 gives 0.7.
             If trbContourTransparencyAfter.Value = 100 Then
                 bmpTrans = New Bitmap(bmpContour)
                 bmpTrans.MakeTransparent(Color.White)
             Else
                 bmpTrans = CreateTransparencyImage(bmpContour, 1 - trbContourTransparencyAfter.Value / 100)
+                bmpTrans.MakeTransparent(Color.White)
             End If
 
             Dim grpDraw As Graphics
@@ -659,6 +660,7 @@ Partial Public Class frmCartoon
                 bmpTrans.MakeTransparent(Color.White)
             Else
                 bmpTrans = CreateTransparencyImage(bmpWork, 1 - trbContourTransparencyAfter.Value / 100)
+                bmpTrans.MakeTransparent(Color.White)
             End If
 
             Dim bmpResult As New Bitmap(m_imgAdjustmentOrigin)

@@ -120,4 +120,23 @@ Public Class CartoonTests
         Assert.Equal(s_clMouth.ToArgb(), bmp.GetPixel(10, 10).ToArgb())
     End Sub
 
+    <Fact>
+    Public Sub AColourChangeOrContourEraseBelowFullDensityKeepsThePictureUnderTheContour()
+        Dim host As New AddinHost()
+        AddPicture(host, Face())
+        host.ClickAndCheckForm("btnImgFilterCartoon", FORM_NAME,
+                          Sub(frm)
+                              ShowTab(frm, "tbpAdjustment")
+                              Press(frm, "btnCopyBaseCartoonImage")
+                              CType(Ctl(frm, "ckbxUseContour"), CheckBox).Checked = True
+                              Slide(frm, "trbContourTransparencyAfter", 0)
+                              Press(frm, "btnColorChange")
+                              Assert.Equal(s_clSkin.ToArgb(), Picture(frm, "pbxAdjustment").GetPixel(100, 30).ToArgb())
+                              Press(frm, "btnContourErase")
+                              Assert.Equal(s_clSkin.ToArgb(), Picture(frm, "pbxAdjustment").GetPixel(100, 30).ToArgb())
+                              Press(frm, "pbxAdjustmentInsertToSlideExit")
+                          End Sub)
+        Assert.Equal(s_clSkin.ToArgb(), PicturePixels(LastShape(host)).GetPixel(100, 30).ToArgb())
+    End Sub
+
 End Class
