@@ -92,12 +92,18 @@ Public Class ATSPfrmSearchOasX
     Private Function Search(ByVal sParentFolder As String, ByVal sKeyword As String) As evnobexReturns
         Dim ret As New evnobexReturns
         Dim oFiles As IEnumerable(Of String)
-        If ckbxDeepSearch.Checked Then
-            ' EnumerateFiles is lazy, so folders are walked only as the loop below advances.
-            oFiles = System.IO.Directory.EnumerateFiles(sParentFolder, "*.oasx", IO.SearchOption.AllDirectories)
-        Else
-            oFiles = System.IO.Directory.EnumerateFiles(sParentFolder, "*.oasx", IO.SearchOption.TopDirectoryOnly)
-        End If
+        Try
+            ' The file list is read in full here, so folder errors end the search with code 100.
+            If ckbxDeepSearch.Checked Then
+                oFiles = New List(Of String)(System.IO.Directory.EnumerateFiles(sParentFolder, "*.oasx", IO.SearchOption.AllDirectories))
+            Else
+                oFiles = New List(Of String)(System.IO.Directory.EnumerateFiles(sParentFolder, "*.oasx", IO.SearchOption.TopDirectoryOnly))
+            End If
+        Catch ex As Exception
+            ret.Code = 100
+            ret.AddErrorMessage(ex.Message)
+            Return ret
+        End Try
         tsslMessage.Text = "検索中..."
         ' Lets the status text repaint before the loop holds the UI thread.
         Application.DoEvents()
@@ -138,9 +144,11 @@ Public Class ATSPfrmSearchOasX
                                 ' If the image cannot be decoded, Exit For leaves only the tag
                                 ' loop, so the next AutoShape in the same file is still tried.
                                 byImage = System.Convert.FromBase64String(oNodeAutoShape.GetAttribute("image"))
-                                Dim ImageStream As New System.IO.MemoryStream(byImage)
-                                bmpThumb = Image.FromStream(ImageStream, True)
-                                ImageStream.Dispose()
+                                Using ImageStream As New System.IO.MemoryStream(byImage)
+                                    Using imgDecoded As Image = Image.FromStream(ImageStream, True)
+                                        bmpThumb = New Bitmap(imgDecoded)
+                                    End Using
+                                End Using
                             Catch ex As Exception
                                 Exit For
                             End Try
@@ -150,6 +158,9 @@ Public Class ATSPfrmSearchOasX
                                 ' The thumbnail is fitted to the column width and the 64-pixel row
                                 ' height.
                                 Dim bmpThumb2 As Bitmap = ownerForm.ImageToCellImage(bmpThumb, dgvSearchResult.Columns(1).Width, 64).Value
+                                If Not Object.ReferenceEquals(bmpThumb2, bmpThumb) Then
+                                    bmpThumb.Dispose()
+                                End If
                                 If oNodeAutoShape.HasAttribute("SlidesPackage") Then
                                     ownerForm.SetSlideIcon(bmpThumb2)
                                 End If
@@ -158,8 +169,10 @@ Public Class ATSPfrmSearchOasX
                                 row.Cells(2).Value = oFile
                                 row.Cells(2).Style.WrapMode = DataGridViewTriState.True
                                 ' The row keeps the whole file document, so rows from one file
-                                ' share it. btnAdd_Click and PasteToSheet read it from here.
+                                ' share it. btnAdd_Click reads it from here; PasteToSheet reads the
+                                ' matched AutoShape from the thumbnail cell's Tag.
                                 row.Tag = evnobex.xmlDocument
+                                row.Cells(1).Tag = oNodeAutoShape
                                 dgvSearchResult.Rows.Add(row)
                                 ' One row per matching AutoShape; further tags of the same shape
                                 ' are not checked.
@@ -243,23 +256,18 @@ Public Class ATSPfrmSearchOasX
         If dgvSearchResult.CurrentCell.ColumnIndex <> 1 Then Exit Sub
 
         Me.PasteToSheet()
-
-        tsslMessage.Text = "シートに貼り付けました。"
     End Sub
 
     Private Sub btnToClipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnToClipboard.Click
         If (dgvSearchResult.CurrentRow Is Nothing) OrElse (dgvSearchResult.CurrentCell Is Nothing) Then Exit Sub
 
         Me.PasteToSheet()
-
-        tsslMessage.Text = "シートに貼り付けました。"
     End Sub
     Private Sub PasteToSheet()
         Dim ret As evnobexReturns
         Dim ownerForm As ATSPfrmWeAutoShape = DirectCast(Me.Owner, ATSPfrmWeAutoShape)
-        ' Always pastes the first child element of the row's document, whichever AutoShape
-        ' matched.
-        Dim xmlAutoShape As System.Xml.XmlElement = DirectCast(DirectCast(dgvSearchResult.CurrentRow.Tag, System.Xml.XmlDocument).DocumentElement.ChildNodes(0), System.Xml.XmlElement)
+        ' Pastes the AutoShape that matched, kept in the thumbnail cell's Tag.
+        Dim xmlAutoShape As System.Xml.XmlElement = DirectCast(dgvSearchResult.CurrentRow.Cells(1).Tag, System.Xml.XmlElement)
 
         ret = ownerForm.SetClipboard(xmlAutoShape)
 
@@ -272,6 +280,8 @@ Public Class ATSPfrmSearchOasX
 
         ' The clipboard is cleared once the paste is done.
         System.Windows.Forms.Clipboard.Clear()
+
+        tsslMessage.Text = "シートに貼り付けました。"
 
     End Sub
 
