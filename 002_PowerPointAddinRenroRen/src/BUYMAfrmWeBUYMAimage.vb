@@ -56,9 +56,19 @@ Public Class BUYMAfrmWeBUYMAimage
         If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
             ' Rows are cleared before loading so a second folder does not add to the first.
+            Dim lstOld As New List(Of Image)
+            For Each rOld As Windows.Forms.DataGridViewRow In dgvA.Rows
+                If TypeOf rOld.Cells(0).Value Is Image Then lstOld.Add(DirectCast(rOld.Cells(0).Value, Image))
+            Next
             dgvA.Rows.Clear()
             dgvB.Rows.Clear()
             dgvC.Rows.Clear()
+            For Each pbx As PictureBox In New PictureBox() {pbxImage21A, pbxImage21B, pbxImage22A, pbxImage22B, pbxImage23A, pbxImage23B, pbxImage31A, pbxImage31B, pbxImage31C, pbxImage32A, pbxImage32B, pbxImage32C}
+                pbx.Image = Nothing
+            Next
+            For Each imgOld As Image In lstOld
+                imgOld.Dispose()
+            Next
 
 
             'ファイル情報を格納する配列を宣言する
@@ -166,7 +176,10 @@ Public Class BUYMAfrmWeBUYMAimage
     Private Function ImageTrim(bmp As Bitmap) As Bitmap
 
         'G119で選択された背景色(透過色）を背景色透過用に取得
-        Dim cTrans As Color = bmp.GetPixel(0, 0)
+        Dim bmppCorner As New BitmapPlus(bmp)
+        bmppCorner.BeginAccess()
+        Dim cTrans As Color = bmppCorner.GetPixel(0, 0)
+        bmppCorner.EndAccess()
 
         'rectImageに移し替えてから次の工程に流す
         Dim rectImage As Rectangle = GetTrimArea(bmp, cTrans.R, cTrans.G, cTrans.B, cTrans.A).Value
@@ -219,6 +232,9 @@ Public Class BUYMAfrmWeBUYMAimage
         Next
         ' The lock must be released before the bitmap is used again by DrawImage in ImageTrim.
         bmpp.EndAccess()
+        If sx > ex OrElse sy > ey Then
+            sx = 0 : sy = 0 : ex = bmp.Width - 1 : ey = bmp.Height - 1
+        End If
 
         ' Width and height add 1 because ex and ey are the last differing pixels themselves; for
         ' example sx = 10 and ex = 89 give a width of 80.
@@ -322,17 +338,29 @@ Public Class BUYMAfrmWeBUYMAimage
         Dim imgResult As Image
         Select Case tcPattern.SelectedIndex
             Case 0 '2-1
+                If dgvA.CurrentCell Is Nothing OrElse dgvB.CurrentCell Is Nothing Then
+                    MsgBox("画像A,Bを選択して下さい。", MsgBoxStyle.Exclamation, "画像未選択")
+                    Exit Sub
+                End If
                 imgA = dgvA.CurrentCell.Value
                 imgB = dgvB.CurrentCell.Value
                 imgResult = ImageBuild2Area(imgA, imgB)
                 ImageSave(imgResult)
+                imgResult.Dispose()
 
             Case 3 '3-1
+                If dgvA.CurrentCell Is Nothing OrElse _
+                    dgvB.CurrentCell Is Nothing OrElse _
+                    dgvC.CurrentCell Is Nothing Then
+                    MsgBox("画像A,B,Cを選択して下さい。", MsgBoxStyle.Exclamation, "画像未選択")
+                    Exit Sub
+                End If
                 imgA = dgvA.CurrentCell.Value
                 imgB = dgvB.CurrentCell.Value
                 imgC = dgvC.CurrentCell.Value
                 imgResult = ImageBuild3Area1(imgA, imgB, imgC)
                 ImageSave(imgResult)
+                imgResult.Dispose()
 
         End Select
 
@@ -747,6 +775,7 @@ Public Class BUYMAfrmWeBUYMAimage
         Office.Core.MsoTriState.msoFalse,
         Office.Core.MsoTriState.msoTrue,
         nL, nT, nW, nH)
+        img2nd.Dispose()
 
     End Sub
 
