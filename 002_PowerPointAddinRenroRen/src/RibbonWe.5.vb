@@ -144,9 +144,9 @@ Partial Public Class RibbonWe
             Return
         End If
         Dim pList As New List(Of PowerPoint.Shape)
-        ' The list holds every shape on the slide range, not only the selected ones.
-        For i As Integer = 1 To pSel.SlideRange.Shapes.Count
-            pList.Add(pSel.SlideRange.Shapes(i))
+        ' The list holds only the selected shapes.
+        For i As Integer = 1 To pSel.ShapeRange.Count
+            pList.Add(pSel.ShapeRange(i))
         Next
         Dim nSlideIndex As Integer = pSel.SlideRange.SlideIndex
         For k As Integer = 0 To pList.Count - 1
@@ -366,7 +366,7 @@ Partial Public Class RibbonWe
         If nCol * (nCol - 1) >= nShapes Then nCol = nCol - 1
         f.nudRow.Value = nCol
         ' Cancelling leaves every shape where it was.
-        If f.ShowDialog <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        If f.ShowDialog <> System.Windows.Forms.DialogResult.OK Then f.Dispose() : Exit Sub
         Dim nRow As Integer = f.nudRow.Value
         nCol = f.nudCol.Value
         Dim	nMargin As Single = f.nudMargin.Value

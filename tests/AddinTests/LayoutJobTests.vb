@@ -212,7 +212,7 @@ Public Class LayoutJobTests
     End Sub
 
     <Fact>
-    Public Sub ShapeCopyAllSlideCopiesEveryShapeToTheLaterSlides()
+    Public Sub ShapeCopyAllSlideCopiesTheSelectedShapesToTheLaterSlides()
         Dim prs = m_host.App.ActivePresentation
         prs.Slides.Add(2, PowerPoint.PpSlideLayout.ppLayoutBlank)
         prs.Slides.Add(3, PowerPoint.PpSlideLayout.ppLayoutBlank)
@@ -220,10 +220,8 @@ Public Class LayoutJobTests
         Slide.Shapes.AddShape(MsoAutoShapeType.msoShapeOval, 100, 100, 50, 50)
         m_host.Click("btnShapeCopyAllSlide")
         For i As Integer = 2 To 3
-            Assert.Equal(2, prs.Slides(i).Shapes.Count)
+            Assert.Equal(1, prs.Slides(i).Shapes.Count)
             Frame(prs.Slides(i).Shapes(1), 10, 20, 30, 40)
-            Frame(prs.Slides(i).Shapes(2), 100, 100, 50, 50)
-            Assert.Equal(MsoAutoShapeType.msoShapeOval, prs.Slides(i).Shapes(2).AutoShapeType)
         Next
         Assert.Equal(2, prs.Slides(1).Shapes.Count)
     End Sub
