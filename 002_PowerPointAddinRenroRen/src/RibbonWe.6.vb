@@ -522,6 +522,7 @@ Partial Public Class RibbonWe
             graph.FillRectangle(Brushes.White, rct)
             graph.DrawImage(bmp0, 0, 0, bmpBgB.Width, bmpBgB.Height)
             graph.Dispose()
+            bmp0.Dispose()
             ptBpB = New BitmapPlus(bmpBgB)
 
             ptBpW.BeginAccess()
@@ -545,6 +546,7 @@ Partial Public Class RibbonWe
             Next y
             ptBpB.EndAccess()
             ptBpW.EndAccess()
+            bmpBgW.Dispose()
             ' Cleared pixels and any white already in the first image both become transparent
             ' here.
             bmpBgB.MakeTransparent(Color.White)
@@ -705,6 +707,7 @@ Partial Public Class RibbonWe
             System.IO.File.Delete(path)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         Dim lng As Integer
@@ -810,6 +813,7 @@ Partial Public Class RibbonWe
 
             Dim ImgOriginal As System.Drawing.Image = System.Drawing.Bitmap.FromFile(ofd.FileName)
             Dim pntW As System.Drawing.SizeF = cShapeUtil.PixelToPoint(ImgOriginal.Width, ImgOriginal.Height)
+            ImgOriginal.Dispose()
 
             'PowerPointに画像として貼り付け
             Dim shp As PowerPoint.Shape = cShapeUtil.ActiveSlide.Shapes.AddPicture(ofd.FileName, Core.MsoTriState.msoFalse, Core.MsoTriState.msoTrue, 0, 0, -1, -1)
@@ -828,6 +832,7 @@ Partial Public Class RibbonWe
             .dExpiredDate = m_dExpiredDate
         }
         FrmAbt.ShowDialog()
+        FrmAbt.Dispose()
     End Sub
 #End Region
 

@@ -135,6 +135,19 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
+    Public Sub TracePaperKeepsTheShapesWhenNoPictureComesBack()
+        Dim host As New AddinHost()
+        Slide(host).Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 90, 60)
+        host.Click("btnTracePaper")
+        Clipboard.Clear()
+        PumpUntil(Function() host.Messages.Count > 0)
+        Pump(200)
+        Assert.Single(host.Messages)
+        ' The rectangle and the white base under it stay, as no background was made of them.
+        Assert.Equal(2, Slide(host).Shapes.Count)
+    End Sub
+
+    <Fact>
     Public Sub GraphPaperDrawsGreyLinesEveryHalfStepFromTheCentre()
         Dim host As New AddinHost()
         host.Click("btnGraphPaper")
