@@ -178,6 +178,9 @@ Partial Public Class frmCartoon
         Dim bmpDst As Bitmap
         bmpDst = ReduceColor(m_imgOrigin, trbBandColorNumber.Value, ckbxGrayscale.Checked)
         bmpDst.MakeTransparent(Color.White)
+        If pbxBaseCartoon.Image IsNot Nothing Then
+            pbxBaseCartoon.Image.Dispose()
+        End If
         pbxBaseCartoon.Image = bmpDst
 
         m_bSourceAlt = True
@@ -878,6 +881,7 @@ Partial Public Class frmCartoon
         bpsRedPosterization.EndAccess()
 
         bmpRedPosterization.Dispose()
+        bmpColorReduce.Dispose()
 
         ' The four lists are filled in the same order and kept the same length, so an index means
         ' the same band in each.
