@@ -77,7 +77,7 @@ Partial Public Class frmCartoonPartSelecter
                 'リサイズ要請されてしまう)
                 'http://msdn2.microsoft.com/ja-jp/library/ms646360.aspx
 
-                Dim pos As Point = PointToClient(New Point(m.LParam.ToInt32() Mod 65536, m.LParam.ToInt32() \ 65536))
+                Dim pos As Point = PointToClient(New Point(CInt((m.LParam.ToInt64() << 48) >> 48), CInt((m.LParam.ToInt64() << 32) >> 48)))
                 ' Only points inside the client area are classified. Everything else goes to the
                 ' default handler.
                 If pos.X <= ClientRectangle.Right Then
@@ -288,8 +288,8 @@ Partial Public Class frmCartoonPartSelecter
         If Not pbxPart.Image Is Nothing Then
             ' The 6 pixels are a 3-pixel margin on each side, so a 60x50 client gives a 54x44
             ' image.
-            pbxPart.Width = Me.ClientRectangle.Width - 6
-            pbxPart.Height = Me.ClientRectangle.Height - 6
+            pbxPart.Width = Math.Max(1, Me.ClientRectangle.Width - 6)
+            pbxPart.Height = Math.Max(1, Me.ClientRectangle.Height - 6)
             bmpDisplay = New Bitmap(pbxPart.Width, pbxPart.Height)
             g = Graphics.FromImage(bmpDisplay)
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
