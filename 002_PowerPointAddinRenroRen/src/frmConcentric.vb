@@ -44,8 +44,9 @@ Public Class frmConcentric
                 shpR.Select()
             End If
             'サイズ変更
+            Dim nHeight As Single = Shp1.Height
             Shp1.Width = Shp1.Width * (nRate / 100)
-            Shp1.Height = Shp1.Height * (nRate / 100)
+            Shp1.Height = nHeight * (nRate / 100)
 
             Shp1.Left = Left - (Shp1.Width / 2)
             Shp1.Top = Top - (Shp1.Height / 2)
@@ -59,7 +60,7 @@ Public Class frmConcentric
             End If
 
             'コントロール表示用
-            nudZoom.Value += nudIncrement.Value
+            nudZoom.Value = Math.Min(nudZoom.Value + nudIncrement.Value, nudZoom.Maximum)
 
             'フォーカスを戻す
             Shp.Select()
