@@ -134,14 +134,14 @@ Public Class frmDecoMoji
         'グループ
         Dim i As Long
         Dim j As Long
-        Dim objShape As Object = New Object(3) {}
+        Dim objShape As Object = New Object(2) {}
         ' Positions are searched after the z-order change, because reordering changes each shape's
         ' index in Shapes.
         For i = 1 To 3
             j = 1
             For Each oshape As PowerPoint.Shape In oSlide.Shapes
                 If oshape Is ShapeTemp(i) Then
-                    objShape(i) = j
+                    objShape(i - 1) = j
                     Exit For
                 End If
                 j = j + 1
