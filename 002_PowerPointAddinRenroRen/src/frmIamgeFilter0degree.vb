@@ -109,10 +109,14 @@ Public Class frmIamgeFilter0degree
 
             If m_pbxSelectedArea IsNot Nothing Then
                 Me.pbxSource.Controls.Remove(m_pbxSelectedArea)
+                Dim imgPrev As Image = m_pbxSelectedArea.Image
+                m_pbxSelectedArea.Dispose()
+                If imgPrev IsNot Nothing Then imgPrev.Dispose()
             End If
             m_pbxSelectedArea = New PictureBox()
             AddHandler m_pbxSelectedArea.Click, AddressOf pbxSelectedArea_MouseDown
-            ' The box stays hidden until the first MouseMove sets its bounds.
+            ' The box stays hidden until the first MouseMove.
+            m_pbxSelectedArea.Bounds = ColorSelectedArea(m_ptMouseStart)
             m_pbxSelectedArea.Visible = False
             Me.pbxSource.Controls.Add(m_pbxSelectedArea)
             m_pbxSelectedArea.BringToFront()
@@ -138,7 +142,9 @@ Public Class frmIamgeFilter0degree
             m_pbxSelectedArea.Top = rt.Top
             m_pbxSelectedArea.Width = rt.Width
             m_pbxSelectedArea.Height = rt.Height
+            Dim imgOld As Image = m_pbxSelectedArea.Image
             m_pbxSelectedArea.Image = bit
+            If imgOld IsNot Nothing Then imgOld.Dispose()
             m_pbxSelectedArea.Visible = True
         End If
     End Sub
@@ -193,6 +199,9 @@ Public Class frmIamgeFilter0degree
         Me.Close()
     End Sub
     Private Sub ZeroDegreeImageInsertToSlide()
+        If m_pbxSelectedArea Is Nothing OrElse m_pbxSelectedArea.Parent Is Nothing Then
+            Exit Sub
+        End If
         ' The selection is in preview pixels, and the width ratio maps it to full-size pixels for
         ' all four values, since the preview keeps the aspect ratio. Example: full width 1478 and
         ' preview width 739 give a factor of 2, so Left 10 becomes 20.

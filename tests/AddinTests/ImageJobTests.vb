@@ -74,6 +74,8 @@ Public Class ImageJobTests
                           Sub(frm)
                               Dim pbx As PictureBox = Ctl(frm, "pbxSource")
                               Dim w As Integer = pbx.Image.Width, h As Integer = pbx.Image.Height
+                              ' Without a selection there is nothing to insert.
+                              ClickCtl(frm, "pbxBinaryInsertToSlide")
                               ' Dragged up and to the left: the rectangle is the same.
                               Drag(pbx, New Point(w * 3 \ 4, h * 7 \ 8), New Point(w \ 4, h * 5 \ 8))
                               szCrop = New Size(w * 3 \ 4 - w \ 4 + 1, h * 7 \ 8 - h * 5 \ 8 + 1)
@@ -81,6 +83,7 @@ Public Class ImageJobTests
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
         Assert.Empty(host.Messages)
+        Assert.Equal(2, Slide(host).Shapes.Count)
         Dim shpNew = LastShape(host)
         Assert.NotSame(shp, shpNew)
         Assert.Equal(0.0F, shpNew.Rotation)
