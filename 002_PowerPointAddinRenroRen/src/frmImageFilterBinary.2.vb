@@ -96,7 +96,7 @@ Partial Public Class frmImageFilterBinary
         m_arrColor(2, 5).SetColor(248, 203, 173)
         m_arrColor(3, 5).SetColor(244, 176, 132)
         m_arrColor(4, 5).SetColor(198, 89, 17)
-        m_arrColor(5, 5).SetColor(131, 60, 60)
+        m_arrColor(5, 5).SetColor(131, 60, 12)
 
         m_arrColor(0, 6).SetColor(165, 165, 165)
         m_arrColor(1, 6).SetColor(237, 237, 237)
@@ -203,7 +203,7 @@ Partial Public Class frmImageFilterBinary
         m_arrClassicColor(3, 5).SetColor(0, 204, 255)
         m_arrClassicColor(4, 5).SetColor(153, 204, 255)
 
-        m_arrClassicColor(0, 6).SetColor(51, 51, 15)
+        m_arrClassicColor(0, 6).SetColor(51, 51, 153)
         m_arrClassicColor(1, 6).SetColor(102, 102, 153)
         m_arrClassicColor(2, 6).SetColor(128, 0, 128)
         m_arrClassicColor(3, 6).SetColor(153, 51, 102)
@@ -643,6 +643,7 @@ Nextproc:
             pbxSourceThumbnail.Image.Dispose()
         End If
         pbxSourceThumbnail.Image = New Bitmap(bmpTemp)
+        bmpTemp.Dispose()
 
         Cursor.Current = Cursors.Default
 
@@ -815,6 +816,7 @@ Nextproc:
 
         ' Release resources and return the bitmap.
         gr.Dispose()
+        attr.Dispose()
         ' The caller owns the returned bitmap and must dispose it.
         Return bm
 
