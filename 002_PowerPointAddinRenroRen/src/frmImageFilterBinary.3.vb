@@ -173,6 +173,7 @@ Partial Public Class frmImageFilterBinary
         Cursor.Current = Cursors.Default
 
         pbxTarget.BackColor = clReplace
+        If pbxBinary.Image Is Nothing = False AndAlso pbxBinary.Image IsNot m_imgBinary Then pbxBinary.Image.Dispose()
         pbxBinary.Image = bmpNew
 
     End Sub
@@ -200,9 +201,9 @@ Partial Public Class frmImageFilterBinary
         For icLay As Integer = 0 To Convert.ToInt32(nudColorNumber.Value - 1)
             Dim clLayer As Color = m_arrLayer(icLay).pbxColor.BackColor
             bmpLay = evnobex.evnobexBitmap.Create2ColorImageGrayscale(bmpGet, m_arrLayer(icLay).trbThreshold.Value, pbxSingleTransparentColor.BackColor, clLayer)
-            ' White pixels become transparent so lower layers show through when stacked. A layer
-            ' whose colour is pure white therefore vanishes completely.
-            bmpLay.MakeTransparent(Color.White)
+            ' Background pixels become transparent so lower layers show through when stacked. A layer
+            ' whose colour matches the background therefore vanishes completely.
+            bmpLay.MakeTransparent(pbxSingleTransparentColor.BackColor)
             m_arrLayer(icLay).bmp = bmpLay
         Next
 
@@ -709,9 +710,10 @@ Partial Public Class frmImageFilterBinary
             Exit Sub
         End If
 
-        If Me.ProfileUpdateXml(cbxProfile.Text) = True Then
+        Dim sProfileName As String = cbxProfile.Text
+        If Me.ProfileUpdateXml(sProfileName) = True Then
             Me.RebuildCbxProfile()
-            cbxProfile.SelectedIndex = cbxProfile.Items.Count - 1
+            cbxProfile.SelectedIndex = cbxProfile.FindStringExact(sProfileName)
         End If
 
     End Sub
