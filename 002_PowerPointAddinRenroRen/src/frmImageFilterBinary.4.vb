@@ -236,6 +236,7 @@ Partial Public Class frmImageFilterBinary
         fisw.sQuickFile = m_sQuickFile
 
         fisw.ShowDialog(Me)
+        fisw.Dispose()
 
         ' The preview is modal, so the bitmap can be disposed once ShowDialog returns.
         imgAtom.Dispose()
@@ -382,7 +383,9 @@ Partial Public Class frmImageFilterBinary
             m_pbxSelectedArea.Top = rc.Top + pnlSource.AutoScrollPosition.Y
             m_pbxSelectedArea.Width = rc.Width
             m_pbxSelectedArea.Height = rc.Height
+            Dim imgOld As Image = m_pbxSelectedArea.Image
             m_pbxSelectedArea.Image = img
+            If imgOld IsNot Nothing Then imgOld.Dispose()
             m_pbxSelectedArea.Visible = True
         End If
 
@@ -395,6 +398,8 @@ Partial Public Class frmImageFilterBinary
             ' The overlay is taken off before the slow processing so it does not stay over the
             ' image.
             pnlSource.Controls.Remove(m_pbxSelectedArea)
+            If m_pbxSelectedArea.Image IsNot Nothing Then m_pbxSelectedArea.Image.Dispose()
+            m_pbxSelectedArea.Dispose()
 
             Dim rc As Rectangle = ColorSelectedArea(New Point(e.X, e.Y))
             Dim xs As Integer = rc.X
@@ -463,8 +468,8 @@ Partial Public Class frmImageFilterBinary
         '■選択範囲の　抽出色を探す
         Dim cl As Color
         Dim lstColor As New List(Of Color)
-        For y As Integer = nYs To nYe
-            For x As Integer = nXs To nXe
+        For y As Integer = Math.Max(nYs, 0) To Math.Min(nYe, imgSource.Height - 1)
+            For x As Integer = Math.Max(nXs, 0) To Math.Min(nXe, imgSource.Width - 1)
                 cl = obp.GetPixel(x, y)
                 '■抽出木込みがある？
                 Dim bIsFound As Boolean = False
@@ -529,7 +534,7 @@ Partial Public Class frmImageFilterBinary
                         For xx As Decimal = (-1 * nudColorCut.Value) To nudColorCut.Value
                             rcX = x + xx
                             rcY = y + yy
-                            If rcX > -1 AndAlso rcX < imgDestination.Width - 1 AndAlso rcY > -1 AndAlso rcY < imgDestination.Height - 1 Then
+                            If rcX > -1 AndAlso rcX < imgDestination.Width AndAlso rcY > -1 AndAlso rcY < imgDestination.Height Then
                                 cl = obpSource.GetPixel(rcX, rcY)
                                 obpDest.SetPixel(rcX, rcY, cl)
                             End If
@@ -586,7 +591,7 @@ Partial Public Class frmImageFilterBinary
 
         ' Points outside the bitmap, such as empty space in a larger box, are ignored rather than
         ' passed to GetPixel.
-        If ptClient.X >= 0 AndAlso ptClient.X < img.Width AndAlso ptClient.Y >= 0 AndAlso ptClient.Y < img.Height Then
+        If img IsNot Nothing AndAlso ptClient.X >= 0 AndAlso ptClient.X < img.Width AndAlso ptClient.Y >= 0 AndAlso ptClient.Y < img.Height Then
             Dim cl As Color = img.GetPixel(ptClient.X, ptClient.Y)
             ' The picked color goes to whichever palette box is currently selected.
             m_pbxPaletteSelected.BackColor = cl
@@ -683,13 +688,16 @@ Partial Public Class frmImageFilterBinary
             End If
         Next
         '■グループ化
-        shp = Globals.ThisAddIn.Application.ActiveWindow.Selection.ShapeRange.Group()
-        shp.Select(MSO.MsoTriState.msoTrue)
+        If lstShape.Count > 1 Then
+            shp = Globals.ThisAddIn.Application.ActiveWindow.Selection.ShapeRange.Group()
+            shp.Select(MSO.MsoTriState.msoTrue)
+        End If
 
         ' Bitmaps are disposed only after every shape has been inserted.
         For Each imgD As Bitmap In lstImage
             imgD.Dispose()
         Next
+        imgAtom.Dispose()
 
     End Sub
 
@@ -740,6 +748,7 @@ Partial Public Class frmImageFilterBinary
         cShapeUtil.InsertToSlide(imgBin, True, Color.White, m_sTempFile)
 
         imgBin.Dispose()
+        imgAtom.Dispose()
     End Sub
 
     '################################################################################################################################################################################################################################
