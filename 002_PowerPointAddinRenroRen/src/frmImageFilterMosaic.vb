@@ -55,7 +55,7 @@ Public Class frmImageFilterMosaic
         pbxSource.Image = m_imgOrigin
 
         'サムネイルの画像を作成
-        pbxSourceThumbnail.Image = m_imgOrigin
+        pbxSourceThumbnail.Image = New Bitmap(m_imgOrigin)
 
         '中央寄り
         pbxSource.Top = (SplitContainer1.Panel1.Height - pbxSource.Height) / 2
@@ -159,7 +159,9 @@ Public Class frmImageFilterMosaic
             m_pbxSelectedArea.Top = rectSelectedArea.Top
             m_pbxSelectedArea.Width = rectSelectedArea.Width
             m_pbxSelectedArea.Height = rectSelectedArea.Height
+            Dim imgOldArea As Image = m_pbxSelectedArea.Image
             m_pbxSelectedArea.Image = bmpArea
+            If imgOldArea IsNot Nothing Then imgOldArea.Dispose()
             m_pbxSelectedArea.Visible = True
         End If
     End Sub
@@ -170,6 +172,8 @@ Public Class frmImageFilterMosaic
             m_bMouseLeft = False
             'オーバーレイされていた選択エリア表示用PictureBoxの除去
             pbxSource.Controls.Remove(m_pbxSelectedArea)
+            If m_pbxSelectedArea.Image IsNot Nothing Then m_pbxSelectedArea.Image.Dispose()
+            m_pbxSelectedArea.Dispose()
 
             '最終位置で色付け
             Dim rectSelectedArea = ColorSelectedArea(New Point(e.X, e.Y))

@@ -43,6 +43,8 @@ Public Class ImageJobTests
                           Sub(frm)
                               CType(Ctl(frm, "nudMosaicPIxel"), NumericUpDown).Value = 4
                               Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(19, 19))
+                              ' The thumbnail keeps a picture of its own after the drag.
+                              Assert.True(CType(Ctl(frm, "pbxSourceThumbnail"), PictureBox).Image.Width > 0)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
         Assert.Empty(host.Messages)
