@@ -247,6 +247,7 @@ Public Class frmImageFilterPreviewWhole
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "画像保存")
             End Try
+            bmpTemp.Dispose()
 
         End If
 
@@ -269,6 +270,8 @@ Public Class frmImageFilterPreviewWhole
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "画像クイック保存")
             Return
+        Finally
+            bmpTemp.Dispose()
         End Try
 
         MsgBox("クイック保存しました。", vbInformation, "クイック保存")
