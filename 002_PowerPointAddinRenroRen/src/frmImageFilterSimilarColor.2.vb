@@ -15,7 +15,7 @@ Partial Public Class frmImageFilterSimilarColor
             Exit Sub
         End If
         Dim xmlProfile As Xml.XmlElement
-        xmlProfile = p_EvnobexXmlProfile.ElementRoot.SelectSingleNode("PROFILE[@name='" & cbxProfile.Text & "']")
+        xmlProfile = p_EvnobexXmlProfile.ElementRoot.SelectSingleNode("PROFILE[@name=" & XPathLiteral(cbxProfile.Text) & "]")
         ' Names must be unique among PROFILE elements.
         If Not xmlProfile Is Nothing Then
             MsgBox("同じプロファイル名があります。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "プロファイル追加")
@@ -50,7 +50,7 @@ Partial Public Class frmImageFilterSimilarColor
             Exit Sub
         End If
         Dim xmlProfile As Xml.XmlElement
-        xmlProfile = p_EvnobexXmlProfile.ElementRoot.SelectSingleNode("PROFILE[@name='" & cbxProfile.Text.Trim & "']")
+        xmlProfile = p_EvnobexXmlProfile.ElementRoot.SelectSingleNode("PROFILE[@name=" & XPathLiteral(cbxProfile.Text) & "]")
         If xmlProfile Is Nothing Then
             MsgBox("プロファイルがありません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "プロファイル削除")
             Exit Sub
@@ -79,7 +79,7 @@ Partial Public Class frmImageFilterSimilarColor
             Exit Sub
         End If
         Dim xmlProfile As Xml.XmlElement
-        xmlProfile = p_EvnobexXmlProfile.ElementRoot.SelectSingleNode("PROFILE[@name='" & cbxProfile.Text & "']")
+        xmlProfile = p_EvnobexXmlProfile.ElementRoot.SelectSingleNode("PROFILE[@name=" & XPathLiteral(cbxProfile.Text) & "]")
         If xmlProfile Is Nothing Then
             MsgBox("プロファイルがありません。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "プロファイル削除")
             Exit Sub
@@ -201,6 +201,7 @@ Partial Public Class frmImageFilterSimilarColor
         m_pbxSelectedArea.Top = rectSelectedArea.Top
         m_pbxSelectedArea.Width = rectSelectedArea.Width
         m_pbxSelectedArea.Height = rectSelectedArea.Height
+        If m_pbxSelectedArea.Image IsNot Nothing Then m_pbxSelectedArea.Image.Dispose()
         m_pbxSelectedArea.Image = bmp
         m_pbxSelectedArea.Visible = True
     End Sub
@@ -218,11 +219,11 @@ Partial Public Class frmImageFilterSimilarColor
         ' 選択した範囲から色のリストを作る
         Dim ptMouseEnd As Point = New Point(e.X, e.Y)
         Dim rectSelectedArea As Rectangle = ColorSelectedArea(ptMouseEnd)
-        Dim nXs As Integer = rectSelectedArea.X
-        Dim nYs As Integer = rectSelectedArea.Y
+        Dim nXs As Integer = Math.Max(0, rectSelectedArea.X)
+        Dim nYs As Integer = Math.Max(0, rectSelectedArea.Y)
         ' End coordinates are inclusive: X 10 with width 5 gives nXe 14.
-        Dim nXe As Integer = rectSelectedArea.X + rectSelectedArea.Width - 1
-        Dim nYe As Integer = rectSelectedArea.Y + rectSelectedArea.Height - 1
+        Dim nXe As Integer = Math.Min(pbx.Image.Width - 1, rectSelectedArea.X + rectSelectedArea.Width - 1)
+        Dim nYe As Integer = Math.Min(pbx.Image.Height - 1, rectSelectedArea.Y + rectSelectedArea.Height - 1)
 
         Select Case True
             Case pbx Is pbxSource
@@ -336,7 +337,9 @@ Partial Public Class frmImageFilterSimilarColor
                         ' 作り直した２色化を記憶・表示
                         m_imgBinary = New Bitmap(c.bmpNew)
                         p_bmpAlt.ResetBmps(New Bitmap(c.bmpNew))
+                        Dim bmpBackupOld As Bitmap = m_imgBinaryBackup
                         m_imgBinaryBackup = New Bitmap(c.bmpNew)
+                        If Not bmpBackupOld Is Nothing Then bmpBackupOld.Dispose()
                         Dim bmpConvertDisp As Bitmap = CreateDisplayBitmap(m_imgBinary)
                         pbxBinary.Image.Dispose()
                         pbxBinary.Image = bmpConvertDisp
@@ -396,6 +399,7 @@ Partial Public Class frmImageFilterSimilarColor
         Dim bmp As Bitmap = CType(dgvLayer.Rows(1).Tag, cLayer).bmp
         bmp = MakeThumbnail(bmp)
         Dim bmpMain As Bitmap = New Bitmap(bmp.Width, bmp.Height)
+        bmp.Dispose()
         DrawCheckPattern(bmpMain)
         Dim g As Graphics = Graphics.FromImage(bmpMain)
         For nIndex As Integer = 0 To dgvLayer.Rows.Count - 1
@@ -687,8 +691,15 @@ Partial Public Class frmImageFilterSimilarColor
         Dim layer As cLayer = CType(dgvLayer.Rows(dgvLayer.CurrentRow.Index).Tag, cLayer)
         ' The thumbnail gets its own copy, so disposing it on the next change leaves layer.bmp
         ' intact.
-        pbxSourceThumbnail.Image = New Bitmap(CType(New Bitmap(layer.bmp), Bitmap))
+        pbxSourceThumbnail.Image = New Bitmap(layer.bmp)
 
         m_nLayerPrevRow = dgvLayer.CurrentRow.Index
     End Sub
+
+    Private Function XPathLiteral(ByVal strValue As String) As String
+
+        If strValue.IndexOf("'"c) < 0 Then Return "'" & strValue & "'"
+        If strValue.IndexOf(""""c) < 0 Then Return """" & strValue & """"
+        Return "concat('" & strValue.Replace("'", "',""'"",'") & "')"
+    End Function
 End Class
