@@ -194,6 +194,7 @@ Partial Public Class frmImageFilterSimilarColor
         If Me.ckbxCombineAllLayerKeep.Checked Then
             DisplayCombinedImage()
         Else
+            If Me.dgvLayer.CurrentRow Is Nothing Then Return
             Dim lyr As cLayer = Me.dgvLayer.Rows(Me.dgvLayer.CurrentRow.Index).Tag
             m_imgBinary = lyr.bmp
             If m_imgBinaryBackup IsNot Nothing Then m_imgBinaryBackup.Dispose()
@@ -459,7 +460,7 @@ Partial Public Class frmImageFilterSimilarColor
             Dim lyr As cLayer = row.Tag
             Dim bmp As Bitmap = DirectCast(row.Cells(0).Value, Bitmap)
             If bmp IsNot Nothing Then bmp.Dispose()
-            If lyr.bmp IsNot Nothing Then bmp.Dispose()
+            If lyr.bmp IsNot Nothing AndAlso lyr.bmp IsNot m_imgBinary Then lyr.bmp.Dispose()
             Me.dgvLayer.Rows.Remove(row)
         Next
         ' With no layers left, the preview is cleared rather than left showing a removed layer.
@@ -479,7 +480,7 @@ Partial Public Class frmImageFilterSimilarColor
             Next
         End If
         ' The combined view is redrawn only when "always combine" is checked.
-        If Me.dgvLayer.ColumnCount > 0 AndAlso Me.ckbxAlwaysCombine.Checked Then DisplayCombinedImage()
+        If Me.dgvLayer.Rows.Count > 0 AndAlso Me.ckbxAlwaysCombine.Checked Then DisplayCombinedImage()
     End Sub
 #End Region
 
@@ -553,6 +554,7 @@ Partial Public Class frmImageFilterSimilarColor
         ' The working image and the backup are separate copies of the effect-applied source. The
         ' backup is used later as the white mask.
         m_imgBinary = New Bitmap(p_bmpSrc.bmpAppliedEffect)
+        If m_imgBinaryBackup IsNot Nothing Then m_imgBinaryBackup.Dispose()
         m_imgBinaryBackup = New Bitmap(p_bmpSrc.bmpAppliedEffect)
         ResetAfterParams()
         ' Controls stay locked until bgwkEmboss_RunWorkerCompleted unlocks them.
@@ -569,7 +571,7 @@ Partial Public Class frmImageFilterSimilarColor
     ''' </summary>
     Private Sub bgwkEmboss_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwkEmboss.DoWork
         Dim nEmbossLevel As Integer = CInt(e.Argument)
-        Dim bmpEmboss As Bitmap = evnobex.evnobexBitmap.Emboss(m_imgBinary, CType(1, evnobex.evnobexBitmap.EmbossDirection), 5)
+        Dim bmpEmboss As Bitmap = evnobex.evnobexBitmap.Emboss(m_imgBinary, CType(1, evnobex.evnobexBitmap.EmbossDirection), nEmbossLevel)
         e.Result = bmpEmboss
     End Sub
 
