@@ -104,6 +104,7 @@ Partial Public Class frmImageFilterSimilarColor
                 cEvnobexTmp = New evnobex.cEvnobexBitmap(New Bitmap(p_bmpSrc.bmpAppliedEffect))
                 cEvnobexTmp.ApplyGammer(20)
                 p_bmpAlt.ResetBmps(New Bitmap(cEvnobexTmp.bmpAppliedEffect))
+                DisposeEvnobexBmps(cEvnobexTmp)
 
                 ' This Select is on a Boolean. When neither contour-source button is checked, no
                 ' contour is applied and the branch goes straight to the after-adjustments.
@@ -132,6 +133,7 @@ Partial Public Class frmImageFilterSimilarColor
                 cEvnobexTmp = New evnobex.cEvnobexBitmap(New Bitmap(p_bmpSrc.bmpAppliedEffect))
                 cEvnobexTmp.ApplyGammer(20)
                 p_bmpAlt.ResetBmps(New Bitmap(cEvnobexTmp.bmpAppliedEffect))
+                DisposeEvnobexBmps(cEvnobexTmp)
 
                 Select Case Me.rbtnContourSourceSrc.Checked
                     Case True
@@ -158,6 +160,7 @@ Partial Public Class frmImageFilterSimilarColor
                 cEvnobexTmp = New evnobex.cEvnobexBitmap(New Bitmap(p_bmpSrc.bmpAppliedEffect))
                 cEvnobexTmp.ApplyGammer(20)
                 p_bmpAlt.ResetBmps(New Bitmap(cEvnobexTmp.bmpAppliedEffect))
+                DisposeEvnobexBmps(cEvnobexTmp)
 
                 Select Case Me.rbtnContourSourceSrc.Checked
                     Case True
@@ -183,6 +186,7 @@ Partial Public Class frmImageFilterSimilarColor
                 cEvnobexTmp = New evnobex.cEvnobexBitmap(New Bitmap(p_bmpSrc.bmpAppliedEffect))
                 cEvnobexTmp.ApplyGammer(20)
                 p_bmpAlt.ResetBmps(New Bitmap(cEvnobexTmp.bmpAppliedEffect))
+                DisposeEvnobexBmps(cEvnobexTmp)
 
                 Select Case Me.rbtnContourSourceSrc.Checked
                     Case True
@@ -433,6 +437,10 @@ Partial Public Class frmImageFilterSimilarColor
         g.DrawImage(cEvnobexShadow.bmpAppliedEffect, 0, 0)
 
         g.Dispose()
+        DisposeEvnobexBmps(cEvnobexShapeBefore)
+        DisposeEvnobexBmps(cEvnobexShape)
+        DisposeEvnobexBmps(cEvnobexOffSet)
+        DisposeEvnobexBmps(cEvnobexShadow)
 
         p_bmpAlt.ResetBmps(bmpResult)
 
@@ -508,6 +516,7 @@ Partial Public Class frmImageFilterSimilarColor
         Dim cEvnobexShadow2 As evnobex.cEvnobexBitmap
         ' cEvnobexOffSet is reused here. The first shadow already holds its own New Bitmap copy, so
         ' replacing cEvnobexOffSet does not change cEvnobexShadow.
+        DisposeEvnobexBmps(cEvnobexOffSet)
         cEvnobexOffSet = New evnobex.cEvnobexBitmap(New Bitmap(cEvnobexShapeBefore.bmpAppliedEffect))
 
         If Me.rbtnMountImageSrc.Checked Then
@@ -547,10 +556,20 @@ Partial Public Class frmImageFilterSimilarColor
         g.DrawImage(cEvnobexShadow2.bmpAppliedEffect, 0, 0)
 
         g.Dispose()
+        DisposeEvnobexBmps(cEvnobexShapeBefore)
+        DisposeEvnobexBmps(cEvnobexShape)
+        DisposeEvnobexBmps(cEvnobexOffSet)
+        DisposeEvnobexBmps(cEvnobexShadow)
+        DisposeEvnobexBmps(cEvnobexShadow2)
 
         p_bmpAlt.ResetBmps(bmpResult)
 
 
+    End Sub
+
+    Private Sub DisposeEvnobexBmps(ByVal c As evnobex.cEvnobexBitmap)
+        c.bmpOrigin.Dispose()
+        c.bmpAppliedEffect.Dispose()
     End Sub
 
 #End Region
