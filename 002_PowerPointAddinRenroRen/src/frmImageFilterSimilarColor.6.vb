@@ -191,6 +191,7 @@ Partial Public Class frmImageFilterSimilarColor
         dSimple.EndAccess()
         dFilted.EndAccess()
         bmpFilted.Dispose()
+        bmpSimple.Dispose()
 
     End Sub
 
@@ -302,7 +303,9 @@ Partial Public Class frmImageFilterSimilarColor
 
         Dim bmpWork As Bitmap
         bmpWork = Blur(bmpSrc, 1, Color.White)
-        bmpWork = ComplementWhiteH(bmpWork)
+        Dim bmpBlur As Bitmap = bmpWork
+        bmpWork = ComplementWhiteH(bmpBlur)
+        bmpBlur.Dispose()
 
         Dim bmpWorkTransparency As New Bitmap(bmpWork)
         bmpWorkTransparency.MakeTransparent(Color.White)
@@ -444,11 +447,7 @@ Partial Public Class frmImageFilterSimilarColor
         Dim SelectedRows As List(Of DataGridViewRow)
         Dim bFound As Boolean
         Dim nInsertTargetIndex As Integer = Integer.MaxValue
-        Dim lstCell As New List(Of DataGridViewCell)
         SelectedRows = SelectedCellsToSelectedRows()
-        For i As Integer = 0 To dgvLayer.SelectedCells.Count - 1
-            lstCell.Add(dgvLayer.SelectedCells(i))
-        Next
         nInsertTargetIndex = SelectedRows(0).Index
 
         '選択レイヤーの種類を調べる
@@ -538,12 +537,12 @@ Partial Public Class frmImageFilterSimilarColor
 
         'アンセレクトイベントが発生するので
         '統合元レイヤーを削除する（後片付け）
-        For i As Integer = 0 To lstCell.Count - 1
-            Dim bmp As Bitmap = lstCell(i).Value
+        For i As Integer = 0 To SelectedRows.Count - 1
+            Dim bmp As Bitmap = SelectedRows(i).Cells(0).Value
             If Not bmp Is Nothing Then bmp.Dispose()
-            curLayer = dgvLayer.Rows(lstCell(i).RowIndex).Tag
-            If Not curLayer.bmp Is Nothing Then bmp.Dispose()
-            dgvLayer.Rows.RemoveAt(lstCell(i).RowIndex)
+            curLayer = SelectedRows(i).Tag
+            If Not curLayer.bmp Is Nothing Then curLayer.bmp.Dispose()
+            dgvLayer.Rows.Remove(SelectedRows(i))
         Next
         '行番号の更新
         For i As Integer = 0 To dgvLayer.Rows.Count - 1

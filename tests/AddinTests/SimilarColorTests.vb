@@ -289,8 +289,10 @@ Public Class SimilarColorTests
         Assert.Equal(s_clNavy.ToArgb(), bmp.GetPixel(35, 10).ToArgb())
     End Sub
 
-    <Fact>
-    Public Sub MergedLayersHoldBothColours()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub MergedLayersHoldBothColours(bWholeRows As Boolean)
         Dim host As New AddinHost()
         AddPicture(host, TwoColours())
         host.ClickAndCheckForm("btnImgFilterSimilarColor", FORM_NAME,
@@ -298,6 +300,8 @@ Public Class SimilarColorTests
                               MajorColourLayers(frm)
                               Dim dgv As DataGridView = Layers(frm)
                               dgv.ClearSelection()
+                              ' Whole rows also select the name cells.
+                              If bWholeRows Then dgv.Rows(0).Selected = True : dgv.Rows(1).Selected = True
                               dgv(0, 0).Selected = True
                               dgv(0, 1).Selected = True
                               CType(Member(frm, "tsmiLayerMerge"), ToolStripMenuItem).PerformClick()
