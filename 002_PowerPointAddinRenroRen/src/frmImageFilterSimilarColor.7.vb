@@ -407,7 +407,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 For i0 As Integer = -1 * nHSize To nHSize
                                     nxNow = x0 + i0
                                     nyNow = y0 + i
-                                    If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                    If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                         clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                         ' When ckbxPenSameColor is set, every non-white source
                                         ' pixel under the pen takes the seed pixel's colour.
@@ -435,7 +435,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 For i0 As Integer = -1 * nHSize To nHSize
                                     nxNow = x0 + i0
                                     nyNow = y0 + i
-                                    If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                    If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                         If (i0 > (0 - nProgress)) AndAlso (i0 < nProgress) Then
                                             clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                             If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
@@ -453,7 +453,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nyNow = y0
                             For i As Integer = -1 * nHSize To nHSize
                                 nxNow = x0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -469,7 +469,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nxNow = x0
                             For i As Integer = -1 * nHSize To nHSize
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -484,7 +484,7 @@ Partial Public Class frmImageFilterSimilarColor
                             For i As Integer = -1 * nHSize To nHSize
                                 nxNow = x0 + i
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -499,7 +499,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 ' top-right.
                                 nxNow = x0 + -1 * i
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -517,7 +517,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 For i0 As Integer = -1 * nHSize To nHSize
                                     nxNow = x0 + i0
                                     nyNow = y0 + i
-                                    If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                    If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                         ' AndAlso binds tighter than OrElse, so an even row is
                                         ' drawn on even columns only and an odd row is drawn
                                         ' across its full width. For nHSize 2 the rows are dotted,
@@ -542,7 +542,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nyNow = y0
                             For i As Integer = -1 * nHSize To 0
                                 nxNow = x0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -556,7 +556,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nxNow = x0
                             For i As Integer = -1 * nHSize To 0
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -577,6 +577,7 @@ Partial Public Class frmImageFilterSimilarColor
                 bmpDestAccess.EndAccess()
                 bmpGifAccess.EndAccess()
                 bmpGifWork.Dispose()
+                bmpDest.Dispose()
                 Exit Sub
             End If
 
