@@ -226,6 +226,12 @@ Partial Public Class frmImageFilterSimilarColor
 
         m_nLayerIndex = 0       'カウンター
         m_lstClAll = CreateMajorColorList(p_bmpSrc.bmpAppliedEffect) '主要色取得
+        ' A picture with no colour but white gives no layer, so the run ends here.
+        If m_lstClAll.Count = 0 Then
+            pbxAutoStart.Image = imglstEtc.Images("RunOn")
+            pbxAutoStop.Image = imglstEtc.Images("StopOff")
+            Exit Sub
+        End If
 
         m_nColorUseNumber = CInt(nudColorUseNumber.Value)
         ' A value of 0 means use every major colour found.

@@ -105,7 +105,7 @@ Partial Public Class frmImageFilterSimilarColor
 
         ' Average pixels per distinct colour, e.g. a 200x100 image with 40 colours gives 500. An
         ' area setting of 1.5 then makes 750 the limit between small and large colours.
-        Dim nAvg As Integer = CInt(CLng(bmpSrc.Width) * CLng(bmpSrc.Height) / CLng(lstColors.Count))
+        Dim nAvg As Integer = If(lstColors.Count = 0, 0, CInt(CLng(bmpSrc.Width) * CLng(bmpSrc.Height) / CLng(lstColors.Count)))
         Dim nT As Integer
         ' Zero puts every colour under the limit, so every colour is kept.
         If nudThresholdArea.Value = 0 Then
@@ -365,7 +365,9 @@ Partial Public Class frmImageFilterSimilarColor
         If Me.m_imgBinaryBackup IsNot Nothing Then Me.m_imgBinaryBackup.Dispose()
         Me.m_imgBinaryBackup = Nothing
 
+        If Me.pbxSource.Image IsNot Nothing Then Me.pbxSource.Image.Dispose()
         Me.pbxSource.Image = New Bitmap(Me.p_bmpSrc.bmpOrigin)
+        If Me.pbxSourceThumbnail.Image IsNot Nothing Then Me.pbxSourceThumbnail.Image.Dispose()
         Me.pbxSourceThumbnail.Image = New Bitmap(Me.p_bmpSrc.bmpOrigin)
 
         If Me.pbxBinary.Image IsNot Nothing Then Me.pbxBinary.Image.Dispose()
@@ -415,7 +417,9 @@ Partial Public Class frmImageFilterSimilarColor
         Me.RemoveLayerAll()
 
         Dim _fsSrc As New System.IO.FileStream(Me.m_sQuickFile, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim bmpOriginal As Bitmap = CType(Bitmap.FromStream(_fsSrc), Bitmap)
+        Dim _imgTmp As Image = Bitmap.FromStream(_fsSrc)
+        Dim bmpOriginal As New Bitmap(_imgTmp)
+        _imgTmp.Dispose()
         _fsSrc.Close()
 
         Me.p_bmpSrc.ResetBmps(bmpOriginal)
@@ -528,6 +532,8 @@ Partial Public Class frmImageFilterSimilarColor
         Dim bmpOriginal As Bitmap = Me.Base64ToImage(xmlElmPicture)
 
         Me.p_bmpSrc.ResetBmps(bmpOriginal)
+        If Me.m_imgAtom IsNot Nothing Then Me.m_imgAtom.Dispose()
+        Me.m_imgAtom = New Bitmap(bmpOriginal)
         If Me.pbxSource.Image IsNot Nothing Then Me.pbxSource.Image.Dispose()
         ' Both boxes show the same applied-effect bitmap from p_bmpSrc, not copies.
         Me.pbxSource.Image = Me.p_bmpSrc.bmpAppliedEffect
@@ -633,6 +639,7 @@ Partial Public Class frmImageFilterSimilarColor
         Dim bmpSrcLaplacian As Bitmap = evnobex.evnobexBitmap.ApplyLaplacianFilter(bmpSrc, -8)
         Dim bmpColorBinary As Bitmap = evnobex.evnobexBitmap.Create2ColorImageGrayscale _
             (bmpSrcLaplacian, nThreshold, Color.White, Color.Black)
+        bmpSrcLaplacian.Dispose()
 
         Dim bmpS As New evnobex.BitmapPlus(bmpSrc)
         Dim bmpT As New evnobex.BitmapPlus(bmpColorBinary)
