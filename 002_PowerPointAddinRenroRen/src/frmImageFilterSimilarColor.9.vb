@@ -24,8 +24,8 @@ Partial Public Class frmImageFilterSimilarColor
         bp1.BeginAccess()
         bp2.BeginAccess()
         bp3.BeginAccess()
-        For y As Integer = 0 To bmpBig.Height
-            For x As Integer = 0 To bmpBig.Width
+        For y As Integer = 0 To bmpBig.Height - 1
+            For x As Integer = 0 To bmpBig.Width - 1
                 Dim color1 As Color = bp1.GetPixel(x, y)
                 Dim color2 As Color = bp2.GetPixel(x, y)
 
@@ -41,8 +41,8 @@ Partial Public Class frmImageFilterSimilarColor
         Dim i As Integer = 1
         Dim j As Integer = 1
         ' Starting at 2 keeps the ring's top and left rows at index 0 or more.
-        For y As Integer = j + 1 To bmpResult.Height - (j + 1)
-            For x As Integer = i + 1 To bmpResult.Width - (i + 1)
+        For y As Integer = j + 1 To bmpResult.Height - (j + 2)
+            For x As Integer = i + 1 To bmpResult.Width - (i + 2)
                 If RGBCompaire(bp3.GetPixel(x, y), Color.Black) Then
                     Dim cnt As Integer = 0
                     For yy As Integer = y - j To y + j
