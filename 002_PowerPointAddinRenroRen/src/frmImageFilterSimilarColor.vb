@@ -112,7 +112,7 @@ Partial Public Class frmImageFilterSimilarColor
         txbBrightnessBefore.Text = trbBrightnessBefore.Value
         ' The gamma track bar holds ten times the gamma value, so a value of 10 is shown as 1.
         txbGammerBefore.Text = (trbGammerBefore.Value) / 10
-        txbContrastAfer.Text = trbContrastBefore.Value
+        txbContrastAfer.Text = trbContrastAfter.Value
         txbBrightnessAfter.Text = trbBrightnessAfter.Value
         txbGammerAfter.Text = (trbGammerAfter.Value) / 10
         txbContourAfter.Text = trbContourAfter.Value
@@ -130,7 +130,7 @@ Partial Public Class frmImageFilterSimilarColor
         tmrBrightnessAfter.Interval = 500
         m_nBrightnessAfter = trbBrightnessAfter.Value
         tmrContrastAfter.Interval = 500
-        m_nContrastAfter = trbContourAfter.Value
+        m_nContrastAfter = trbContrastAfter.Value
         tmrGammerAfter.Interval = 500
         ' This value is stored divided by ten, unlike the before-gamma value above, which keeps
         ' the raw track bar value.
