@@ -137,6 +137,7 @@ Public Class frmImageFilterSimilarColorChange
   End Sub
   Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
     ' Each grid needs a current row; with an empty colour list CurrentRow is Nothing.
+    If dgvColorComponentSrc.CurrentRow Is Nothing OrElse dgvColorComponentAlt.CurrentRow Is Nothing Then Return
     Dim clrSrc As Color = dgvColorComponentSrc.CurrentRow.Tag
     Dim clrAlt As Color = dgvColorComponentAlt.CurrentRow.Tag
     Dim bmpSrc As Bitmap
@@ -168,11 +169,11 @@ Public Class frmImageFilterSimilarColorChange
       Dim g2 = System.Drawing.Graphics.FromImage(bmpAlt)
       g2.FillRectangle(Brushes.White, New Rectangle(0, 0, bmpAlt.Width, bmpAlt.Height))
       g2.DrawImage(m_imgBinary, 0, 0)
-      ' The source is inset by one pixel and stretched back to full size, so a 100x50 selection
-      ' draws 98x48 pixels into 100x50; selections under 3 pixels give a zero or negative source
-      ' size.
-      g2.DrawImage(bmpSrc, m_rectSelect, New Rectangle(1, 1, m_rectSelect.Width - 2, m_rectSelect.Height - 2), System.Drawing.GraphicsUnit.Pixel)
+      ' The source covers the whole recoloured bitmap, so it is drawn pixel for pixel over the
+      ' selection.
+      g2.DrawImage(bmpSrc, m_rectSelect, New Rectangle(0, 0, m_rectSelect.Width, m_rectSelect.Height), System.Drawing.GraphicsUnit.Pixel)
       g2.Dispose()
+      bmpSrc.Dispose()
 
     End If
 
