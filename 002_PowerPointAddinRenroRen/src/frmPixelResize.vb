@@ -64,8 +64,11 @@ Public Class frmPixelResize
                 nx = nudPxWidth.Value * 72 / 150 'Pixelを150dpiとして変換
                 ny = nudPxHeight.Value * 72 / 150 'Pixelを150dpiとして変換
             End If
+            Dim aspectLock As Office.MsoTriState = Shp.LockAspectRatio
+            Shp.LockAspectRatio = Office.MsoTriState.msoFalse
             Shp.Width = nx
             Shp.Height = ny
+            Shp.LockAspectRatio = aspectLock
 
             'px変換
             Dim pxw As Decimal = CType(Shp.Width * 150 / 72, Decimal)

@@ -432,6 +432,9 @@ Namespace Microsoft.Office.Interop.PowerPoint
             End Set
         End Property
 
+        ''' <summary>Kept as set; Width and Height here do not follow it.</summary>
+        Public Property LockAspectRatio As MsoTriState = MsoTriState.msoFalse
+
         ''' <summary>Degrees clockwise about the centre, kept in 0..360.</summary>
         Public Property Rotation As Single
             Get
