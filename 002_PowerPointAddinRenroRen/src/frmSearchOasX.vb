@@ -102,11 +102,18 @@ Public Class frmSearchOasX
 
         'チェック時は開始フォルダー直下および全てのサブ フォルダーを検索する
         Dim files As IEnumerable(Of String)
-        If ckbxDeepSearch.Checked Then
-            files = Directory.EnumerateFiles(sParentFolder, "*.oasx", SearchOption.AllDirectories)
-        Else
-            files = Directory.EnumerateFiles(sParentFolder, "*.oasx", SearchOption.TopDirectoryOnly)
-        End If
+        Try
+            If ckbxDeepSearch.Checked Then
+                files = Directory.GetFiles(sParentFolder, "*.oasx", SearchOption.AllDirectories)
+            Else
+                files = Directory.GetFiles(sParentFolder, "*.oasx", SearchOption.TopDirectoryOnly)
+            End If
+        Catch ex As Exception
+            evnobexRtn.Code = evnobexReturnsCode.evnobexRtnFailed
+            evnobexRtn.AddErrorMessage(ex.Message)
+            Search = evnobexRtn
+            Exit Function
+        End Try
 
         tsslMessage.Text = "検索中..."
         ' Lets the status text repaint before the file loop blocks the UI thread.
@@ -155,7 +162,6 @@ Public Class frmSearchOasX
                                 byBuf = Convert.FromBase64String(sBase64)
                                 stmZip = New MemoryStream(byBuf)
                                 imgAutoShape = Image.FromStream(stmZip, True)
-                                stmZip.Dispose()
 
                             Catch ex As Exception
                                 ' If the image attribute cannot be decoded, this shape's tag loop
@@ -170,9 +176,10 @@ Public Class frmSearchOasX
                             drow.Height = 64
                             drow.CreateCells(dgvSearchResult)
 
-                            ' The box size comes from column 1's width and a height of 64. With
-                            ' width 200 this gives a 170 x 54 bitmap.
-                            Dim imgDisp As Bitmap = DirectCast(ImageToCellImage(imgAutoShape, dgvSearchResult.Columns(1).Width, 64).Value, Bitmap)
+                            ' The box size comes from the image column's width and a height of 64.
+                            Dim imgDisp As Bitmap = DirectCast(ImageToCellImage(imgAutoShape, dgvSearchResult.Columns(0).Width, 64).Value, Bitmap)
+                            imgAutoShape.Dispose()
+                            stmZip.Dispose()
                             If xmlElmAutoShape.HasAttribute("SlidesPackage") Then
                                 'PPTが含まれていればアイコンをかぶせる
                                 SetSlideIcon(imgDisp)
@@ -182,6 +189,7 @@ Public Class frmSearchOasX
                             drow.Cells(1).Style.WrapMode = DataGridViewTriState.True
                             'クリックされた時にすぐに使えるようにOASXのコピーを添えておく
                             drow.Tag = mybptXml.xmlDocument
+                            drow.Cells(0).Tag = xmlElmAutoShape
                             'セルにイメージとテキスト値を設定してから行オブジェクトを行コレクションに追加
                             dgvSearchResult.Rows.Add(drow)
                             ' Only one row is added per AutoShape, however many of its tags match.
@@ -292,10 +300,8 @@ Public Class frmSearchOasX
     End Sub
 
     Private Sub PasteToSheet()
-        Dim xmlDoc As Xml.XmlDocument = DirectCast(dgvSearchResult.CurrentRow.Tag, Xml.XmlDocument)
-        ' The shape pasted is the first child node of the root of the file stored in the row's
-        ' Tag.
-        Dim xmlElmAutoShape As Xml.XmlElement = xmlDoc.DocumentElement.ChildNodes(0)
+        ' The shape pasted is the matched AutoShape element stored in the image cell's Tag.
+        Dim xmlElmAutoShape As Xml.XmlElement = DirectCast(dgvSearchResult.CurrentRow.Cells(0).Tag, Xml.XmlElement)
         Dim evnobexRtn As evnobexReturns = SetClipboard(xmlElmAutoShape)
         If evnobexRtn.Code <> evnobexReturnsCode.evnobexRtnSucceeded Then
             tsslMessage.Text = "クリップボードのコピーに失敗しました。"

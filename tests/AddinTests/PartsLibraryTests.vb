@@ -173,6 +173,11 @@ Public Class PartsLibraryTests
                       "oasx検索: 検索語を入力して下さい", "oasx検索: 検索フォルダを入力して下さい"},
                      m_host.Messages.ToArray())
         Assert.Empty(IO.Directory.GetFiles(m_sFolder))
+        ' A folder that does not exist ends the search with its error.
+        frm.Controls.Find("txbFolderName", True)(0).Text = m_sFolder & "\無い"
+        Press(frm, "btnSearch")
+        Assert.Equal(6, m_host.Messages.Count)
+        Assert.StartsWith("oasx検索: ", m_host.Messages(5))
     End Sub
 
     <Fact>
