@@ -182,10 +182,13 @@ Public Class frmWeControl
             oCryptor.Encrypt(sOuterXML)
             If (oCryptor.Result.Code = 0) Then
                 Try
-                    Dim oStreamWriter As New System.IO.StreamWriter(m_sWhiteboardFileAutoShape, False, System.Text.Encoding.GetEncoding("shift_jis"))
-                    oStreamWriter.Write(oCryptor.EncryptedSourceBase64)
-                    oStreamWriter.Close()
+                    Using oStreamWriter As New System.IO.StreamWriter(m_sWhiteboardFileAutoShape, False, System.Text.Encoding.GetEncoding("shift_jis"))
+                        oStreamWriter.Write(oCryptor.EncryptedSourceBase64)
+                        oStreamWriter.Close()
+                    End Using
                 Catch ex As Exception
+                    MsgBox("図形部品を保存できませんでした。" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "図形部品登録")
+                    Exit Sub
                 End Try
             End If
 
