@@ -48,11 +48,11 @@ Public Class ucArc
 
     Private Sub AltArc(ByVal shp As PowerPoint.Shape, ByVal nAngleStart As Single, ByVal nAngleEnd As Single)
 
-        ' Left writes the negated end angle first and the start angle second; right writes both as
+        ' Left writes the negated end angle first and the negated start angle second; right writes both as
         ' entered. For example, start 0 and end 90 give -90, 0 for left and 0, 90 for right.
         If rbtnLeft.Checked Then
             shp.Adjustments(1) = -1 * nAngleEnd
-            shp.Adjustments(2) = nAngleStart
+            shp.Adjustments(2) = -1 * nAngleStart
         Else
             shp.Adjustments(1) = nAngleStart
             shp.Adjustments(2) = nAngleEnd

@@ -289,7 +289,7 @@ Public Class PaneToolTests
     End Sub
 
     <Theory>
-    <InlineData("rbtnLeft", -120, 30)>
+    <InlineData("rbtnLeft", -120, -30)>
     <InlineData("rbtnRight", 30, 120)>
     Public Sub Arc_SetsTheStartAndEndAnglesInTheDirection(sDirection As String, fAdj1 As Single, fAdj2 As Single)
         Dim shp = AddShape(MsoAutoShapeType.msoShapeArc, 100, 100, 80, 80)
