@@ -1176,9 +1176,8 @@ Public Class ucAutoShape
         xmlDoc = New XmlDocument
         xmlDoc.XmlResolver = Nothing
         xmlDoc.LoadXml(sClipData)
-        ' The clipboard is cleared right after reading, so one copy or cut can be pasted only
-        ' once.
-        Clipboard.Clear()
+        ' The clipboard is cleared once the file has been copied, so one copy or cut can be pasted
+        ' only once.
 
         xmlElmData = xmlDoc.DocumentElement.SelectSingleNode("DATA")
 
@@ -1209,6 +1208,7 @@ Public Class ucAutoShape
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "エラー")
             Exit Sub
         End Try
+        Clipboard.Clear()
 
         If sOper = CLIP_FILE_OPER_CUT Then
             ' A cut becomes a copy followed by a delete. The source is removed only after the copy
@@ -1390,6 +1390,10 @@ Public Class ucAutoShape
         Dim img As Image
         ' Only the current cell is redrawn; the rest of the grid is not rebuilt.
         img = ImageToCellImage(ai.img, dgvImage.Columns(0).Width, dgvImage.CurrentRow.Height).Value
+        'slideアイコン
+        If CType(xmlDocAutoShape.DocumentElement.SelectSingleNode("AutoShape[1]"), XmlElement).HasAttribute("SlidesPackage") Then
+            SetSlideIcon(CType(img, Bitmap))
+        End If
 
         '画面に反映
         dgvImage.CurrentCell.Value = img
