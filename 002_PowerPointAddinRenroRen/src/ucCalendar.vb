@@ -450,9 +450,9 @@ Public Class ucCalendar
             shp2.Left = shp.Left + shp.Width
             shp2.Top = fHeight
             If li = 6 Then
-                shp2.TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 255)
+                shp2.GroupItems(1).TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 255)
             Else
-                shp2.TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 0)
+                shp2.GroupItems(1).TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 0)
             End If
             shpListWeekOfDays.Add(shp2)
             shp.Select(Microsoft.Office.Core.MsoTriState.msoTrue)
@@ -467,16 +467,16 @@ Public Class ucCalendar
             shp2 = shp.Duplicate()(1)
             shp2.Left = shp.Left
             shp2.Top = fHeight
-            shp2.TextFrame.TextRange.Font.Color.RGB = RGB(255, 0, 0)
+            shp2.GroupItems(1).TextFrame.TextRange.Font.Color.RGB = RGB(255, 0, 0)
             shpListWeekOfDays.Add(shp2)
             For li2 As Integer = 1 To 6
                 shp2 = shp.Duplicate()(1)
                 shp2.Left = shp.Left + shp.Width
                 shp2.Top = fHeight
                 If li2 = 6 Then
-                    shp2.TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 255)
+                    shp2.GroupItems(1).TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 255)
                 Else
-                    shp2.TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 0)
+                    shp2.GroupItems(1).TextFrame.TextRange.Font.Color.RGB = RGB(0, 0, 0)
                 End If
 
                 shpListWeekOfDays.Add(shp2)

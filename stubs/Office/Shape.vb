@@ -493,10 +493,10 @@ Namespace Microsoft.Office.Interop.PowerPoint
             End Get
         End Property
 
-        ''' <summary>Throws for lines and pictures; on a group it speaks for every member's text.</summary>
+        ''' <summary>Throws for lines, pictures and groups, as PowerPoint does; a group's text is in its members.</summary>
         Public ReadOnly Property TextFrame As TextFrame
             Get
-                If m_nType = MsoShapeType.msoLine OrElse m_nType = MsoShapeType.msoPicture Then Throw New System.Runtime.InteropServices.COMException("Shape.TextFrame : This type of shape cannot have text.")
+                If m_nType = MsoShapeType.msoLine OrElse m_nType = MsoShapeType.msoPicture OrElse IsGroup Then Throw New System.Runtime.InteropServices.COMException("Shape.TextFrame : This type of shape cannot have text.")
                 Return m_txf
             End Get
         End Property
