@@ -506,6 +506,7 @@ Public Class ucColorPaint
 
                         'Y移動
                         nX += 1
+                        If nX = 6 Then Exit For
 
                     End If
 

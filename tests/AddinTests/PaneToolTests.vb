@@ -501,6 +501,20 @@ Public Class PaneToolTests
     End Sub
 
     <Fact>
+    Public Sub ColorPaint_EyedropperFillsTheSixtySwatchesFromMoreColours()
+        For n As Integer = 0 To 60
+            FilledRect(n * 5, RGB(n, 0, 0))
+        Next
+        Dim uc = OpenPane("btnColorPaint")
+        Press(uc, "pbxInjecter")
+        Assert.Empty(m_host.Messages)
+        Dim lst = Swatches(uc, "tpExtraction")
+        Assert.Equal(60, lst.Count)
+        Assert.Equal(Color.FromArgb(0, 0, 0).ToArgb(), lst(0).BackColor.ToArgb())
+        Assert.Equal(Color.FromArgb(59, 0, 0).ToArgb(), lst(59).BackColor.ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub ColorPaint_QuickLoadWithoutAQuickSave()
         WithAppData(
             Sub()
