@@ -100,10 +100,10 @@ Public Class ucConcentric
                     shp.Top = ybottom - shp.Height
                 End If
                 shps.Add(shp)
-                ' The stacking order depends only on the increment box, whatever the growth
-                ' method. Any increment above zero sends each copy behind the previous ones, so
-                ' larger copies stay underneath. Zero brings each copy to the front.
-                If 1 + (nIncrement / 100) <= 1 Then
+                ' The stacking order follows the copy's size against the source. A larger copy
+                ' is sent behind the previous ones, so larger copies stay underneath. A copy no
+                ' larger than the source is brought to the front.
+                If newWidth <= shpSrc.Width AndAlso newHeight <= shpSrc.Height Then
                     shp.ZOrder(Microsoft.Office.Core.MsoZOrderCmd.msoBringToFront)
                 Else
                     shp.ZOrder(Microsoft.Office.Core.MsoZOrderCmd.msoSendToBack)
