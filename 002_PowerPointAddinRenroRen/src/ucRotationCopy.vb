@@ -87,8 +87,8 @@ Public Class ucRotationCopy
 			Return rtn
 		End If
 
-		' This check runs in fixed mode too, so a min at or above max blocks every copy.
-		If nudRandomMin.Value >= nudRandomMax.Value Then
+		' This check runs in random mode only, so a min at or above max blocks a random copy.
+		If rbtnHeighatFixed.Checked = False AndAlso nudRandomMin.Value >= nudRandomMax.Value Then
 			MsgBox("ランダム値の最小値は最大値より小さくして下さい。", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "長さランダム")
 			rtn.Code = 100
 			Return rtn
@@ -210,7 +210,7 @@ Public Class ucRotationCopy
 				Dim nCntInnerShp As Integer
 
 				' Ungroup dissolves the group even when nothing inside is marked. Only one level
-				' is opened, so shapes in nested groups are not checked.
+				' is opened; nested groups are searched without being ungrouped.
 				shprng = shp.Ungroup()
 
 				nCntInnerShp = shprng.Count
@@ -219,7 +219,11 @@ Public Class ucRotationCopy
 
 					shpInner = shprng(m)
 
-					If shpInner.Line.Visible = Microsoft.Office.Core.MsoTriState.msoTrue Then
+					If cShapeUtil.isGroup(shpInner) = True Then
+
+						Me.GroupSearchByColor(shpInner, 0, RGB(255, 0, 0), lstSelectedShape)
+
+					ElseIf shpInner.Line.Visible = Microsoft.Office.Core.MsoTriState.msoTrue Then
 
 						' Only a visible, pure red outline counts, whatever color the picture box
 						' shows.

@@ -25,6 +25,8 @@ Public Class GeneratorPaneTests
         shp.Select()
         Dim uc = OpenPane("btnRotationCopy")
         SetField(uc, "nudAngle", 30)
+        ' The random range is not used at a fixed length, so its minimum may equal its maximum.
+        SetField(uc, "nudRandomMax", 80)
         Press(uc, "btnCopyRotateFull")
         Assert.Empty(m_host.Messages)
         Assert.Equal(12, Slide.Shapes.Count)
