@@ -53,8 +53,8 @@ Public Class ucRuler
             If cShapeUtil.isAngleZero(sp) Then
                 ' This reverses the conversion used in AltScaleWithLabel. The result must lie
                 ' within the box's 0.1 to 10000 range, or setting Value throws.
-                Me.nudWidth.Value = CDec(((sp.Width * (2.54 * CDbl(Me.nudScale.Value))) / 72))
-                Me.nudHeight.Value = CDec(((sp.Height * (2.54 * CDbl(Me.nudScale.Value))) / 72))
+                Me.nudWidth.Value = Math.Max(Me.nudWidth.Minimum, CDec(((sp.Width * (2.54 * CDbl(Me.nudScale.Value))) / 72)))
+                Me.nudHeight.Value = Math.Max(Me.nudHeight.Minimum, CDec(((sp.Height * (2.54 * CDbl(Me.nudScale.Value))) / 72)))
             End If
         End If
     End Sub

@@ -353,6 +353,10 @@ Public Class PaneToolTests
         Press(uc, "btnMeasure")
         Assert.Equal(25.4D, DirectCast(uc.Controls.Find("nudWidth", True)(0), NumericUpDown).Value, 1)
         Assert.Equal(12.7D, DirectCast(uc.Controls.Find("nudHeight", True)(0), NumericUpDown).Value, 1)
+        ' A flat line measures at the box's smallest value.
+        Shapes.AddLine(100, 300, 200, 300).Select()
+        Press(uc, "btnMeasure")
+        Assert.Equal(0.1D, DirectCast(uc.Controls.Find("nudHeight", True)(0), NumericUpDown).Value)
     End Sub
 
 #End Region
