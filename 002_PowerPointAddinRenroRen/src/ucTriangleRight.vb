@@ -17,6 +17,11 @@ Public Class ucTriangleRight
                     Return
                 End If
 
+                If nudTopAngle.Value >= 90 Then
+                    MsgBox("角度は90度未満で指定して下さい。", MsgBoxStyle.Exclamation, "三角形")
+                    Return
+                End If
+
                 ' Keep the bottom edge so the base stays in place after the height changes.
                 Dim top_ As Single = shape.Top + shape.Height
                 ' Height is tan(angle) times width, e.g. 60 degrees with width 100 gives about
