@@ -49,8 +49,11 @@ Public Class ucPixelResize
                         pxHeight = nudPxHeight.Value * 72 / 150   'ピクセルをpt変換　
                     End If
                 End If
+                Dim aspectLock As MsoTriState = shp.LockAspectRatio
+                shp.LockAspectRatio = MsoTriState.msoFalse
                 shp.Width = pxWidth
                 shp.Height = pxHeight
+                shp.LockAspectRatio = aspectLock
 
                 ' Reads the size back from the shape, so the boxes show what it actually took.
                 Dim ActuallyPxWidth As Decimal = shp.Width * 150 / 72

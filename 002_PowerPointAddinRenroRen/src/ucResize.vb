@@ -43,8 +43,11 @@ Public Class ucResize
                         iHeight = iHeight * nudHeightRate.Value / 100
                     End If
                 End If
+                Dim aspectLock As MsoTriState = .LockAspectRatio
+                .LockAspectRatio = MsoTriState.msoFalse
                 .Width = CSng(iWidth)
                 .Height = CSng(iHeight)
+                .LockAspectRatio = aspectLock
             End With
         End If
     End Sub
