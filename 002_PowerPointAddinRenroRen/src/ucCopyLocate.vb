@@ -34,7 +34,7 @@ Public Class ucCopyLocate
         Dim objD As Shape = (objS.Duplicate()).Item(1)
         '縮小拡大の場合(倍率は増分を100で割ったもの)
         objD.Width = objD.Width * multiple
-        objD.Height = objD.Height * multiple
+        objD.Height = objS.Height * multiple
 
         ' The source replaces the selection and the copy is added, so the Join helpers see these
         ' two shapes with the source first.
@@ -68,7 +68,7 @@ Public Class ucCopyLocate
         Dim objD As Shape = (objS.Duplicate()).Item(1)
         '縮小拡大の場合(倍率は増分を100で割ったもの)
         objD.Width = objD.Width * multiple
-        objD.Height = objD.Height * multiple
+        objD.Height = objS.Height * multiple
 
         objS.Select(MsoTriState.msoTrue)
         objD.Select(MsoTriState.msoFalse)
@@ -98,7 +98,7 @@ Public Class ucCopyLocate
         Dim objD As Shape = (objS.Duplicate()).Item(1)
         '縮小拡大の場合(倍率は増分を100で割ったもの)
         objD.Width = objD.Width * multiple
-        objD.Height = objD.Height * multiple
+        objD.Height = objS.Height * multiple
 
         objS.Select(MsoTriState.msoTrue)
         objD.Select(MsoTriState.msoFalse)
@@ -127,7 +127,7 @@ Public Class ucCopyLocate
         Dim objD As Shape = (objS.Duplicate()).Item(1)
         '縮小拡大の場合(倍率は増分を100で割ったもの)
         objD.Width = objD.Width * multiple
-        objD.Height = objD.Height * multiple
+        objD.Height = objS.Height * multiple
 
         objS.Select(MsoTriState.msoTrue)
         objD.Select(MsoTriState.msoFalse)
