@@ -68,7 +68,7 @@ Partial Public Class frmImageFilterSimilarColor
             Exit Sub
         End If
         RebuildCbxProfile()
-        cbxProfile.SelectedIndex = cbxProfile.Items.Count - 1
+        cbxProfile.SelectedIndex = cbxProfile.FindStringExact(xmlProfile.GetAttribute("name"))
     End Sub
 
     ' プロファイル削除
