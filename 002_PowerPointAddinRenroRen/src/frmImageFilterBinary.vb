@@ -408,7 +408,9 @@ Partial Public Class frmImageFilterBinary
         End If
 
         Dim fs As New FileStream(Me.m_sQuickFile, FileMode.Open, FileAccess.Read)
-        Me.m_imgAtom = Image.FromStream(fs)
+        Dim imgQuick As Image = Image.FromStream(fs)
+        Me.m_imgAtom = New Bitmap(imgQuick)
+        imgQuick.Dispose()
         fs.Close()
         Me.Initialize()
         Me.tbcOperation_SelectedIndexChanged(Me, EventArgs.Empty)
