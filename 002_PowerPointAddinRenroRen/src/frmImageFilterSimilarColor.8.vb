@@ -432,7 +432,9 @@ Partial Public Class frmImageFilterSimilarColor
         If Me.m_imgBinaryBackup IsNot Nothing Then Me.m_imgBinaryBackup.Dispose()
         Me.m_imgBinaryBackup = Nothing
 
+        If Me.pbxSource.Image IsNot Nothing Then Me.pbxSource.Image.Dispose()
         Me.pbxSource.Image = New Bitmap(Me.p_bmpSrc.bmpOrigin)
+        If Me.pbxSourceThumbnail.Image IsNot Nothing Then Me.pbxSourceThumbnail.Image.Dispose()
         Me.pbxSourceThumbnail.Image = New Bitmap(Me.p_bmpSrc.bmpOrigin)
 
         If Me.pbxBinary.Image IsNot Nothing Then Me.pbxBinary.Image.Dispose()
