@@ -77,8 +77,10 @@ Partial Public Class frmImageFilterBinary
                     Dim oneGroup As PowerPoint.Shape
                     ' Grouping acts on the active window's selection, so it depends on the Select
                     ' calls above and nothing may change the selection between them.
-                    oneGroup = Globals.ThisAddIn.Application.ActiveWindow.Selection.ShapeRange.Group()
-                    oneGroup.Select(True)
+                    If arrShape.Count > 1 Then
+                        oneGroup = Globals.ThisAddIn.Application.ActiveWindow.Selection.ShapeRange.Group()
+                        oneGroup.Select(True)
+                    End If
                 End If
 
             Case tbcOperation.SelectedTab Is tbpSingle

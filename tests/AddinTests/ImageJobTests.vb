@@ -403,6 +403,28 @@ Public Class ImageJobTests
     End Sub
 
     <Fact>
+    Public Sub BinaryALoneLayerIsInsertedWithoutAGroup()
+        Dim host As New AddinHost()
+        AddPicture(host, Greys({14, 28}, {50, 100, 200}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpAny")
+                              CType(Ctl(frm, "nudColorNumber"), NumericUpDown).Value = 1
+                              CType(Ctl(frm, "ckbxCombineLayer"), CheckBox).Checked = False
+                              ClickCtl(frm, "pbxBinaryInsertToSlide")
+                              ' With two colours the top layer leaves one lower layer to insert.
+                              CType(Ctl(frm, "nudColorNumber"), NumericUpDown).Value = 2
+                              ShowTab(frm, "tbpTool")
+                              ClickCtl(frm, "btnTopLayerColorTransparent")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim shapes = Slide(host).Shapes
+        Assert.Equal(3, shapes.Count)
+        Assert.Equal(MsoShapeType.msoPicture, shapes(2).Type)
+        Assert.Equal(MsoShapeType.msoPicture, shapes(3).Type)
+    End Sub
+
+    <Fact>
     Public Sub BinaryWithoutAPictureOpensEmptyAndRefusesToPaint()
         Dim host As New AddinHost()
         host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
