@@ -226,6 +226,12 @@ Partial Public Class frmImageFilterSimilarColor
 
         m_nLayerIndex = 0       'カウンター
         m_lstClAll = CreateMajorColorList(p_bmpSrc.bmpAppliedEffect) '主要色取得
+        ' A picture with no colour but white gives no layer, so the run ends here.
+        If m_lstClAll.Count = 0 Then
+            pbxAutoStart.Image = imglstEtc.Images("RunOn")
+            pbxAutoStop.Image = imglstEtc.Images("StopOff")
+            Exit Sub
+        End If
 
         m_nColorUseNumber = CInt(nudColorUseNumber.Value)
         ' A value of 0 means use every major colour found.
@@ -407,7 +413,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 For i0 As Integer = -1 * nHSize To nHSize
                                     nxNow = x0 + i0
                                     nyNow = y0 + i
-                                    If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                    If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                         clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                         ' When ckbxPenSameColor is set, every non-white source
                                         ' pixel under the pen takes the seed pixel's colour.
@@ -435,7 +441,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 For i0 As Integer = -1 * nHSize To nHSize
                                     nxNow = x0 + i0
                                     nyNow = y0 + i
-                                    If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                    If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                         If (i0 > (0 - nProgress)) AndAlso (i0 < nProgress) Then
                                             clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                             If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
@@ -453,7 +459,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nyNow = y0
                             For i As Integer = -1 * nHSize To nHSize
                                 nxNow = x0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -469,7 +475,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nxNow = x0
                             For i As Integer = -1 * nHSize To nHSize
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -484,7 +490,7 @@ Partial Public Class frmImageFilterSimilarColor
                             For i As Integer = -1 * nHSize To nHSize
                                 nxNow = x0 + i
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -499,7 +505,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 ' top-right.
                                 nxNow = x0 + -1 * i
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -517,7 +523,7 @@ Partial Public Class frmImageFilterSimilarColor
                                 For i0 As Integer = -1 * nHSize To nHSize
                                     nxNow = x0 + i0
                                     nyNow = y0 + i
-                                    If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                    If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                         ' AndAlso binds tighter than OrElse, so an even row is
                                         ' drawn on even columns only and an odd row is drawn
                                         ' across its full width. For nHSize 2 the rows are dotted,
@@ -542,7 +548,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nyNow = y0
                             For i As Integer = -1 * nHSize To 0
                                 nxNow = x0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -556,7 +562,7 @@ Partial Public Class frmImageFilterSimilarColor
                             nxNow = x0
                             For i As Integer = -1 * nHSize To 0
                                 nyNow = y0 + i
-                                If (nxNow > -1) AndAlso (nxNow < (bmpDest.Width - 1)) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height - 1) Then
+                                If (nxNow > -1) AndAlso (nxNow < bmpDest.Width) AndAlso (nyNow > -1) AndAlso (nyNow < bmpDest.Height) Then
                                     clrWork = bmpSrcAccess.GetPixel(nxNow, nyNow)
                                     If ckbxPenSameColor.Checked = True AndAlso evnobex.evnobexBitmap.RGBCompaire(clrWork, Color.White) = False Then
                                         bmpDestAccess.SetPixel(nxNow, nyNow, clrPen)
@@ -577,6 +583,7 @@ Partial Public Class frmImageFilterSimilarColor
                 bmpDestAccess.EndAccess()
                 bmpGifAccess.EndAccess()
                 bmpGifWork.Dispose()
+                bmpDest.Dispose()
                 Exit Sub
             End If
 

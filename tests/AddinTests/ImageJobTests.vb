@@ -43,6 +43,8 @@ Public Class ImageJobTests
                           Sub(frm)
                               CType(Ctl(frm, "nudMosaicPIxel"), NumericUpDown).Value = 4
                               Drag(Ctl(frm, "pbxSource"), New Point(0, 0), New Point(19, 19))
+                              ' The thumbnail keeps a picture of its own after the drag.
+                              Assert.True(CType(Ctl(frm, "pbxSourceThumbnail"), PictureBox).Image.Width > 0)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
         Assert.Empty(host.Messages)
@@ -74,6 +76,8 @@ Public Class ImageJobTests
                           Sub(frm)
                               Dim pbx As PictureBox = Ctl(frm, "pbxSource")
                               Dim w As Integer = pbx.Image.Width, h As Integer = pbx.Image.Height
+                              ' Without a selection there is nothing to insert.
+                              ClickCtl(frm, "pbxBinaryInsertToSlide")
                               ' Dragged up and to the left: the rectangle is the same.
                               Drag(pbx, New Point(w * 3 \ 4, h * 7 \ 8), New Point(w \ 4, h * 5 \ 8))
                               szCrop = New Size(w * 3 \ 4 - w \ 4 + 1, h * 7 \ 8 - h * 5 \ 8 + 1)
@@ -81,6 +85,7 @@ Public Class ImageJobTests
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
         Assert.Empty(host.Messages)
+        Assert.Equal(2, Slide(host).Shapes.Count)
         Dim shpNew = LastShape(host)
         Assert.NotSame(shp, shpNew)
         Assert.Equal(0.0F, shpNew.Rotation)
@@ -132,6 +137,19 @@ Public Class ImageJobTests
         Dim bmp As Bitmap = SlidePixels(host)
         Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(60, 40).ToArgb())
         Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(200, 200).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub TracePaperKeepsTheShapesWhenNoPictureComesBack()
+        Dim host As New AddinHost()
+        Slide(host).Shapes.AddShape(MsoAutoShapeType.msoShapeRectangle, 0, 0, 90, 60)
+        host.Click("btnTracePaper")
+        Clipboard.Clear()
+        PumpUntil(Function() host.Messages.Count > 0)
+        Pump(200)
+        Assert.Single(host.Messages)
+        ' The rectangle and the white base under it stay, as no background was made of them.
+        Assert.Equal(2, Slide(host).Shapes.Count)
     End Sub
 
     <Fact>
@@ -382,6 +400,28 @@ Public Class ImageJobTests
         Assert.Equal(0, bmp.GetPixel(5, 10).A)
         Assert.Equal(Color.FromArgb(100, 100, 100).ToArgb(), bmp.GetPixel(20, 10).ToArgb())
         Assert.Equal(Color.FromArgb(200, 200, 200).ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub BinaryALoneLayerIsInsertedWithoutAGroup()
+        Dim host As New AddinHost()
+        AddPicture(host, Greys({14, 28}, {50, 100, 200}))
+        host.ClickAndCheckForm("btnImgFilterBinaryColor", "frmImageFilterBinary",
+                          Sub(frm)
+                              ShowTab(frm, "tbpAny")
+                              CType(Ctl(frm, "nudColorNumber"), NumericUpDown).Value = 1
+                              CType(Ctl(frm, "ckbxCombineLayer"), CheckBox).Checked = False
+                              ClickCtl(frm, "pbxBinaryInsertToSlide")
+                              ' With two colours the top layer leaves one lower layer to insert.
+                              CType(Ctl(frm, "nudColorNumber"), NumericUpDown).Value = 2
+                              ShowTab(frm, "tbpTool")
+                              ClickCtl(frm, "btnTopLayerColorTransparent")
+                          End Sub)
+        Assert.Empty(host.Messages)
+        Dim shapes = Slide(host).Shapes
+        Assert.Equal(3, shapes.Count)
+        Assert.Equal(MsoShapeType.msoPicture, shapes(2).Type)
+        Assert.Equal(MsoShapeType.msoPicture, shapes(3).Type)
     End Sub
 
     <Fact>

@@ -289,7 +289,7 @@ Public Class PaneToolTests
     End Sub
 
     <Theory>
-    <InlineData("rbtnLeft", -120, 30)>
+    <InlineData("rbtnLeft", -120, -30)>
     <InlineData("rbtnRight", 30, 120)>
     Public Sub Arc_SetsTheStartAndEndAnglesInTheDirection(sDirection As String, fAdj1 As Single, fAdj2 As Single)
         Dim shp = AddShape(MsoAutoShapeType.msoShapeArc, 100, 100, 80, 80)
@@ -353,6 +353,10 @@ Public Class PaneToolTests
         Press(uc, "btnMeasure")
         Assert.Equal(25.4D, DirectCast(uc.Controls.Find("nudWidth", True)(0), NumericUpDown).Value, 1)
         Assert.Equal(12.7D, DirectCast(uc.Controls.Find("nudHeight", True)(0), NumericUpDown).Value, 1)
+        ' A flat line measures at the box's smallest value.
+        Shapes.AddLine(100, 300, 200, 300).Select()
+        Press(uc, "btnMeasure")
+        Assert.Equal(0.1D, DirectCast(uc.Controls.Find("nudHeight", True)(0), NumericUpDown).Value)
     End Sub
 
 #End Region
@@ -498,6 +502,20 @@ Public Class PaneToolTests
                 Assert.Equal(RGB(0, 0, 255), shpGreen.Fill.ForeColor.RGB)
                 Assert.Empty(m_host.Messages)
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ColorPaint_EyedropperFillsTheSixtySwatchesFromMoreColours()
+        For n As Integer = 0 To 60
+            FilledRect(n * 5, RGB(n, 0, 0))
+        Next
+        Dim uc = OpenPane("btnColorPaint")
+        Press(uc, "pbxInjecter")
+        Assert.Empty(m_host.Messages)
+        Dim lst = Swatches(uc, "tpExtraction")
+        Assert.Equal(60, lst.Count)
+        Assert.Equal(Color.FromArgb(0, 0, 0).ToArgb(), lst(0).BackColor.ToArgb())
+        Assert.Equal(Color.FromArgb(59, 0, 0).ToArgb(), lst(59).BackColor.ToArgb())
     End Sub
 
     <Fact>
