@@ -2,7 +2,7 @@ Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 Imports Microsoft.Office.Core
 
 ''' <summary>
-''' The generator panes (issue 10): each opened from its ribbon button, its fields set and its
+''' The generator panes: each opened from its ribbon button, its fields set and its
 ''' button pressed as a user does, then the shapes it made are checked in the stand-in host.
 ''' </summary>
 Public Class GeneratorPaneTests

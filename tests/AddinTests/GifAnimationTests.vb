@@ -2,7 +2,7 @@ Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 Imports Microsoft.Office.Core
 
 ''' <summary>
-''' The animated GIF pane (issue 13): frames taken from selected shapes through the clipboard,
+''' The animated GIF pane: frames taken from selected shapes through the clipboard,
 ''' written by evnobexGifAnimation, and the pane's own checks.
 ''' </summary>
 Public Class GifAnimationTests

@@ -1,7 +1,7 @@
 Imports Microsoft.Office.Core
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
-''' <summary>Issue 8: the ribbon jobs that act on the selected shapes directly, each through its button.</summary>
+''' <summary>The ribbon jobs that act on the selected shapes directly, each through its button.</summary>
 Public Class LayoutJobTests
     Implements IDisposable
 

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Core
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
 ''' <summary>
-''' The task-pane tools (issue 9): each ribbon button opens its pane, the test selects shapes, fills
+''' The task-pane tools: each ribbon button opens its pane, the test selects shapes, fills
 ''' the pane's fields and presses its buttons as a user does, then checks the shapes.
 ''' </summary>
 Public Class PaneToolTests

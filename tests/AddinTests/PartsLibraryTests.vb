@@ -2,7 +2,7 @@ Imports Microsoft.Office.Core
 Imports PowerPoint = Microsoft.Office.Interop.PowerPoint
 
 ''' <summary>
-''' The shape parts library pane (issue 14): ucAutoShape registers the selection as a .oasx part in a
+''' The shape parts library pane: ucAutoShape registers the selection as a .oasx part in a
 ''' folder under Documents\WeOffice\WeAutoShape\Data, pastes it back, and frmSearchOasX finds it by tag.
 ''' Each test works in a folder of its own there and removes it afterwards.
 ''' </summary>
