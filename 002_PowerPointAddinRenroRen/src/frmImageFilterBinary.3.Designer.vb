@@ -1,4 +1,0 @@
-Partial Class frmImageFilterBinary
-    Inherits System.Windows.Forms.Form
-
-End Class
