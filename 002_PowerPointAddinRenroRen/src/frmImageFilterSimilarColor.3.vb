@@ -571,7 +571,7 @@ Partial Public Class frmImageFilterSimilarColor
     ''' </summary>
     Private Sub bgwkEmboss_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwkEmboss.DoWork
         Dim nEmbossLevel As Integer = CInt(e.Argument)
-        Dim bmpEmboss As Bitmap = evnobex.evnobexBitmap.Emboss(m_imgBinary, CType(1, evnobex.evnobexBitmap.EmbossDirection), nEmbossLevel)
+        Dim bmpEmboss As Bitmap = evnobex.evnobexBitmap.Emboss(m_imgBinary, evnobex.evnobexBitmap.EmbossDirection.Up, nEmbossLevel)
         e.Result = bmpEmboss
     End Sub
 
