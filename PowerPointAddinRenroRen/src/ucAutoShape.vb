@@ -1392,7 +1392,7 @@ Public Class ucAutoShape
         img = ImageToCellImage(ai.img, dgvImage.Columns(0).Width, dgvImage.CurrentRow.Height).Value
         'slideアイコン
         If CType(xmlDocAutoShape.DocumentElement.SelectSingleNode("AutoShape[1]"), XmlElement).HasAttribute("SlidesPackage") Then
-            SetSlideIcon(CType(img, Bitmap))
+            SetSlideIcon(img)
         End If
 
         '画面に反映
