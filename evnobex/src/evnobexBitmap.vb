@@ -172,6 +172,7 @@ Public Class evnobexBitmap
         Dim gifImageStream As New MemoryStream
         ' gif形式で、ストリームへ格納
         bmp.Save(gifImageStream, System.Drawing.Imaging.ImageFormat.Gif)
+        gifImageStream.Position = 0
 
         ' Saving through the GDI+ GIF encoder reduces the image to an indexed palette of at most
         ' 256 colours, and the reload returns that reduced image, copied out of its indexed format
@@ -214,7 +215,11 @@ Public Class evnobexBitmap
         qualityParams.Param(0) = qualityParam2
         Dim jpgImageStream As New System.IO.MemoryStream
         bmp.Save(jpgImageStream, info, qualityParams)
-        Dim retBitmap As Bitmap = CType(Bitmap.FromStream(jpgImageStream), Bitmap)
+        ' Read back from the start, and copied so the result does not need the stream closed below.
+        jpgImageStream.Position = 0
+        Dim imgJpg As Image = Bitmap.FromStream(jpgImageStream)
+        Dim retBitmap As New Bitmap(imgJpg)
+        imgJpg.Dispose()
         jpgImageStream.Close()
         jpgImageStream.Dispose()
         Return retBitmap
@@ -391,12 +396,9 @@ Public Class evnobexBitmap
             {0.0625, 0.125, 0.0625}
         }
         '２次元データをBitmapに変換
-        Dim tmp As Bitmap = ByteToBitmap(ApplyFilter(cImage, mask))
-        '真っ黒なBitmap * -1（ネガフィルタ）
-        Dim ret As Bitmap = CreateNegativeImage(tmp)
-        ' ret is the inverted smoothed gray image. The mask weights sum to 1, so flat areas keep
-        ' their level before inversion; tmp is only an intermediate.
-        tmp.Dispose()
+        Dim ret As Bitmap = ByteToBitmap(ApplyFilter(cImage, mask))
+        ' ret is the smoothed gray image. The mask weights sum to 1, so flat areas keep their
+        ' level; unlike the edge filters below, a blur is not inverted.
         Return ret
     End Function
 #End Region
@@ -468,7 +470,7 @@ Public Class evnobexBitmap
         Dim Width As Integer = img.Width
         Dim Height As Integer = img.Height
         '出力用２次元データの作成
-        Dim data As Byte(,) = New Byte(Width, Height) {}
+        Dim data As Byte(,) = New Byte(Width - 1, Height - 1) {}
 
         With New BitmapPlus(img)
             .BeginAccess()
@@ -528,7 +530,7 @@ Public Class evnobexBitmap
         'マスクのサイズを取得
         Dim MaskSize As Integer = mask.GetLength(0)
         'データ格納用２次元データの作成
-        Dim data As Byte(,) = New Byte(Width, Height) {}
+        Dim data As Byte(,) = New Byte(Width - 1, Height - 1) {}
 
         For j = 0 To Height - 1
             For i = 0 To Width - 1
@@ -1270,6 +1272,10 @@ Public Class evnobexBitmap
         Dim HelfBorder As Integer = (Kernel.GetLength(0) \ 2) * 2
         Dim Border As Integer = Kernel.GetLength(0)
         Dim BmpOutput As Bitmap = New Bitmap(bmpSrc.Width, bmpSrc.Height)
+        ' The frame that no window covers keeps the background colour.
+        Dim grOutput As Graphics = Graphics.FromImage(BmpOutput)
+        grOutput.Clear(clBack)
+        grOutput.Dispose()
 
         With New BitmapPlus(bmpSrc)
             Dim pOutput As BitmapPlus = New BitmapPlus(BmpOutput)
@@ -1278,8 +1284,9 @@ Public Class evnobexBitmap
             pOutput.BeginAccess()
 
             ' These bounds keep the window inside the image. The window reads columns X-1 to
-            ' X+Border-2, and the last X is Width-(Border-1), whose window ends at Width-1. Pixels
-            ' outside these bounds are never written.
+            ' X+Border-2, and the last X is Width-(Border-1), whose window ends at Width-1. The
+            ' result is written at the window's centre, X-1+Border\2; pixels nearer the edge than
+            ' Border\2 are never written.
             For Y = 1 To bmpSrc.Height - HelfBorder
                 For X = 1 To bmpSrc.Width - HelfBorder
                     R = 0
@@ -1301,7 +1308,7 @@ Public Class evnobexBitmap
                     R = RGBRange((R + RUpper) \ Weight)
                     G = RGBRange((G + GUpper) \ Weight)
                     B = RGBRange((B + BUpper) \ Weight)
-                    pOutput.SetPixel(X, Y, Color.FromArgb(R, G, B))
+                    pOutput.SetPixel(X - 1 + Border \ 2, Y - 1 + Border \ 2, Color.FromArgb(R, G, B))
                 Next
             Next
 

@@ -126,4 +126,33 @@ Public Class LibraryTests
         Assert.Equal(Color.Yellow.ToArgb(), bmp2.GetPixel(3, 1).ToArgb())
     End Sub
 
+    Private Shared Function Flat(nWidth As Integer, nHeight As Integer, cl As Color) As Bitmap
+        Dim bmp As New Bitmap(nWidth, nHeight)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(cl)
+        End Using
+        Return bmp
+    End Function
+
+    <Fact>
+    Public Sub Bitmap_FiltersKeepTheSizeAndTheBlursKeepTheLevelAndThePlace()
+        ' A flat picture has no edges: the Laplacian is white throughout, the Gaussian keeps its grey.
+        Dim bmpGrey As Bitmap = Flat(7, 5, Color.FromArgb(100, 100, 100))
+        Dim bmpLaplacian As Bitmap = evnobexBitmap.ApplyLaplacianFilter(bmpGrey)
+        Assert.Equal(New Size(7, 5), bmpLaplacian.Size)
+        Assert.Equal(Color.White.ToArgb(), bmpLaplacian.GetPixel(6, 4).ToArgb())
+        Dim bmpGaussian As Bitmap = evnobexBitmap.ApplyGaussianFilter(bmpGrey)
+        Assert.Equal(New Size(7, 5), bmpGaussian.Size)
+        Assert.Equal(100, bmpGaussian.GetPixel(3, 2).R)
+
+        ' Level 2 is a 5x5 window of ones with 2 at its centre (weight 26), written at its centre;
+        ' the two-pixel frame it cannot reach keeps the background.
+        Dim bmpDot As Bitmap = Flat(9, 9, Color.Black)
+        bmpDot.SetPixel(4, 4, Color.White)
+        Dim bmpBlur As Bitmap = evnobexBitmap.Blur2(bmpDot, 2, Color.Red)
+        Assert.Equal(510 \ 26, bmpBlur.GetPixel(4, 4).R)
+        Assert.Equal({255 \ 26, 255 \ 26}, {bmpBlur.GetPixel(3, 3).R, bmpBlur.GetPixel(5, 5).R})
+        Assert.Equal(Color.Red.ToArgb(), bmpBlur.GetPixel(1, 4).ToArgb())
+    End Sub
+
 End Class
