@@ -405,6 +405,9 @@ Partial Public Class frmCartoon
         ' Copies are taken so that m_imgCartoonBackup itself stays intact for any later
         ' cancel.
         m_imgCartoon = New Bitmap(m_imgCartoonBackup)
+        ' The capture paste goes back with it, so the two images keep equal sizes for a later chin.
+        m_imgCapturePaste.Dispose()
+        m_imgCapturePaste = New Bitmap(m_imgCapturePasteBackup)
         If pbxSource.Image IsNot Nothing Then
             pbxSource.Image.Dispose()
         End If

@@ -602,10 +602,12 @@ Partial Public Class frmCartoon
 
         If m_imgCartoonBackup IsNot Nothing Then
             m_imgCartoonBackup.Dispose()
+            m_imgCapturePasteBackup.Dispose()
         End If
 
         ' A separate copy is kept because m_imgCartoon is disposed when the cartoon is cancelled.
         m_imgCartoonBackup = New Bitmap(m_imgCartoon)
+        m_imgCapturePasteBackup = New Bitmap(m_imgCapturePaste)
 
         If pbxSource.Image IsNot Nothing Then
             pbxSource.Image.Dispose()

@@ -123,6 +123,7 @@ Partial Public Class frmCartoon
     Private m_imgCapturePaste As Image      'キャプチャ貼り付け先(貼り付け時に背景の外部合成の為に必要)
     Private m_imgCartoon As Image           '漫画
     Private m_imgCartoonBackup As Image
+    Private m_imgCapturePasteBackup As Image
     Private m_imgChinUppper As Image        'あご輪郭(上)(透過)
     Private m_imgChinLower As Image         'あご輪郭(下)(元画像)
     Private m_imgChin As Image              'あご輪郭

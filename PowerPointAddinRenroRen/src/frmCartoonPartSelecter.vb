@@ -52,6 +52,9 @@ Partial Public Class frmCartoonPartSelecter
     Private m_ptPosition As Point
     '''<summary>移動制限領域</summary>
     Private m_rectMovable As Rectangle
+    '''<summary>表示中の画像の元(外から設定された画像の複製)と、Resizeが最後に作った表示画像</summary>
+    Private m_imgSource As Image
+    Private m_imgDisplay As Image
 
 #End Region
 
@@ -290,17 +293,24 @@ Partial Public Class frmCartoonPartSelecter
             ' image.
             pbxPart.Width = Math.Max(1, Me.ClientRectangle.Width - 6)
             pbxPart.Height = Math.Max(1, Me.ClientRectangle.Height - 6)
+            ' Each size is scaled from the image last set from outside, not from the previous
+            ' scaled copy, so shrinking and enlarging again loses nothing.
+            If pbxPart.Image IsNot m_imgDisplay Then
+                If m_imgSource IsNot Nothing Then m_imgSource.Dispose()
+                m_imgSource = New Bitmap(pbxPart.Image)
+            End If
             bmpDisplay = New Bitmap(pbxPart.Width, pbxPart.Height)
             g = Graphics.FromImage(bmpDisplay)
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
-            g.DrawImage(pbxPart.Image, _
+            g.DrawImage(m_imgSource, _
                         New Rectangle(0, 0, bmpDisplay.Width, bmpDisplay.Height), _
-                        New Rectangle(0, 0, pbxPart.Image.Width, pbxPart.Image.Height), _
+                        New Rectangle(0, 0, m_imgSource.Width, m_imgSource.Height), _
                         GraphicsUnit.Pixel)
             g.Dispose()
-            ' The old image is disposed only after it has been drawn into the new one.
+            ' The old image is disposed only after the new one is drawn.
             pbxPart.Image.Dispose()
             pbxPart.Image = bmpDisplay
+            m_imgDisplay = bmpDisplay
         End If
     End Sub
 

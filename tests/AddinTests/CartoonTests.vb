@@ -73,6 +73,11 @@ Public Class CartoonTests
                               Dim pbxPart As PictureBox = Ctl(frmEye, "pbxPart")
                               Dim szPart As Size = frmEye.ClientSize - New Size(6, 6)
                               Assert.Equal(szPart, pbxPart.Image.Size)
+                              ' Shrunk and enlarged again, the part is scaled from its capture, not from the small copy.
+                              Dim bmpPart As New Bitmap(pbxPart.Image)
+                              frmEye.ClientSize = New Size(10, 10)
+                              frmEye.ClientSize = szPart + New Size(6, 6)
+                              Assert.Equal(bmpPart.GetPixel(szPart.Width - 1, szPart.Height - 1), CType(pbxPart.Image, Bitmap).GetPixel(szPart.Width - 1, szPart.Height - 1))
                               Assert.Equal(s_clSkin.ToArgb(), Picture(frm, "pbxSource").GetPixel(50, 65).ToArgb())
                               Slide(frm, "trbEyeLeft", 90)
                               Assert.Equal(New Size(szPart.Height, szPart.Width), pbxPart.Image.Size)
@@ -84,6 +89,9 @@ Public Class CartoonTests
                               Slide(frm, "trbChin", 50)
                               Press(frm, "btnChinPartComplete")
                               Assert.True(Picture(frm, "pbxSource").Height < nHeight)
+                              ' Cancelled, the cartoon and the pasted capture under it are both whole again.
+                              Press(frm, "btnChinCancel")
+                              Assert.Equal({nHeight, nHeight}, {Picture(frm, "pbxSource").Height, CType(Member(frm, "m_imgCapturePaste"), Image).Height})
                               Press(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
         Assert.Equal({"アニメ調: 画像が完成していません。"}, host.Messages)
