@@ -593,8 +593,15 @@ Partial Public Class RibbonWe
         For n = 1 To nList.Count - 1
             ' Lines among the targets are skipped.
             If Not cShapeUtil.isLine(nList(n)) Then
-                nList(n).Width = nApparent0.Width
-                nList(n).Height = nApparent0.Height
+                ' As in the width and height handlers, a target turned a quarter turn takes the
+                ' visible width as its frame height.
+                If nList(n).Rotation Mod 180 = 90 Then
+                    nList(n).Width = nApparent0.Height
+                    nList(n).Height = nApparent0.Width
+                Else
+                    nList(n).Width = nApparent0.Width
+                    nList(n).Height = nApparent0.Height
+                End If
             End If
         Next
     End Sub

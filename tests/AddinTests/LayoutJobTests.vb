@@ -135,7 +135,7 @@ Public Class LayoutJobTests
     End Sub
 
     <Theory>
-    <InlineData("btnSameSize", 50, 100, 50, 100)>
+    <InlineData("btnSameSize", 50, 100, 100, 50)>
     <InlineData("btnSameWidth", 50, 20, 20, 50)>
     <InlineData("btnSameHeight", 20, 100, 100, 20)>
     Public Sub SameSizeTakesTheFirstShapesVisibleSize(sButton As String, fW1 As Single, fH1 As Single, fW2 As Single, fH2 As Single)
