@@ -384,7 +384,7 @@ Public Class ucSpiral
         shp11 = shpSrc.Duplicate.Item(1)
         shp11.Height = shp1.Height * ratio
         shp2 = cShapeUtil.CircleComponentization(shp11, nudLineWidth.Value, 3, bConfigureLine)
-        If shp1 Is Nothing Then
+        If shp2 Is Nothing Then
             Exit Sub
         End If
         shp2.Left = shp1.Left + shp2.Width
@@ -428,7 +428,7 @@ Public Class ucSpiral
                 ' as in the arc version.
                 shp11.Height = shp1.Height * ratio
                 shp2 = cShapeUtil.CircleComponentization(shp11, nudLineWidth.Value, 3, bConfigureLine)
-                If shp1 Is Nothing Then
+                If shp2 Is Nothing Then
                     Exit Sub
                 End If
                 shp2.Left = shp1.Left + shp2.Width
