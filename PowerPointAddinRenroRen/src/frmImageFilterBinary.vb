@@ -351,7 +351,7 @@ Partial Public Class frmImageFilterBinary
                     Exit Sub
             End Select
 
-            ' The source and tool tabs pass a white background. The multi-layer tab merges its
+            ' The source and tool tabs make white transparent in a PNG. The multi-layer tab merges its
             ' layers before saving.
             Select Case True
                 Case Me.tbcOperation.SelectedTab Is Me.tbpSource
@@ -374,13 +374,16 @@ Partial Public Class frmImageFilterBinary
 
     Private Function SaveImage(ByVal bmpSrc As Bitmap, ByVal bTransparent As Boolean, ByVal clBack As Color, ByVal sFileName As String, ByVal imgfmt As System.Drawing.Imaging.ImageFormat) As evnobexReturns
         Dim bRes As New evnobexReturns
-        ' Draws the source onto white in a new bitmap. Transparent pixels are therefore saved as
-        ' white, and bmpSrc is left unchanged.
+        ' Draws the source onto white in a new bitmap, so transparent pixels become white and
+        ' bmpSrc is left unchanged. With bTransparent, a PNG file then gets clBack transparent, as
+        ' cShapeUtil.InsertToSlide does on insert. The quick file stays opaque: the quick load
+        ' reads its colours back without the alpha channel.
         Dim bmpSave As New Bitmap(bmpSrc.Width, bmpSrc.Height)
         Dim gr As Graphics = Graphics.FromImage(bmpSave)
         gr.FillRectangle(Brushes.White, New Rectangle(0, 0, bmpSave.Width, bmpSave.Height))
         gr.DrawImage(bmpSrc, 0, 0)
         gr.Dispose()
+        If bTransparent AndAlso imgfmt.Equals(Imaging.ImageFormat.Png) AndAlso sFileName <> Me.m_sQuickFile Then bmpSave.MakeTransparent(clBack)
         Try
             ' Through a FileStream, which maps the backslash path of the quick file under Mono
             ' (MONO_IOMAP).

@@ -303,7 +303,8 @@ Public Class ImageJobTests
         Assert.Equal({IO.Path.Combine(sDir, "a.png")}, IO.Directory.GetFiles(sDir))
         Using bmp As New Bitmap(IO.Path.Combine(sDir, "a.png"))
             Assert.Equal(Color.Black.ToArgb(), bmp.GetPixel(5, 10).ToArgb())
-            Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(35, 10).ToArgb())
+            ' 挿入時に背景色を透過にする is on, so the white is transparent in the PNG too.
+            Assert.Equal(0, bmp.GetPixel(35, 10).A)
         End Using
     End Sub
 
