@@ -151,6 +151,10 @@ Public Class SimilarColorTests
                               ' The older chooser fills the finishing values of its style.
                               CType(Ctl(frm, "cbxSketchKind"), ComboBox).SelectedIndex = PowerPointAddinRenroRen.ENUM_SKETCH_KIND.ScetchKindCrayon
                               Assert.Equal(20, CType(Ctl(frm, "trbGammerAfter"), TrackBar).Value)
+                              ' The colouring book's Laplacian keeps the picture's size.
+                              CType(Member(frm, "tsmiSketchKindColoringBookFine"), ToolStripMenuItem).PerformClick()
+                              ClickCtl(frm, "pbxSketch")
+                              Assert.Equal(New Size(40, 20), Shown(frm).Size)
                               ClickCtl(frm, "pbxBinaryInsertToSlideExit")
                           End Sub)
         Assert.Empty(host.Messages)
